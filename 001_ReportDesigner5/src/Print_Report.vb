@@ -1,0 +1,575 @@
+Imports System.Drawing.Printing
+Imports System.Windows.Forms
+Imports System.Drawing
+
+Public Class PrintReport
+    Private PrintDocument1 As PrintDocument
+    Private PrintPreviewDialog1 As PrintPreviewDialogSelectPrinter
+    ''' <summary>
+    ''' Total page count, computed in BeginPrint.
+    ''' </summary>
+    Dim Pages As Integer = 1
+    Dim page As Integer = 0
+    Dim _Owner As Form
+    Dim _PageBound As Rectangle
+    ''' <summary>
+    ''' Index of the first LineList entry not yet printed.
+    ''' </summary>
+    Dim CurID As Integer = 0
+    Dim DT As DataTable
+    Dim RawDT As DataTable
+    ''' <summary>
+    ''' Flat, ordered list of every section occurrence to print: header, groups with their details,
+    ''' footer.
+    ''' </summary>
+    Dim LineList As New List(Of LineData)
+    Dim rpt As Report
+    Public Sub New(ByVal owner As IWin32Window, ByVal rptDesign As Report)
+        rpt = rptDesign
+        _Owner = owner
+        PrintDocument1 = New PrintDocument
+        PrintPreviewDialog1 = New PrintPreviewDialogSelectPrinter
+        PrintPreviewDialog1.Document = PrintDocument1
+    End Sub
+    Public Sub Print(Optional ByVal Preview As Boolean = True, Optional ByVal printername As String = "", Optional ByVal psettings As PrinterSettings = Nothing)
+        AddHandler PrintDocument1.BeginPrint, AddressOf PrintDocument_BeginPrint
+        AddHandler PrintDocument1.PrintPage, AddressOf PrintDocument_PrintPage
+        AddHandler PrintDocument1.EndPrint, AddressOf PrintDocument_EndPrint
+        If printername = "" Then
+            PrintPreviewDialog1.SelectPrinter = True
+        Else
+            PrintDocument1.PrinterSettings.PrinterName = printername
+        End If
+        If psettings IsNot Nothing Then
+            ' Given settings replace the whole PrinterSettings, including any printer name set
+            ' just above.
+            PrintDocument1.PrinterSettings = psettings
+        End If
+        Try
+            ' If this fails, the printer's first paper size within 5 hundredths of an inch in both
+            ' width and height is used. If none matches, the previous paper size stays.
+            PrintDocument1.DefaultPageSettings.PaperSize = New PaperSize(rpt._PaperName, rpt._PaperSize.Width, rpt._PaperSize.Height)
+        Catch ex As Exception
+            Dim j As Integer
+            Dim ps As PaperSize
+            For j = 0 To PrintDocument1.PrinterSettings.PaperSizes.Count - 1
+                ps = PrintDocument1.PrinterSettings.PaperSizes.Item(j)
+                If Math.Abs(rpt._PaperSize.Width - ps.Width) < 5 And Math.Abs(rpt._PaperSize.Height - ps.Height) < 5 Then
+                    PrintDocument1.DefaultPageSettings.PaperSize = ps
+                    Exit For
+                End If
+            Next
+        End Try
+        PrintDocument1.DefaultPageSettings.Landscape = rpt.Orn
+        PrintDocument1.DefaultPageSettings.Margins = rpt.Margin
+
+
+        ' Captured before the dialog, for the page count done in BeginPrint.
+        _PageBound = PrintDocument1.DefaultPageSettings.Bounds
+
+        If Preview Then
+
+            PrintPreviewDialog1.ShowInTaskbar = False
+            PrintPreviewDialog1.ShowIcon = False
+            PrintPreviewDialog1.WindowState = FormWindowState.Maximized
+
+            PrintPreviewDialog1.ShowDialog(_Owner)
+        Else
+            PrintDocument1.Print()
+        End If
+
+    End Sub
+    Private Sub Grouping(ByVal i As Integer, ByVal DT As DataTable)
+        Dim d, maxx, r As Integer
+        maxx = rpt.sections.Count - 1
+        If rpt.sections(i).SectionType = Section.SectionTypeEnum.detail_Section Then
+
+            Try
+                Dim DT1 As DataTable
+                If Trim(rpt.sections(i).SortOn) <> "" Then
+                    Dim DV As New DataView(DT)
+                    DV.Sort = rpt.sections(i).SortOn & " " & rpt.sections(i).SortBy.ToString()
+                    DT1 = DV.ToTable
+                Else
+                    DT1 = DT
+                End If
+
+                For d = 0 To DT1.Rows.Count - 1
+                    Dim l As New LineData(i)
+                    ' Each detail row gets its own one-row table; Clone copies only the schema,
+                    ' and ImportRow adds the single row.
+                    Dim dtt As DataTable = DT1.Clone
+                    dtt.ImportRow(DT1.Rows(d))
+                    l.DT = dtt
+                    LineList.Add(l)
+                Next
+
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, "Error Rendering detail Section")
+            End Try
+
+        Else
+
+
+            Try
+                If Trim(rpt.sections(i).GrpOn) = "" Then
+                    MessageBox.Show("Group variable is empty", "Group Error")
+                    Return
+                End If
+                Dim dvo As New DataView(DT.Copy)
+                If rpt.sections(i).SortOn <> "" Then
+                    dvo.Sort = rpt.sections(i).SortOn & " " & rpt.sections(i).SortBy.ToString()
+                End If
+                Dim sp() As String = Trim(rpt.sections(i).GrpOn).Split(",")
+                ' ToTable(True, ...) yields one row per distinct combination of the group columns,
+                ' in the view's sort order; each row becomes one group.
+                Dim GrpDT As DataTable = dvo.ToTable(True, sp)
+                For d = 0 To GrpDT.Rows.Count - 1
+                    Dim DVa As New DataView(DT)
+                    Dim ff As String = ""
+                    For r = 0 To sp.Length - 1
+                        Dim n As String = sp(r).ToString()
+                        Dim typeName As String
+
+                        typeName = DT.Columns(n).DataType.ToString
+                        ' DataType.ToString gives a name such as "System.String"; removing its
+                        ' first 7 characters ("System.") leaves "String", whose first two letters
+                        ' pick the filter syntax below.
+                        typeName = Replace(typeName, typeName.Substring(0, 7), "")
+
+                        If ff.Length > 2 Then
+                            ff = ff & " AND "
+                        End If
+
+                        Select Case LCase(typeName.Substring(0, 2))
+                            Case "st"
+                                ' Single quotes are doubled so that a value containing a quote
+                                ' stays a valid RowFilter string literal.
+                                ff = ff & n & "='" & GrpDT.Rows(d)(n).ToString().Replace("'", "''") & "'"
+                            Case "da"
+                                ff = ff & n & "=#" & GrpDT.Rows(d)(n).ToString() & "#"
+                            Case Else
+                                ff = ff & n & "=" & GrpDT.Rows(d)(n).ToString() & ""
+                        End Select
+                    Next
+
+                    DVa.RowFilter = ff
+
+                    Dim DT1 As DataTable = DVa.ToTable
+                    Dim lg As New LineData(i)
+                    lg.DT = DT1
+                    LineList.Add(lg)
+
+                    ' Recurse into the next inner section with only this group's rows, so nested
+                    ' groups and detail lines land between this header and its footer.
+                    Grouping(i + 1, DT1)
+
+                    ' Sections are laid out symmetrically, so the footer matching group header i
+                    ' sits at index maxx - i. For example, with 7 sections (0..6), group 2 closes
+                    ' with section 4.
+                    lg = New LineData(maxx - i)
+                    lg.DT = DT1
+                    LineList.Add(lg)
+                Next
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, "Error Rendering Group Section")
+            End Try
+
+        End If
+    End Sub
+    Private Sub PrintDocument_BeginPrint(ByVal sender As Object, ByVal e As PrintEventArgs)
+
+        If rpt.DataSource IsNot Nothing Then
+            ' A copy is used so that sorting and grouping never change the caller's table.
+            DT = rpt.DataSource.Copy
+        End If
+        ' GetData is only called when there is no data source and no table left from an earlier
+        ' run.
+        If DT Is Nothing Then
+            DT = GetData(rpt)
+        End If
+
+        Dim maxx As Integer = rpt.sections.Count - 1
+        LineList.Clear()
+        Dim l As New LineData(0)
+        l.DT = DT
+        LineList.Add(l)
+        ' Grouping starts at index 2. Sections 0 and maxx are added directly as the first and last
+        ' lines.
+        If maxx > 2 Then
+            Grouping(2, DT)
+        End If
+        l = New LineData(maxx)
+        l.DT = DT
+        LineList.Add(l)
+
+        page = 0
+        Dim StartID As Integer = 0
+        ' Dry run of the PrintPage layout to count pages, so Pages is known before the first page
+        ' is drawn. Each pass of this loop is one page, and jmp starts the next one.
+        While True
+            page += 1
+            Dim coor, coorX, top, bottom As Integer
+            Dim ss As Integer
+            Dim j As Integer = rpt.Margin.Top
+            coorX = rpt.Margin.Left
+
+            top = 0
+            bottom = _PageBound.Height
+            bottom -= rpt.Margin.Bottom
+
+            ss = 0
+            For ss = 0 To maxx
+                If rpt.sections(ss).SectionType = Section.SectionTypeEnum.Footer And rpt.sections(ss).IsVisible Then
+                    ' Footer-type sections after the middle are drawn at the bottom of every page;
+                    ' those before it take space at the top.
+                    If ss > maxx / 2 Then
+                        bottom -= rpt.sections(ss).h
+                    Else
+                        j += rpt.sections(ss).h
+                    End If
+                End If
+            Next
+
+            ' The detail section sits in the middle of the section list. For example, maxx = 4
+            ' gives section 2.
+            ss = maxx / 2
+
+            If rpt.sections(ss).SectionType = Section.SectionTypeEnum.detail_Section Then
+                Dim rows As Integer = 0
+
+                Dim n As Integer = StartID
+                While n < LineList.Count
+                    Dim ltd As LineData = LineList(n)
+                    If rpt.sections(ltd.SecID).IsVisible Then
+                        ' A line that does not fit in the remaining body height starts the next
+                        ' page at this line.
+                        If j + rpt.sections(ltd.SecID).h > bottom Then
+                            StartID = n
+                            GoTo jmp
+                        End If
+                        ' _rows > 0 caps the number of lines per page; 0 means no cap.
+                        If rows > 0 Then
+                            If rpt.sections(ss)._rows > 0 Then
+                                If rpt.sections(ss)._rows < rows Then
+                                    StartID = n
+                                    GoTo jmp
+                                End If
+                            End If
+                        End If
+
+
+                        j += rpt.sections(ltd.SecID).h
+                        StartID = n + 1
+                        rows += 1
+                    End If
+                    n += 1
+                End While
+
+            End If
+            Exit While
+jmp:
+        End While
+        Pages = page
+        page = 0
+        CurID = 0
+    End Sub
+
+    ''' <summary>
+    ''' Graphics is passed ByRef so handlers can draw on each page before and after the report
+    ''' content.
+    ''' </summary>
+    Public Event StartPrint(ByRef g As Graphics, ByVal e As PrintPageEventArgs, ByVal page As Integer)
+    Public Event EndPrint(ByRef g As Graphics, ByVal e As PrintPageEventArgs, ByVal page As Integer)
+    Dim copy As Integer = 0
+    Private Sub PrintDocument_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
+
+EndOfInit:
+        Dim g As Graphics = e.Graphics
+        g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+        g.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
+
+        Dim i, coor, coorX, top, bottom, maxx As Integer
+        page += 1
+        RaiseEvent StartPrint(g, e, page)
+        Dim ss As Integer
+
+        Try
+            RawDT = DT
+            Dim h As Integer = rpt.h
+            ' py is the vertical offset of a copy stacked on the same sheet. Later copies are
+            ' drawn rpt.h below, plus rpt.Sep as a gap.
+            top = py
+            If top > 0 Then
+                top += rpt.Sep
+                h += rpt.Sep
+            End If
+            top += rpt.Margin.Top
+            coorX = rpt.Margin.Left
+            maxx = rpt.sections.Count - 1
+            bottom = h
+            bottom += py
+            bottom -= rpt.Margin.Bottom
+
+            ss = 0
+            For ss = 0 To maxx
+                If rpt.sections(ss).SectionType = Section.SectionTypeEnum.Footer And rpt.sections(ss).IsVisible Then
+                    If ss > maxx / 2 Then
+                        bottom -= rpt.sections(ss).h
+                        PrintSection(g, ss, coorX, bottom, rpt, GetBrush(rpt.sections(ss).BC_color, New Rectangle(coorX, bottom, rpt.w, rpt.sections(ss).h)), DT, 0, page, Pages, False, 0, False)
+                    Else
+                        PrintSection(g, ss, coorX, top, rpt, GetBrush(rpt.sections(ss).BC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(ss).h)), DT, 0, page, Pages, False, 0, False)
+                        top += rpt.sections(ss).h
+                    End If
+                End If
+            Next
+            ss = maxx / 2
+            If rpt.sections(ss).SectionType = Section.SectionTypeEnum.detail_Section Then
+
+                Dim i1 As Integer
+                For i1 = CurID To LineList.Count - 1
+
+                    ' With auto height, each remaining line is measured against its own data.
+                    ' Otherwise the section's fixed height is used.
+                    If rpt.sections(ss)._autoheight Then
+                        LineList(i1).h = PrintSectionH(g, LineList(i1).SecID, 0, 0, rpt, LineList(i1).DT, 0, page, Pages, LineList(i1).NullSection)
+                    Else
+                        LineList(i1).h = rpt.sections(LineList(i1).SecID).h
+                    End If
+
+                Next
+
+                Dim t As Integer = top
+                Dim t1 As Integer
+                Dim t0, h1, h1s As Integer
+                Dim ha, ha1 As Boolean
+                Dim r, s As Integer
+                ' Before drawing rows, this measures the span of the first run of detail lines on
+                ' this page, padded to _rows rows when Fill_detail is set, so PrintVshade can draw
+                ' behind them.
+                If rpt.sections(ss).vshade Then
+                    ha = True
+                    ha1 = True
+                    t0 = top
+                    h1s = top
+                    s = top
+                    h1 = 0
+                    r = 0
+                    For t1 = CurID To LineList.Count - 1
+
+                        Dim ltd As LineData = LineList(t1)
+                        If rpt.sections(ltd.SecID).SectionType = Section.SectionTypeEnum.detail_Section Then
+
+                            h1 += ltd.h
+                            r += 1
+
+                        End If
+                        If rpt.sections(ltd.SecID).SectionType = Section.SectionTypeEnum.detail_Section And ha Then
+
+                            h1s = t0
+                            ha = False
+                            ha1 = False
+
+                        End If
+
+                        If Not rpt.sections(ltd.SecID).SectionType = Section.SectionTypeEnum.detail_Section And Not ha1 Then
+
+                            If rpt.sections(ss).Fill_detail Then
+                                If rpt.sections(ss)._rows > 0 Then
+                                    If r < rpt.sections(ss)._rows Then
+                                        h1 += (rpt.sections(ss)._rows - r) * rpt.sections(ss).h
+                                        r = rpt.sections(ss)._rows
+                                    End If
+                                End If
+                            End If
+                            s = t0
+                            ha1 = True
+                            Exit For
+                        Else
+                            If r > 0 And rpt.sections(ss)._rows > 0 Then
+                                If r >= rpt.sections(ss)._rows Then
+                                    Exit For
+                                End If
+                            End If
+
+                        End If
+                        t0 += ltd.h
+
+
+                    Next
+
+                    ' If the page has no detail line, the shaded area defaults to _rows rows of
+                    ' the detail height.
+                    If h1 = 0 Then
+                        h1 = rpt.sections(ss)._rows * rpt.sections(ss).h
+                        h1s = t0
+                    End If
+                    PrintVshade(g, ss, coorX, h1s, h1, rpt, 0, LineList, CurID)
+                End If
+
+                Dim bottombreak As Boolean = True
+                Dim sr As Integer = -1
+                Dim j As Integer = 1
+                Dim k As Integer
+                Dim l As Integer
+                k = coorX
+                Dim r2 As Integer = 0
+                Dim LastLd As LineData = Nothing
+                Dim ll As Integer = CurID
+                While ll < LineList.Count
+                    Dim ltd As LineData = LineList(ll)
+                    If rpt.sections(ltd.SecID).IsVisible Then
+                        Dim h2 As Integer = ltd.h
+                        If rpt.sections(ltd.SecID).SectionType = Section.SectionTypeEnum.detail_Section Then
+                            r2 += 1
+                        Else
+                            ' When a group line follows fewer detail rows than _rows, blank filler
+                            ' rows (NullSection True, drawn with the previous line's data) pad the
+                            ' block up to _rows.
+                            If r2 > 0 And rpt.sections(ss)._rows > 0 Then
+                                If rpt.sections(ss)._rows > r2 Then
+                                    For r = r2 + 1 To rpt.sections(ss)._rows
+                                        sr += 1
+                                        Dim rowBrush As Brush
+                                        If sr = -1 Then
+                                            rowBrush = GetBrush(rpt.sections(ss).BC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(ss).h))
+                                        Else
+                                            ' A fully transparent one-color alternate fill means
+                                            ' no alternation, so every row uses the normal
+                                            ' background.
+                                            If rpt.sections(ss).ABC_color.FillMode = OneColorFill.Fill_Mode.One_Color And rpt.sections(ss).ABC_color.clor1.A = 0 Then
+                                                rowBrush = GetBrush(rpt.sections(ss).BC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(ss).h))
+                                            Else
+                                                If sr Mod 2 = 0 Then
+                                                    rowBrush = GetBrush(rpt.sections(ss).BC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(ss).h))
+                                                Else
+                                                    rowBrush = GetBrush(rpt.sections(ss).ABC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(ss).h))
+                                                End If
+                                            End If
+
+                                        End If
+                                        If rpt.sections(ss).h > 0 Then
+
+                                            PrintSection(g, ss, coorX, top, rpt, rowBrush, LastLd.DT, 0, page, Pages, rpt.sections(ss).vshade, rpt.sections(ss).h, True)
+                                            If j < rpt.Cols Then
+                                                coorX += rpt.w
+                                                j += 1
+                                            Else
+                                                top += rpt.sections(ss).h
+                                                j = 1
+                                                coorX = k
+                                            End If
+                                        End If
+                                    Next
+                                End If
+
+                            End If
+
+                        End If
+
+                        ' The line that does not fit, or exceeds the row cap, is left unprinted.
+                        ' CurID still points at it, so the next page resumes there.
+                        If top + h2 > bottom OrElse (r2 > 0 AndAlso rpt.sections(ss)._rows > 0 AndAlso rpt.sections(ss)._rows < r2) Then
+                            e.HasMorePages = True
+                            py = 0
+                            Return
+                        End If
+
+                        ' sr restarts at -1 on every non-detail line. The first detail row after a
+                        ' header is therefore even and uses BC_color; the next uses ABC_color.
+                        If rpt.sections(ltd.SecID).SectionType = Section.SectionTypeEnum.detail_Section Then
+                            sr += 1
+                        Else
+                            sr = -1
+                        End If
+                        Dim bcolor As Brush
+
+                        If sr = -1 Then
+                            bcolor = GetBrush(rpt.sections(ltd.SecID).BC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(ltd.SecID).h))
+                        Else
+                            If rpt.sections(ltd.SecID).ABC_color.FillMode = OneColorFill.Fill_Mode.One_Color And rpt.sections(ltd.SecID).ABC_color.clor1.A = 0 Then
+                                bcolor = GetBrush(rpt.sections(ltd.SecID).BC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(ltd.SecID).h))
+                            Else
+                                If sr Mod 2 = 0 Then
+                                    bcolor = GetBrush(rpt.sections(ltd.SecID).BC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(ltd.SecID).h))
+                                Else
+                                    bcolor = GetBrush(rpt.sections(ltd.SecID).ABC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(ltd.SecID).h))
+                                End If
+                            End If
+
+                        End If
+                        If rpt.sections(ltd.SecID).h > 0 Then
+                            PrintSection(g, ltd.SecID, coorX, top, rpt, bcolor, ltd.DT, 0, page, Pages, rpt.sections(ltd.SecID).vshade, h2, ltd.NullSection)
+                            ' With rpt.Cols > 1, detail rows are placed side by side, each rpt.w
+                            ' wide. top advances only after the last column or after a non-detail
+                            ' line.
+                            If j < rpt.Cols And rpt.sections(ltd.SecID).SectionType = Section.SectionTypeEnum.detail_Section Then
+                                coorX += rpt.w
+                                j += 1
+                            Else
+                                top += h2
+                                j = 1
+                                coorX = k
+                            End If
+                        End If
+
+
+                        CurID = ll + 1
+                    End If
+                    ll += 1
+                    LastLd = ltd
+                End While
+
+
+            End If
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Error Rendering Report")
+        End Try
+
+        RaiseEvent EndPrint(g, e, page)
+
+
+        copy += 1
+        ' copy is reset after the last copy, so the next print job starts counting again.
+        If copy >= rpt.Copies Then
+            copy = 0
+            Return
+        Else
+            If rpt.CopyStyle = Report.CopyMode.NewPage Then
+                e.HasMorePages = True
+                py = 0
+                CurID = 0
+                Return
+            Else
+                py = rpt.h
+                CurID = 0
+                page = 1
+                GoTo EndOfInit
+            End If
+        End If
+    End Sub
+    ''' <summary>
+    ''' Vertical offset for copies stacked on one sheet; 0 for a fresh page.
+    ''' </summary>
+    Dim py As Integer = 0
+    Private Sub PrintDocument_EndPrint(ByVal sender As Object, ByVal ev As System.Drawing.Printing.PrintEventArgs)
+        page = 1
+        CurID = 0
+
+    End Sub
+End Class
+''' <summary>
+''' One entry of the print order: the section index, the rows it is drawn with, its measured height,
+''' and whether it is a blank filler row.
+''' </summary>
+Public Class LineData
+    Public SecID As Integer
+    Public DT As DataTable
+    Public h As Single
+    Public NullSection As Boolean
+    Public Sub New(ByVal ID As Integer)
+        SecID = ID
+        DT = New DataTable
+        NullSection = False
+    End Sub
+End Class

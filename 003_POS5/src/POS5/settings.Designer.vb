@@ -1,0 +1,74 @@
+Namespace POS5
+Partial Class settings
+    Inherits System.Windows.Forms.UserControl
+
+    Private WithEvents button24 As System.Windows.Forms.Button
+    Private WithEvents button23 As System.Windows.Forms.Button
+    Private WithEvents label40 As System.Windows.Forms.Label
+    Private WithEvents Column17 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Private WithEvents Column16 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Private WithEvents editAccountLinkToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents AccountLinkCMS As System.Windows.Forms.ContextMenuStrip
+    Private WithEvents button22 As System.Windows.Forms.Button
+    Private WithEvents Column15 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Private WithEvents label39 As System.Windows.Forms.Label
+    Private WithEvents Column14 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Private WithEvents Column13 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Private WithEvents dataGridView4 As System.Windows.Forms.DataGridView
+    Private WithEvents button21 As System.Windows.Forms.Button
+    Private WithEvents label37 As System.Windows.Forms.Label
+    Private WithEvents comboBox5 As System.Windows.Forms.ComboBox
+    Private WithEvents label38 As System.Windows.Forms.Label
+    Private WithEvents comboBox6 As System.Windows.Forms.ComboBox
+    Private WithEvents tabPage11 As System.Windows.Forms.TabPage
+    Private WithEvents checkBox13 As System.Windows.Forms.CheckBox
+    Private WithEvents checkBox14 As System.Windows.Forms.CheckBox
+    Private WithEvents groupBox2 As System.Windows.Forms.GroupBox
+    Private WithEvents checkBox12 As System.Windows.Forms.CheckBox
+    Private WithEvents checkBox11 As System.Windows.Forms.CheckBox
+    Private WithEvents checkBox10 As System.Windows.Forms.CheckBox
+    Private WithEvents groupBox1 As System.Windows.Forms.GroupBox
+    Private WithEvents Column12 As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Private WithEvents deleteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents editToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents contextMenuStrip2 As System.Windows.Forms.ContextMenuStrip
+    Private WithEvents Column11 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Private WithEvents Column10 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Private WithEvents Column9 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Private WithEvents Column8 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Private WithEvents Column7 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Private WithEvents button20 As System.Windows.Forms.Button
+    Private WithEvents dataGridView3 As System.Windows.Forms.DataGridView
+    Private WithEvents tabPage10 As System.Windows.Forms.TabPage
+    Private WithEvents button19 As System.Windows.Forms.Button
+    Private WithEvents comboBox4 As System.Windows.Forms.ComboBox
+    Private WithEvents label36 As System.Windows.Forms.Label
+    Private WithEvents dataGridViewTextBoxColumn4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Private WithEvents dataGridViewTextBoxColumn3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Private WithEvents dataGridViewTextBoxColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Private WithEvents dataGridViewTextBoxColumn1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Private WithEvents dataGridView2 As System.Windows.Forms.DataGridView
+    Private WithEvents button18 As System.Windows.Forms.Button
+    Private WithEvents comboBox7 As System.Windows.Forms.ComboBox
+    Private WithEvents dateTimePicker1 As System.Windows.Forms.DateTimePicker
+    Private WithEvents label34 As System.Windows.Forms.Label
+    Private WithEvents label35 As System.Windows.Forms.Label
+    Private WithEvents dateTimePicker2 As System.Windows.Forms.DateTimePicker
+    Private WithEvents label33 As System.Windows.Forms.Label
+    Private WithEvents pagination2 As POS5.pagination
+    Private WithEvents button17 As System.Windows.Forms.Button
+    Private WithEvents label31 As System.Windows.Forms.Label
+    Private WithEvents label32 As System.Windows.Forms.Label
+    Private WithEvents tabPage9 As System.Windows.Forms.TabPage
+    Private WithEvents checkBox9 As System.Windows.Forms.CheckBox
+    Private WithEvents checkBox8 As System.Windows.Forms.CheckBox
+    Private WithEvents button16 As System.Windows.Forms.Button
+    Private WithEvents tabPage8 As System.Windows.Forms.TabPage
+    Private WithEvents textBox7 As System.Windows.Forms.TextBox
+    Private WithEvents label30 As System.Windows.Forms.Label
+    Private WithEvents button15 As System.Windows.Forms.Button
+    Private WithEvents label29 As System.Windows.Forms.Label
+    Private WithEvents checkBox6 As System.Windows.Forms.CheckBox
+    Private WithEvents checkBox7 As System.Windows.Forms.CheckBox
+End Class
+End Namespace

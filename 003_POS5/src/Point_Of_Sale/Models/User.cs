@@ -1,0 +1,94 @@
+using System;
+using System.ComponentModel.DataAnnotations;
+using System.ComponentModel.DataAnnotations.Schema;
+using System.IO;
+using System.Security.Cryptography;
+using System.Text;
+
+namespace Point_Of_Sale.Models
+{
+    public class User
+    {
+        private string password;
+        [DatabaseGenerated(DatabaseGeneratedOption.Identity)]
+        public int Id { get; set; }
+        [Required]
+        [Key]
+        public string UserName { get; set; }
+        [Required]
+        public string FullName { get; set; }
+        [Required]
+        public string Password
+        {
+            get
+            {
+                return Decrypt(password);
+            }
+            set
+            {
+                password = Encrypt(value);
+            }
+        }
+        private string Encrypt(string value)
+        {
+            string keystring = "<PLACEHOLDER_AES_KEY_32_CHARS__>";
+            byte[] key = new byte[16];
+            byte[] array;
+
+            using (Aes aes = Aes.Create())
+            {
+                aes.Key = Encoding.UTF8.GetBytes(keystring);
+                aes.IV = key;
+
+                ICryptoTransform encryptor = aes.CreateEncryptor(aes.Key, aes.IV);
+
+                using (MemoryStream memoryStream = new MemoryStream())
+                {
+                    using (CryptoStream cryptoStream = new CryptoStream((Stream)memoryStream, encryptor, CryptoStreamMode.Write))
+                    {
+                        using (StreamWriter streamWriter = new StreamWriter((Stream)cryptoStream))
+                        {
+                            streamWriter.Write(value);
+                        }
+
+                        array = memoryStream.ToArray();
+                    }
+                }
+            }
+
+            return Convert.ToBase64String(array); // convert bytes of array to string
+        }
+
+        private string Decrypt(string password)
+        {
+            string keystring = "<PLACEHOLDER_AES_KEY_32_CHARS__>";
+            byte[] key = new byte[16];
+            byte[] cipher = Convert.FromBase64String(password);
+
+            using (Aes aes = Aes.Create())
+            {
+                aes.Key = Encoding.UTF8.GetBytes(keystring);
+                aes.IV = key;
+
+                ICryptoTransform decryptor = aes.CreateDecryptor(aes.Key, aes.IV);
+
+                using (MemoryStream memoryStream = new MemoryStream(cipher))
+                {
+                    using (CryptoStream cryptoStream = new CryptoStream((Stream)memoryStream, decryptor, CryptoStreamMode.Read))
+                    {
+                        using (StreamReader streamReader = new StreamReader((Stream)cryptoStream))
+                        {
+                            return streamReader.ReadToEnd();
+                        }
+                    }
+                }
+            }
+        }
+        [Required]
+        public bool AllowInventory { get; set; }
+        [Required]
+        public bool AllowStaff { get; set; }
+        [Required]
+        public bool AllowSale { get; set; }
+    }
+}

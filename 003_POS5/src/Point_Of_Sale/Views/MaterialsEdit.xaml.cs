@@ -1,0 +1,130 @@
+using Point_Of_Sale.Controllers;
+using Point_Of_Sale.Models;
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using System.Windows;
+using System.Windows.Controls;
+
+namespace Point_Of_Sale.Views
+{
+    /// <summary>
+    /// Interaction logic for MaterialsEdit.xaml
+    /// </summary>
+    public partial class MaterialsEdit : Window
+    {
+        InventoryController Controller;
+        public MaterialsEdit(InventoryController cont)
+        {
+            InitializeComponent();
+            Controller = cont;
+            ItemNameBox.IsEnabled = false;
+            CategoryNameBox.IsEnabled = false;
+            BuyingPriceBox.IsEnabled = false;
+        }
+        public MaterialsEdit(InventoryController cont,Inventory InvItem)
+        {
+            InitializeComponent();
+            Controller = cont;
+            ItemNameBox.IsEnabled = false;
+            CategoryNameBox.IsEnabled = false;
+            BuyingPriceBox.IsEnabled = false;
+            Controller.Fill(this, InvItem);
+        }
+        private void SaveButton_Click(object sender, RoutedEventArgs e)
+        {
+            Controller.EditItem(this);
+            Controller.RefreshAll();
+        }
+
+        private void EndButton_Click(object sender, RoutedEventArgs e)
+        {
+            Close();
+        }
+
+        private void BarcodeList_SelectionChanged(object sender, SelectionChangedEventArgs e)
+        {
+            if (BarcodeList.Items.Count > 0)
+            {
+                BarcodeList.Visibility = Visibility.Hidden;
+                BarCodeNumberBox.TextChanged -= BarCodeNumberBox_TextChanged;
+                if (BarcodeList.SelectedIndex != -1)
+                {
+
+                    BarCodeNumberBox.Text = BarcodeList.SelectedItem.ToString();
+                    var InvItem = Controller._Context.Inventory.Where(c => c.BarCode.Equals(BarCodeNumberBox.Text)).FirstOrDefault();
+                    Controller.Fill(this, InvItem);
+                    BarCodeNumberBox.Text = "";
+                    BarcodeList.SelectedItem = null;
+                    BarcodeList.Items.Clear();
+                    BarcodeList.Visibility = Visibility.Hidden;
+                    
+                }
+                BarCodeNumberBox.TextChanged += BarCodeNumberBox_TextChanged;
+            }
+        }
+
+        private void BarCodeNumberBox_TextChanged(object sender, TextChangedEventArgs e)
+        {
+            var data = BarCodeNumberBox.Text;
+            List<string> suggestions = new List<string>();
+            BarcodeList.Items.Clear();
+            var refresh = Controller._Context.Inventory.Select(p => p.BarCode).Distinct().ToList();
+
+            // Only suggest if the value is not null or whitespace
+            if (!string.IsNullOrWhiteSpace(data))
+            {
+                foreach (var s in refresh)
+                    // Condition to check if it starts with the string or not
+                    if (s.StartsWith(data))
+                        suggestions.Add(s);
+            }
+
+            // Check if there are any suggestions
+            if (suggestions.Count > 0)
+            {
+                // Append all the values of suggestions list to the listbox
+                foreach (var s in suggestions)
+                    BarcodeList.Items.Add(s);
+
+                // Open the listbox
+                BarcodeList.Visibility = Visibility.Visible;
+            }
+            // If text field is empty, then show all barcodes
+            else if (data.Equals(""))
+            {
+                BarcodeList.Items.Clear();
+                foreach (var s in refresh)
+                    BarcodeList.Items.Add(s);
+
+                // Open the listbox
+                BarcodeList.Visibility = Visibility.Visible;
+            }
+            // Close the listbox
+            else
+            {
+                BarcodeList.Visibility = Visibility.Hidden;
+                BarcodeList.Items.Clear();
+            }
+
+        }
+
+        private void SellingPriceBox_TextChanged(object sender, TextChangedEventArgs e)
+        {
+            float BuyingPrice=0;
+            float tempnum;
+            if (!string.IsNullOrWhiteSpace(SellingPriceBox.Text) && float.TryParse(SellingPriceBox.Text, out tempnum))
+            {
+                if (float.TryParse(BuyingPriceBox.Text, out BuyingPrice))
+                    tempnum -= BuyingPrice;
+                else tempnum -= 0;
+                GrossLabel.Content = ((float)Math.Round((double)(tempnum * 100)) / 100);
+                
+            }
+            else
+            {
+                GrossLabel.Content = null;
+            }
+        }
+    }
+}
