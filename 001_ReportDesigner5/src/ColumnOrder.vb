@@ -12,6 +12,30 @@ Public Partial Class ColumnOrder
 	Public Sub Button2Click(sender As Object, e As EventArgs)
 		Close()
 	End Sub
+	''' <summary>
+	''' OK: lays the table columns out again from the left-most one, in the order of the rows, each
+	''' header moving with its data field.
+	''' </summary>
+	Public Sub Button1Click(sender As Object, e As EventArgs)
+		Dim x As Integer = Integer.MaxValue
+		For r As Int32 = 0 To betterDataGridView1.Rows.Count - 1
+			Dim dp As Point = betterDataGridView1.Rows(r).Cells(1).Tag
+			x = Math.Min(x, _DF.Rpt.sections(dp.X).Drawings(dp.Y).Rec.X)
+		Next
+		_DF.Store()
+		For r As Int32 = 0 To betterDataGridView1.Rows.Count - 1
+			Dim dp As Point = betterDataGridView1.Rows(r).Cells(1).Tag
+			Dim hp As Point = betterDataGridView1.Rows(r).Cells(0).Tag
+			Dim dShape As Shape = _DF.Rpt.sections(dp.X).Drawings(dp.Y)
+			Dim hShape As Shape = _DF.Rpt.sections(hp.X).Drawings(hp.Y)
+			hShape.Rec.X = x + hShape.Rec.X - dShape.Rec.X
+			dShape.Rec.X = x
+			x += dShape.Rec.Width
+		Next
+		OK = True
+		_DF.DrawBoard.Invalidate()
+		Close()
+	End Sub
 	Public Sub ColumnOrderLoad(sender As Object, e As EventArgs)
 		' Middle section: 5 sections give (5-1)/2 = 2; 4 give 1.5, which CInt rounds to 2.
 		Dim m As Int32 = CInt((_DF.Rpt.sections.Count - 1) / 2)

@@ -64,7 +64,7 @@ Public Class PrintReport
         PrintDocument1.DefaultPageSettings.Margins = rpt.Margin
 
 
-        ' Captured before the dialog, for the page count done in BeginPrint.
+        ' Captured before the dialog. The page count in BeginPrint uses rpt.h, as PrintPage does.
         _PageBound = PrintDocument1.DefaultPageSettings.Bounds
 
         If Preview Then
@@ -215,7 +215,7 @@ Public Class PrintReport
             coorX = rpt.Margin.Left
 
             top = 0
-            bottom = _PageBound.Height
+            bottom = rpt.h
             bottom -= rpt.Margin.Bottom
 
             ss = 0

@@ -570,7 +570,7 @@ Partial Public Class Report
 
         If str.Length > 0 Then
             Try
-                marginarray = str.Split(",")
+                marginarray = str.Split(New Char() {","c, ";"c})
                 ' Four values are taken in the order MarginsConverter writes them in Save: left,
                 ' right, top, bottom.
                 If marginarray.Length = 4 Then

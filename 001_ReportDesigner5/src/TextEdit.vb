@@ -17,6 +17,21 @@ Public Class TextEdit
     Public prec As Rectangle
     Private border As Integer
 
+    ''' <summary>A black frame (border wide) round a white panel holding the RichTextBox.</summary>
+    Public Sub New()
+        border = 1
+        BackColor = Color.Black
+        cPanel = New Panel
+        cPanel.BackColor = Color.White
+        cPanel.Location = New Point(border, border)
+        rt = New RichTextBox
+        rt.BorderStyle = BorderStyle.None
+        rt.Location = New Point(0, 0)
+        cPanel.Controls.Add(rt)
+        Controls.Add(cPanel)
+        AddHandler SizeChanged, AddressOf RTSizeChanged
+    End Sub
+
     Public Property Zoom As Single
         Get
             Return rt.ZoomFactor

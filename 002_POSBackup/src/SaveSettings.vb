@@ -6,7 +6,7 @@ Imports System.IO
 ''' </summary>
 Public Module SaveSettings
     Public alpha As Integer = 128
-    Private configLocation As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) + "\SIMS"
+    Private configLocation As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) + "\POS"
     Private Filename As String = configLocation + "\sims.init"
     Private bkFilename As String = configLocation + "\sims.bkp"
     Dim Savecounter As Integer = 0, Readcounter As Integer = 0

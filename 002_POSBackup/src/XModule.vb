@@ -206,8 +206,8 @@ Module XModule
                 ' file.
                 While fs.Peek > -1
                     Dim s As String = fs.ReadLine()
-                    If s.StartsWith("-- Dump time:") Then
-                        ' The 14 characters cover the 13-character "-- Dump time:" prefix and the
+                    If s.StartsWith("-- Dump Time:") Then
+                        ' The 14 characters cover the 13-character "-- Dump Time:" prefix and the
                         ' space after it.
                         s = s.Substring(14)
                         bkTime = DateTime.Parse(s)

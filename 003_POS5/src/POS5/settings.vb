@@ -211,6 +211,33 @@ Partial Public Class settings
 
     End Sub
 
+    Private Sub SaveReport(sender As Object, e As EventArgs)
+        ' Filled by issue "POS5 Settings" (10).
+    End Sub
+
+    Private Sub SaveReportAs(sender As Object, e As EventArgs)
+        ' Filled by issue "POS5 Settings" (10).
+    End Sub
+
+    Private Sub NewReport(sender As Object, e As EventArgs)
+        ' Filled by issue "POS5 Settings" (10).
+    End Sub
+
+    Private Sub DesignerFormClosing(sender As Object, e As FormClosingEventArgs)
+        ' df lives as long as this control: closing it by hand only hides it.
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            df.Hide()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Called late-bound by pagination1 and pagination2 (through myParent) with the page to show.
+    ''' </summary>
+    Public Sub Reload(page As Integer)
+        ' Filled by issue "POS5 Settings" (10).
+    End Sub
+
 End Class
 
 End Namespace

@@ -137,15 +137,14 @@ namespace Point_Of_Sale.Controllers
                     inventoryLog.BarCode = inventoryObject.BarCode;
                     _Context.InventoryLogs.Add(inventoryLog);
                     _Context.SaveChanges();
-                    MessageBox.Show("تم اضافة عدد   " + inventoryObject.Amount + " " + inventoryObject.ItemName);
+                    MessageBox.Show("تم اضافة عدد   " + inventoryLog.Amount + " " + inventoryObject.ItemName);
                 }
                 else
                 {
                     Item newItemClass = new Item();
                     newItemClass.Name = inventoryLog.ItemName;
-                    // The Item row exists to supply an Id for the barcode. If saving it fails, the
-                    // Item is removed from the context and its Id stays unassigned, yet the
-                    // barcode is still built from it.
+                    // The Item row exists to supply an Id for the barcode. If saving it fails (the
+                    // name is already there), the existing Item supplies the Id.
                     try
                     {
                         _Context.Items.Add(newItemClass);
@@ -154,6 +153,7 @@ namespace Point_Of_Sale.Controllers
                     catch (System.Data.Entity.Infrastructure.DbUpdateException)
                     {
                         _Context.Items.Remove(newItemClass);
+                        newItemClass = _Context.Items.Find(inventoryLog.ItemName);
                     }
                     inventoryObject = new Inventory();
                     inventoryObject.ItemName = inventoryLog.ItemName;

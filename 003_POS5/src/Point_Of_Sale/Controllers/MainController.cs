@@ -21,7 +21,7 @@ namespace Point_Of_Sale.Controllers
 
         public static User Login(string Username, string Password)
         {
-            User user = _Context.Users.SingleOrDefault(c => c.UserName.Equals(Username));
+            User user = _Context.Users.AsNoTracking().SingleOrDefault(c => c.UserName.Equals(Username));
             if (user != null)
             {
                 if (user.Password.Equals(Password))
@@ -107,6 +107,7 @@ namespace Point_Of_Sale.Controllers
         public System.Data.Entity.DbSet<SellBillSummary> SellBillSummaryies { get; set; }
         public System.Data.Entity.DbSet<SellingBill> SellingBills { get; set; }
         public System.Data.Entity.DbSet<Customer> Customers { get; set; }
+        static DataContext() { System.Data.Entity.Database.SetInitializer(new System.Data.Entity.MigrateDatabaseToLatestVersion<DataContext, Migrations.Configuration>()); }
         public DataContext()
             : base("name=DefaultConnection")      //the value conatined between the quotation should match the connection string.           
         {

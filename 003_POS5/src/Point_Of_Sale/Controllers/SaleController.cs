@@ -52,7 +52,7 @@ namespace Point_Of_Sale.Controllers
 
             foreach(var x in InvoiceList)
             {
-                InvoiceSummary.TotalBuyPrice += x.BuyingPrice;
+                InvoiceSummary.TotalBuyPrice += x.BuyingPrice * x.Amount;
                 InvoiceSummary.TotalSellPrice += x.TotalPrice;
             }
             
@@ -137,6 +137,7 @@ namespace Point_Of_Sale.Controllers
                     {
                         BarCode = data.BarCode,
                         ItemName = data.ItemName,
+                        BuyingPrice = data.BuyingPrice,
                         SellingPrice = data.SellingPrice,
                         Amount = 1,
                         TotalPrice = data.SellingPrice*1
@@ -179,7 +180,7 @@ namespace Point_Of_Sale.Controllers
             int amount = 0;
             try
             {
-                amount = _Context.Inventory.Where(p => p.ItemName.Equals(Name)).Select(p => p.Amount).Distinct().Sum();
+                amount = _Context.Inventory.Where(p => p.ItemName.Equals(Name)).Select(p => p.Amount).Sum();
             }
             catch (Exception)
             {

@@ -40,7 +40,7 @@ namespace Point_Of_Sale.Views
                     Controller._Context.Users.Remove(Employee);
                     Controller._Context.SaveChanges();
                     Controller.RefreshAll();
-                    MessageBox.Show("تم حدف الصنف " + Employee.UserName);
+                    MessageBox.Show("تم حدف الموظف " + Employee.UserName);
                     Close();
                 }
                 else MessageBox.Show("كلمة السر غير صحيحة");

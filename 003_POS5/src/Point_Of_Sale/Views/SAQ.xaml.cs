@@ -33,7 +33,7 @@ namespace Point_Of_Sale.Views
                 int a;
                 if (int.TryParse(AmountBox.Text, out a))
                 {
-                    int? Restamount = Controller._Context.Inventory.Where(c => c.BarCode.Equals(SelectedItem.BarCode)).Select(p => p.Amount).Sum();
+                    int? Restamount = Controller._Context.Inventory.Where(c => c.BarCode.Equals(SelectedItem.BarCode)).Select(p => (int?)p.Amount).Sum();
                     if (a > 0 && a <= Restamount)
                     {
                         SelectedItem.Amount = a;

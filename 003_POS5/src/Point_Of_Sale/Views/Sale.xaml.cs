@@ -45,7 +45,7 @@ namespace Point_Of_Sale.Views
 
         private void RemoveItemButton_Click(object sender, RoutedEventArgs e)
         {
-            Controller.RemoveItem((SellingBill)InvoiceGrid.SelectedItem);
+            Controller.RemoveItem((SellingBill)((FrameworkElement)sender).DataContext);
         }
 
         private void AddToInvoiceButton_Click(object sender, RoutedEventArgs e)

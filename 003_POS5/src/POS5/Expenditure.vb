@@ -1,0 +1,13 @@
+Namespace POS5
+' Declared for MainForm; made to work by the Cash out, Dashboard and Reports issue.
+Public Class Expenditure
+    Public Sub New()
+
+        ' This call is required by the designer.
+        InitializeComponent()
+
+    End Sub
+    Public Sub LoadExpenses()
+    End Sub
+End Class
+End Namespace

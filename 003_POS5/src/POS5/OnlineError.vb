@@ -1,0 +1,13 @@
+Namespace POS5
+' One entry of OnlineClass.ErrorLog.
+Public Class OnlineError
+    Public msg As String
+    Public cat As String
+    Public trace As String
+    Public Sub New(ByVal msg As String, ByVal cat As String, ByVal trace As String)
+        Me.msg = msg
+        Me.cat = cat
+        Me.trace = trace
+    End Sub
+End Class
+End Namespace

@@ -1,0 +1,13 @@
+Namespace POS5
+' Declared for MainForm; made to work by the Customers, Suppliers and Purchases issue.
+Public Class suppliers
+    Public Sub New()
+
+        ' This call is required by the designer.
+        InitializeComponent()
+
+    End Sub
+    Public Sub LoadSuppliers(ByVal search As String, ByVal id As Integer, ByVal page As Integer)
+    End Sub
+End Class
+End Namespace
