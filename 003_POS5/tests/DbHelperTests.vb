@@ -58,7 +58,7 @@ Public Class DbHelperTests
 
     <Fact>
     Public Sub LookupsCountsSumsAndMaxima()
-        PosDb.Run("DELETE FROM itemcount; DELETE FROM itemcounting; DELETE FROM item_expiry;")
+        PosDb.Run("DELETE FROM itemcount; DELETE FROM itemcounting; DELETE FROM item_expiry; DELETE FROM openbal;")
         ' Item_transaction.vb:80: the latest closed count of item 7 before a date
         PosDb.Run("INSERT INTO itemcount (id, countdate, status) VALUES (1,'2024-01-01',1),(2,'2024-03-01',1),(3,'2024-05-01',1);" &
                   "INSERT INTO itemcounting (cid, itemid, qoh, qty) VALUES (1,7,5,4),(2,7,9,NULL),(3,7,1,1);")

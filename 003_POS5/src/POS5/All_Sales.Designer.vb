@@ -22,17 +22,34 @@ Partial Class All_Sales
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.dataGridView1 = New System.Windows.Forms.DataGridView()
+        CType(Me.dataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
+        '
+        'dataGridView1
+        '
+        Me.dataGridView1.AllowUserToAddRows = False
+        Me.dataGridView1.AllowUserToDeleteRows = False
+        Me.dataGridView1.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
+        Me.dataGridView1.BackgroundColor = System.Drawing.Color.White
+        Me.dataGridView1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.dataGridView1.ReadOnly = True
+        Me.dataGridView1.RowHeadersVisible = False
+        Me.dataGridView1.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        Me.dataGridView1.Name = "dataGridView1"
         '
         'All_Sales
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.Size = New System.Drawing.Size(800, 500)
+        Me.Controls.Add(Me.dataGridView1)
         Me.Name = "All_Sales"
+        CType(Me.dataGridView1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
     End Sub
+    Public WithEvents dataGridView1 As System.Windows.Forms.DataGridView
 End Class
 End Namespace

@@ -4,8 +4,10 @@ Public Partial Class CountList
         ' The Me.InitializeComponent call is required for Windows Forms designer support.
         Me.InitializeComponent()
     End Sub
-    Public Sub Reload(Optional page As Integer = 0, Optional search As String = "")
+    Public Sub Reload(Optional page As Integer = 0, Optional search As String = Nothing)
         Dim cond As String = ""
+        ' pagination calls Reload(page) alone: the page then keeps the search typed in textBox1.
+        If search Is Nothing Then search = textBox1.Text.ToLower
         ' Doubles backslashes and single quotes so the typed text stays inside the quoted LIKE
         ' literals built below.
         search = search.Replace("\", "\\").Replace("'", "''")
@@ -14,7 +16,7 @@ Public Partial Class CountList
         End If
 
         Dim count = 0
-        count = Dcount("itemcount", cond, "*", False)
+        count = Dcount("itemcount LEFT JOIN contacts ON contacts.id=itemcount.employee", cond, "*", False)
         pagination1.myParent = Me
         pagination1.Paginate(count)
         ' The default page 0, or any negative page, is treated as the first page.
@@ -34,7 +36,7 @@ Public Partial Class CountList
                 Dim buf As String = "(SELECT SUM(qty) as cqoh, cid FROM itemcounting GROUP BY cid) C"
                 ' Newest sessions come first; at the same date, a truthy status (closed) sorts
                 ' before open.
-                db.SQL = "SELECT * FROM (itemcount LEFT JOIN " & buf & " ON C.cid=itemcount.id) LEFT JOIN contacts ON contacts.id=itemcount.employee WHERE 1=1 " & cond & " GROUP BY itemcount.id ORDER BY countdate DESC, status DESC;"
+                db.SQL = "SELECT * FROM (itemcount LEFT JOIN " & buf & " ON C.cid=itemcount.id) LEFT JOIN contacts ON contacts.id=itemcount.employee WHERE 1=1 " & cond & " GROUP BY itemcount.id ORDER BY countdate DESC, status DESC LIMIT " & CInt((page - 1) * ItemsPerPage) & ", " & ItemsPerPage & ";"
                 db.InitializeCommand()
                 db.OpenConnection()
                 db.DataReader = db.Command.ExecuteReader

@@ -1,5 +1,5 @@
 Namespace POS5
-' Declared for MainForm; made to work by the Customers, Suppliers and Purchases issue.
+' The Customers module: its customer list page (customers), as SalesHolder holds the sale pages.
 Public Class CustomersHolder
     Public _customer As New customers
     Public Sub New()

@@ -15,6 +15,8 @@ Public Module DB_Module
     Public uid As String = ""
     Public pwd As String = ""
     Public db As String = ""
+    ' seconds LNBase waits for the server (LogIn's connection settings, SaveSettings "timeout")
+    Public ConnTimeout As Integer = 15
     Public AppLanguage As String = "en"
     Public myPrinter As String = ""
 
@@ -196,7 +198,9 @@ Public Module DB_Module
     ''' <summary>
     ''' Row id of the settings table. Without a value it reads the row ("" when missing); with one it
     ''' writes it. Values are kept encrypted under the "settings" key, as LoadInfo reads them, except
-    ''' id 8 (the logo, plain base64).
+    ''' id 8 (the logo, plain base64). Id 49 (licence or trial) is written by LoadCache and RegisterApp
+    ''' already encrypted under the licence key "abcdefgh"; it is read back through that key too, so
+    ''' LoadCache gets the "start:time:end:days" or licence text it splits.
     ''' </summary>
     Public Function DBSetting(ByVal id As Integer, Optional ByVal value As String = "") As String
         Try
@@ -204,6 +208,7 @@ Public Module DB_Module
                 Dim v As Object = Scalar("SELECT val FROM settings WHERE id = @0", id)
                 If v Is Nothing OrElse v Is DBNull.Value Then Return ""
                 If id = 8 Then Return v.ToString
+                If id = 49 Then Return crypt.Decrypt(crypt.Decrypt(v.ToString, "settings"), "abcdefgh")
                 Return crypt.Decrypt(v.ToString, "settings")
             End If
             Dim stored As String = If(id = 8, value, crypt.Encrypt(value, "settings"))
@@ -445,11 +450,22 @@ Public Module DB_Module
         Catch ex As Exception
             Currency = ""
         End Try
+        ' the symbol set on settings' Preferences tab (setting 9) comes first
+        Dim cs As String = DBSetting(9)
+        If cs <> "" Then Currency = cs
     End Sub
 
-    ''' <summary>Multi-store is on when settings 55 holds CInt(True) (see Activate_Multistore).</summary>
+    ''' <summary>
+    ''' Multi-store is on when settings 55 holds CInt(True) (see Activate_Multistore). The options of
+    ''' settings' Preferences and Stock tabs: 12 items per page, 25/26 check quantity on hand, 30/31 returns.
+    ''' </summary>
     Public Sub LoadBasicSettings()
         MultiStore = Val(DBSetting(55)) <> 0
+        If Val(DBSetting(12)) > 0 Then ItemsPerPage = CInt(Val(DBSetting(12)))
+        CheckQoH = Val(DBSetting(25)) = 1
+        CheckMoveQoH = Val(DBSetting(26)) = 1
+        AllowInReturn = Val(DBSetting(30)) = 1
+        AllowOutReturn = Val(DBSetting(31)) = 1
     End Sub
 #End Region
 

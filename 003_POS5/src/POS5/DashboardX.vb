@@ -1,5 +1,8 @@
 Namespace POS5
-' Declared for MainForm; made to work by the Cash out, Dashboard and Reports issue.
+''' <summary>
+''' The dashboard page for employees without the reports permission (SecurityVal(11)): the same
+''' page as dashboard, without the day's figures.
+''' </summary>
 Public Class DashboardX
     Public Sub New()
 
@@ -8,6 +11,8 @@ Public Class DashboardX
 
     End Sub
     Public Sub SetSettings()
+        label2.Text = StoreName & "   " & Format(myTime, "dddd d MMMM yyyy")
+        label3.Text = "Welcome, " & EmpName
     End Sub
 End Class
 End Namespace

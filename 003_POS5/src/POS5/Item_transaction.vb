@@ -73,9 +73,12 @@ Public Class Item_transaction
                 db.InitializeCommand()
                 db.OpenConnection()
                 db.DataReader = db.Command.ExecuteReader
-                ' The opening quantity is purchases minus sales before the first day, excluding
-                ' held rows.
-                Dim x As Integer = 0, qoh As Integer = CInt(DSum("purchases", "ext_qty", "date < '" & Format(dateTimePicker1.Value, "yyyy-MM-dd 00:00:00") & "' AND held = false").ToString) - CInt(DSum("sales", "ext_qty", "date < '" & Format(dateTimePicker1.Value, "yyyy-MM-dd 00:00:00") & "'  AND held = false").ToString)
+                ' The opening quantity is this item's last closed count before the first day, plus
+                ' its purchases minus its sales (not held) after that count and before the first day.
+                Dim since As String = ""
+                Dim lastCount As Object = Dlookup("countdate", "itemcount INNER JOIN itemcounting ON (id=cid)", "status = TRUE AND itemid = " & ID & " AND countdate <='" & Format(dateTimePicker1.Value, "yyyy-MM-dd 00:00:00") & "'", False, "countdate")
+                If lastCount.ToString <> "" Then since = " AND date > '" & Format(lastCount, "yyyy-MM-dd HH:mm:ss") & "'"
+                Dim x As Integer = 0, qoh As Integer = CInt(DSum("purchases INNER JOIN purchase_orders ON purchase_orders.id=purchases.rec_id", "ext_qty", "items_id=" & ID & " AND date < '" & Format(dateTimePicker1.Value, "yyyy-MM-dd 00:00:00") & "' AND held = false" & since).ToString) - CInt(DSum("sales INNER JOIN sales_orders ON sales_orders.id=sales.rec_id", "ext_qty", "items_id=" & ID & " AND date < '" & Format(dateTimePicker1.Value, "yyyy-MM-dd 00:00:00") & "'  AND held = false" & since).ToString)
                 ' Val returns 0 when no count is found, so a missing count adds nothing.
                 qoh = CInt(qoh + Val(Dlookup("if(qty is null, qoh, qty) as q", "itemcount INNER JOIN itemcounting ON (id=cid)", "status = TRUE AND itemid = " & ID & " AND countdate <='" & Format(dateTimePicker1.Value, "yyyy-MM-dd 00:00:00") & "'", False, "countdate")))
                 ' Row 0 is the opening balance; only its Qoh cell holds a quantity.

@@ -24,6 +24,7 @@ Public Class LNBase
             csb.Password = DB_Module.pwd
             csb.Database = DB_Module.db
             csb.CharacterSet = "utf8"
+            If DB_Module.ConnTimeout > 0 Then csb.ConnectionTimeout = CUInt(DB_Module.ConnTimeout)
             Return csb.ConnectionString
         End Get
     End Property

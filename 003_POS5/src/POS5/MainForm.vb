@@ -33,6 +33,7 @@ Partial Public Class MainForm
         Next
         Dim ndf As System.Globalization.CultureInfo = New System.Globalization.CultureInfo("en-US")
         Threading.Thread.CurrentThread.CurrentCulture = ndf
+        System.Globalization.CultureInfo.DefaultThreadCurrentCulture = ndf
 
         Try
             server = SaveSettings.GetSetting("server")
@@ -559,6 +560,11 @@ Partial Public Class MainForm
     Public Sub RestartSettings()
         _settings = New settings
         _settings.SetSettings()
+        ' shown in place of the old settings page, as ChangeMenu shows it
+        panel1.Controls.Clear()
+        panel1.Controls.Add(_settings)
+        _settings.Dock = DockStyle.Fill
+        _settings.StartPage()
         _settings.dotNetBarTabcontrol1.TabPages("tabPage9").Select()
     End Sub
     Dim _ldx As Boolean = True

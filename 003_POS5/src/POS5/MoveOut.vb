@@ -281,9 +281,9 @@ Public Partial Class MoveOut
                 searchTxt = MySqlHelper.EscapeString(searchTxt)
 
                 If IID = "" Then
-                    con.SQL = "SELECT * from items where item_type < 2 AND id = '" & searchTxt & "' OR code = '" & searchTxt & "' OR barcode = '" & searchTxt & "' OR i_name = '" & searchTxt & "' order by id, i_name LIMIT 1;"
+                    con.SQL = "SELECT * from items where item_type < 2 AND (id = '" & searchTxt & "' OR code = '" & searchTxt & "' OR barcode = '" & searchTxt & "' OR i_name = '" & searchTxt & "') order by id, i_name LIMIT 1;"
                 Else
-                    con.SQL = "SELECT * from items where item_type < 2 AND id = '" & searchTxt & "' OR code = '" & searchTxt & "' OR barcode = '" & searchTxt & "' order by id, i_name LIMIT 1;"
+                    con.SQL = "SELECT * from items where item_type < 2 AND (id = '" & searchTxt & "' OR code = '" & searchTxt & "' OR barcode = '" & searchTxt & "') order by id, i_name LIMIT 1;"
                 End If
 
                 con.InitializeCommand()
@@ -313,6 +313,7 @@ Public Partial Class MoveOut
                         End If
 
                     End If
+                    If Not qtyOK Then Return
 
                     panel1.SuspendLayout()
                     Dim xitem As New sItem(Me)
@@ -335,6 +336,7 @@ Public Partial Class MoveOut
                     xitem.Has_Expiry_date = con.DataReader("has_exp_date")
 
                     xitem.QuatityOnHand.Text = con.DataReader("qoh").ToString
+                    xitem.qoh = xVal(con.DataReader("qoh"))
 
                     xitem.Code.Text = con.DataReader("code").ToString
                     If xitem.Code.TextLength = 0 Then xitem.Code.Text = con.DataReader("id").ToString
@@ -553,6 +555,11 @@ Public Partial Class MoveOut
         End If
 
 
+        If confirm And recID = 0 Then
+            MsgBox("Please Save the move before finalizing it.")
+            Exit Sub
+        End If
+
         If Not ValidCode() Then
             MsgBox("Code validation failed. Transaction not completed")
             Exit Sub
@@ -755,7 +762,7 @@ Public Partial Class MoveOut
 
                             End If
                             For fe As Integer = 0 To fefo.Rows.Count - 1
-                                If (Not MultiStore) Or confirm Then
+                                If confirm Then
                                     If qtyz > 0 Then
                                         If fefo.Rows(fe)("qty") > qtyz Then
                                             SQL = "UPDATE item_expiry SET qty = qty - " & qtyz & " WHERE trans_id=" & fefo.Rows(fe)("trans_id")
@@ -780,7 +787,7 @@ Public Partial Class MoveOut
 
                             Next
 
-                            If qtyz > 0 Then
+                            If qtyz > 0 And confirm Then
                                 MessageBox.Show("There was an error Updating sold Items for Items with Expiry Dates." & vbNewLine & "This may be caused by trying to sell items that are not in stock.", "Error Updating Sales")
                             End If
 
@@ -1014,6 +1021,9 @@ Public Partial Class MoveOut
                                     xitem.UP.Text = Money(con.DataReader("p"))
                                     xitem.Amount.Text = Money(con2.DataReader("cp"))
                                     xitem.ID = con2.DataReader("id").ToString
+                                    ' Saved lines keep no batch: finalizing takes from the earliest ones (FEFO).
+                                    xitem.Has_Expiry_date = con2.DataReader("has_exp_date")
+                                    xitem.button6.Text = ""
                                     If con2.DataReader("item_type") = 2 Then
                                         xitem.ki = True
                                     Else

@@ -97,7 +97,7 @@ Public Class OnlineClass
                         '
                         'download data from the server
                         If uTables.Count > 0 Then
-                            CurrentMode = SyncMode.Uploading
+                            CurrentMode = SyncMode.Downloading
                             download()
 
                         End If
@@ -109,7 +109,7 @@ Public Class OnlineClass
                         Dim tbls As Integer = countPendingTables()
                         upTables = tbls
                         If tbls > 0 Then
-                            CurrentMode = SyncMode.Downloading
+                            CurrentMode = SyncMode.Uploading
                             upload()
                         End If
                         If downTables = 0 And upTables = 0 Then
@@ -478,12 +478,12 @@ Public Class OnlineClass
 
                             If k = "tcode" Then Continue For
 
-                            If k = "upd" Then Continue For
+                            If k = "upd" OrElse k = "tablename" Then Continue For
 
                             s_kvs.Add($"{QuoteName(k)} = {QuoteValue(Convert.ToString(row(k)))}")
 
                         Next
-                        queries.Add($"DELETE FROM `{table}` WHERE {String.Join(" AND ", s_kvs.ToArray)};")
+                        queries.Add($"DELETE FROM {QuoteName(row("tablename"))} WHERE {String.Join(" AND ", s_kvs.ToArray)};")
                     Next
                     DBSQL(queries)
                     CurrentMode = SyncMode.ConfirmDownload
@@ -756,6 +756,7 @@ Public Class OnlineClass
 
 
             Dim path As String = "https://www.pos-server.example/api.php"
+            If SaveSettings.GetSetting("sync_url") <> "" Then path = SaveSettings.GetSetting("sync_url")
             Using wc As New WebClient()
                 Try
                     If path.StartsWith("https") Then

@@ -1,16 +1,71 @@
 Namespace POS5
-' Declared for MainForm; made to work by the Customers, Suppliers and Purchases issue.
+''' <summary>
+''' The Purchases module, as SalesHolder holds the Sales one: page 1 the purchase page, page 3 the
+''' saved purchases, page 4 the held purchases (the sale pages' HeldSales list on purchase_orders).
+''' </summary>
 Public Class PurchaseHolder
     Public _purchase As New purchase
+    Public _held As New HeldSales
+    Private pg As Integer = 1 'current page
+
     Public Sub New()
 
         ' This call is required by the designer.
         InitializeComponent()
 
+        _held.IsPurchase = True
+        _held.Visible = False
+        Me.Controls.Add(_held)
+        _held.menuPage = Me
+        _held.Dock = DockStyle.Fill
+        _held.BringToFront()
+
         Me.Controls.Add(_purchase)
+        _purchase.menuPage = Me
         _purchase.Dock = DockStyle.Fill
+        _purchase.BringToFront()
+        _purchase.SetHideOnClick(label1)
+        _purchase.SetHideOnClick(panel1)
+        _purchase.SetHideOnClick(Me)
     End Sub
+
+    ''' <summary>Hides the page buttons while the purchase has lines.</summary>
     Public Sub ShowMenu(Optional ByVal hidebtn As Boolean = False)
+        button1.Visible = Not hidebtn And pg <> 3
+        button3.Visible = Not hidebtn And pg <> 4
+        button4.Visible = Not hidebtn And pg <> 1
+    End Sub
+
+    Public Sub Switch(ByVal page As Integer, Optional ByVal id As Integer = -1, Optional ByVal move As Boolean = False)
+        pg = page
+        Select Case page
+            Case 1
+                _held.Visible = False
+                _purchase.Visible = True
+                label1.Text = "Purchases"
+                If id > 0 Then _purchase.LoadRec(id)
+            Case 3
+                _purchase.Visible = False
+                _held.Visible = True
+                label1.Text = "Purchase Receipts"
+                _held.LoadSales(False, False)
+            Case 4
+                _purchase.Visible = False
+                _held.Visible = True
+                label1.Text = "Held Purchases"
+                _held.LoadSales(True, False)
+        End Select
+        ShowMenu(False)
+    End Sub
+
+    Sub Button1Click(ByVal sender As Object, ByVal e As EventArgs) Handles button1.Click
+        Switch(3)
+    End Sub
+    Sub Button3Click(ByVal sender As Object, ByVal e As EventArgs) Handles button3.Click
+        Switch(4)
+    End Sub
+    Sub Button4Click(ByVal sender As Object, ByVal e As EventArgs) Handles button4.Click
+        Switch(1)
     End Sub
 End Class
 End Namespace

@@ -1,13 +1,39 @@
 Namespace POS5
-' Declared for MainForm; made to work by the Customers, Suppliers and Purchases issue.
+''' <summary>
+''' One transaction of a contact's history (Person_history's View Detail): the order ID of the kind
+''' transType names ("purchase" in purchase_orders / purchases, else sales_orders / sales) with its
+''' lines.
+''' </summary>
 Public Class SaleHistory
     Public ID As Integer
     Public transType As String
+    ''' <summary>The lines shown.</summary>
+    Public Rows As New DataTable
     Public Sub New()
 
         ' This call is required by the designer.
         InitializeComponent()
 
+    End Sub
+
+    Public Sub LoadDetail()
+        Dim purchase As Boolean = LCase(transType) = "purchase"
+        Dim o As DataTable = QueryTable("SELECT `date`, total, amt_paid, to_acct FROM " & If(purchase, "purchase_orders", "sales_orders") & " WHERE id = @0;", ID)
+        If o IsNot Nothing AndAlso o.Rows.Count > 0 Then
+            label1.Text = transType & " #" & ID & "   " & Format(o.Rows(0)("date"), "yyyy-MM-dd HH:mm") & "   Total " & Money(o.Rows(0)("total")) & "   Paid " & Money(o.Rows(0)("amt_paid")) & "   Tax " & Money(o.Rows(0)("to_acct"))
+        End If
+        Dim t As DataTable = QueryTable("SELECT l.description, l.qty, u.unit, l." & If(purchase, "cp", "up") & " AS price, l.amount FROM " & If(purchase, "purchases", "sales") & " l LEFT JOIN units u ON u.id = l.unit WHERE l.rec_id = @0 ORDER BY l.id;", ID)
+        If t Is Nothing Then t = New DataTable
+        Rows = t
+        dataGridView1.DataSource = Rows
+    End Sub
+
+    Sub SaleHistoryLoad(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        LoadDetail()
+    End Sub
+
+    Sub Button1Click(ByVal sender As Object, ByVal e As EventArgs) Handles button1.Click
+        Me.Close()
     End Sub
 End Class
 End Namespace

@@ -24,6 +24,8 @@ Partial Class SecurityForm
     Private Sub InitializeComponent()
         Me.label1 = New System.Windows.Forms.Label()
         Me.textBox1 = New System.Windows.Forms.TextBox()
+        Me.button1 = New System.Windows.Forms.Button()
+        Me.button2 = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
         'label1
@@ -38,15 +40,36 @@ Partial Class SecurityForm
         Me.textBox1.Location = New System.Drawing.Point(80, 15)
         Me.textBox1.Size = New System.Drawing.Size(268, 20)
         Me.textBox1.Name = "textBox1"
+        Me.textBox1.TabIndex = 0
+        '
+        'button1
+        '
+        Me.button1.Location = New System.Drawing.Point(192, 55)
+        Me.button1.Size = New System.Drawing.Size(75, 30)
+        Me.button1.Text = "OK"
+        Me.button1.Name = "button1"
+        Me.button1.TabIndex = 1
+        '
+        'button2
+        '
+        Me.button2.Location = New System.Drawing.Point(273, 55)
+        Me.button2.Size = New System.Drawing.Size(75, 30)
+        Me.button2.Text = "Cancel"
+        Me.button2.Name = "button2"
+        Me.button2.TabIndex = 2
         '
         'SecurityForm
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(360, 100)
+        Me.Controls.Add(Me.button2)
+        Me.Controls.Add(Me.button1)
         Me.Controls.Add(Me.textBox1)
         Me.Controls.Add(Me.label1)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.AcceptButton = Me.button1
+        Me.CancelButton = Me.button2
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "SecurityForm"
@@ -60,5 +83,7 @@ Partial Class SecurityForm
     End Sub
     Private WithEvents label1 As System.Windows.Forms.Label
     Public WithEvents textBox1 As System.Windows.Forms.TextBox
+    Private WithEvents button1 As System.Windows.Forms.Button
+    Private WithEvents button2 As System.Windows.Forms.Button
 End Class
 End Namespace

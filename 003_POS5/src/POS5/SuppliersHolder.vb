@@ -1,5 +1,5 @@
 Namespace POS5
-' Declared for MainForm; made to work by the Customers, Suppliers and Purchases issue.
+' The Suppliers module: its supplier list page (suppliers, the customer page for suppliers).
 Public Class SuppliersHolder
     Public _Supplier As New suppliers
     Public Sub New()

@@ -96,7 +96,7 @@ Partial Public Class categories
                 Dim c As New category
                 c.edit = True
                 c.ID = dataGridView1.Rows(MyRow).Cells(0).Value
-                c.textBox1.Text = dataGridView1.Rows(MyRow).Cells(1).Value
+                c.textBox1.Text = dataGridView1.Rows(MyRow).Cells(2).Value
                 ShowPlexiglass(c, mForm)
                 If c.OK Then
                     Reload(1)
@@ -114,7 +114,7 @@ Partial Public Class categories
     Public Sub DeleteCategoryToolStripMenuItemClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         For MyRow As Integer = 0 To dataGridView1.Rows.Count - 1
             If dataGridView1.Rows(MyRow).Selected Then
-                Dim d As New confirm("Are you sure you want to delete '" & dataGridView1.Rows(MyRow).Cells(1).Value & "' form the list?")
+                Dim d As New confirm("Are you sure you want to delete '" & dataGridView1.Rows(MyRow).Cells(2).Value & "' form the list?")
                 ShowPlexiglass(d, mForm)
                 If d.Ok Then
                     If dataGridView1.Rows(MyRow).Cells(0).Value = 1 Then

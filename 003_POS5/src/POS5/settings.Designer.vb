@@ -1001,6 +1001,7 @@ Partial Class settings
         Me.checkBox1.Size = New System.Drawing.Size(180, 29)
         Me.checkBox1.TabIndex = 13
         Me.checkBox1.Text = "Active"
+        Me.checkBox1.Visible = False
         Me.checkBox1.UseVisualStyleBackColor = True
         '
         'checkBox2
@@ -1705,6 +1706,7 @@ Partial Class settings
         Me.Column4.Name = "Column4"
         Me.Column4.ReadOnly = True
         Me.Column4.Width = 110
+        Me.Column4.Visible = False
         '
         'Column5
         '
@@ -1712,6 +1714,7 @@ Partial Class settings
         Me.Column5.Name = "Column5"
         Me.Column5.ReadOnly = True
         Me.Column5.Width = 110
+        Me.Column5.Visible = False
         '
         'Column6
         '
@@ -1719,6 +1722,7 @@ Partial Class settings
         Me.Column6.Name = "Column6"
         Me.Column6.ReadOnly = True
         Me.Column6.Width = 70
+        Me.Column6.Visible = False
         '
         'dataGridViewTextBoxColumn1
         '
@@ -1775,6 +1779,7 @@ Partial Class settings
         Me.Column10.Name = "Column10"
         Me.Column10.ReadOnly = True
         Me.Column10.Width = 110
+        Me.Column10.Visible = False
         '
         'Column11
         '
@@ -1782,12 +1787,14 @@ Partial Class settings
         Me.Column11.Name = "Column11"
         Me.Column11.ReadOnly = True
         Me.Column11.Width = 110
+        Me.Column11.Visible = False
         '
         'Column12
         '
         Me.Column12.HeaderText = "Active"
         Me.Column12.Name = "Column12"
         Me.Column12.Width = 70
+        Me.Column12.Visible = False
         '
         'Column13
         '
@@ -1823,6 +1830,7 @@ Partial Class settings
         Me.Column17.Name = "Column17"
         Me.Column17.ReadOnly = True
         Me.Column17.Width = 150
+        Me.Column17.Visible = False
         '
         'contextMenuStrip1
         '

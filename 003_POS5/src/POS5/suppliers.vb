@@ -1,13 +1,15 @@
 Namespace POS5
-' Declared for MainForm; made to work by the Customers, Suppliers and Purchases issue.
+''' <summary>
+''' The supplier list page (SuppliersHolder): the customer page with IsSupplier set, listing the
+''' contacts flagged supplier; Person_supplier's flag there marks a supplier as a customer too.
+''' </summary>
 Public Class suppliers
+    Inherits customers
     Public Sub New()
-
-        ' This call is required by the designer.
-        InitializeComponent()
-
+        MyBase.New(True)
     End Sub
     Public Sub LoadSuppliers(ByVal search As String, ByVal id As Integer, ByVal page As Integer)
+        LoadCustomers(search, id, page)
     End Sub
 End Class
 End Namespace

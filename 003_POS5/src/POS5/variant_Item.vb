@@ -8,7 +8,8 @@ Public Partial Class variant_Item
         Me.InitializeComponent()
     End Sub
     Public Sub Button1Click(ByVal sender As Object, ByVal e As EventArgs) Handles CloseBtn.Click
-  
+        ' The "X" takes the chip (a chosen variant) off its host; Inventory saves the chips left.
+        If Parent IsNot Nothing Then Parent.Controls.Remove(Me)
     End Sub
     Public Sub Label1Click(ByVal sender As Object, ByVal e As EventArgs)
 		

@@ -71,14 +71,14 @@ CREATE TABLE `settings` (
 
 -- first user: 003_POS5/src/POS5/MainForm.vb (LoadData line 701); Item_pricing.vb, sitem.vb, Item_transaction.vb
 CREATE TABLE `units` (
-  `id`   int(11) NOT NULL,                            -- AUTO_INCREMENT likely (insert not in repo)
+  `id`   int(11) NOT NULL AUTO_INCREMENT,             -- New_Unit inserts without it
   `unit` varchar(100) DEFAULT NULL,
   PRIMARY KEY (`id`)                                  -- inferred
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8;
 
 -- first user: 003_POS5/src/POS5/MainForm.vb (LoadData line 703); categories.vb
 CREATE TABLE `categories` (
-  `id`         int(11) NOT NULL,                      -- id 1 = system category (categories.vb:120)
+  `id`         int(11) NOT NULL AUTO_INCREMENT,       -- id 1 = system category (categories.vb:120); category inserts without it
   `deptcode`   varchar(50) DEFAULT NULL,
   `category`   varchar(255) DEFAULT NULL,
   `itemprefix` varchar(50) DEFAULT NULL,
@@ -98,7 +98,7 @@ CREATE TABLE `contacts` (
 
 -- first user: 003_POS5/src/POS5/MainForm.vb (LoadData line 706, checkQOH line 734); MoveOut.vb, Search_item.vb, categories.vb
 CREATE TABLE `items` (
-  `id`           int(11) NOT NULL,                    -- AUTO_INCREMENT likely (insert not in repo)
+  `id`           int(11) NOT NULL AUTO_INCREMENT,     -- Inventory inserts without it
   `code`         varchar(100) DEFAULT NULL,
   `barcode`      varchar(100) DEFAULT NULL,
   `i_name`       varchar(255) DEFAULT NULL,
@@ -107,8 +107,11 @@ CREATE TABLE `items` (
   `item_type`    int(11) NOT NULL DEFAULT 0,          -- <2 stock item, 2 = kit, 4 = variant item
   `base_unit`    int(11) DEFAULT NULL,                -- -> units.id
   `dup`          int(11) DEFAULT NULL,                -- default unit id (-> units.id)
+  `dpu`          int(11) DEFAULT NULL,                -- default purchase unit id (-> units.id; Item_pricing comboBox3)
   `cp`           decimal(15,2) NOT NULL DEFAULT 0.00, -- cost price
   `up`           decimal(15,2) NOT NULL DEFAULT 0.00, -- unit (selling) price
+  `min_price`    decimal(15,2) NOT NULL DEFAULT 0.00, -- lowest selling price of the base unit (Inventory)
+  `taxcode`      int(11) NOT NULL DEFAULT 0,          -- tax code of the item (0 = none), as sales/purchases.taxcode
   `qoh`          decimal(15,2) DEFAULT 0.00,          -- quantity on hand (nullable: code tests "")
   `has_exp_date` tinyint(1) NOT NULL DEFAULT 0,
   `img`          longblob,
@@ -150,8 +153,12 @@ CREATE TABLE `account_link_junction` (
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8;
 
 -- first user: 003_POS5/src/POS5/MainForm.vb (DMax line 713); Activate_Multistore.vb:39
+-- One row per started business day (reports.CheckStartDay writes it; AccDateID = the latest id).
 CREATE TABLE `openbal` (
   `id`    int(11) NOT NULL,
+  `date`   datetime DEFAULT NULL,                     -- when the day was started
+  `amount` decimal(15,2) NOT NULL DEFAULT 0.00,       -- opening cash
+  `empid`  int(11) DEFAULT NULL,                      -- who started it
   `locid` int(11) NOT NULL DEFAULT 1,                 -- added by Activate_Multistore.vb:39 if absent
   PRIMARY KEY (`id`)                                  -- inferred
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8;
@@ -169,13 +176,17 @@ CREATE TABLE `audit` (
 -- first user: 003_POS5/src/POS5/Activate_Multistore.vb (ALTER line 37); Expenditure form not in repo
 CREATE TABLE `expense` (
   `id`    int(11) NOT NULL AUTO_INCREMENT,
+  `date`        datetime DEFAULT NULL,                -- Expenditure (Cash Out) page
+  `amount`      decimal(15,2) NOT NULL DEFAULT 0.00,
+  `description` varchar(255) DEFAULT NULL,            -- what for
+  `empid`       int(11) DEFAULT NULL,                 -- -> employee.id
   `locid` int(11) NOT NULL DEFAULT 1,                 -- added by Activate_Multistore.vb:37 if absent
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8;
 
 -- first user: 003_POS5/src/POS5/CountList.vb (lines 17-37, 159); Item_transaction.vb:68,80
 CREATE TABLE `itemcount` (
-  `id`        int(11) NOT NULL,                       -- AUTO_INCREMENT likely (insert not in repo)
+  `id`        int(11) NOT NULL AUTO_INCREMENT,        -- AddCountList inserts without it
   `countdate` datetime DEFAULT NULL,
   `status`    tinyint(1) NOT NULL DEFAULT 0,          -- TRUE = closed
   `employee`  int(11) DEFAULT NULL,                   -- joined to contacts.id (CountList.vb:37)
@@ -193,6 +204,7 @@ CREATE TABLE `itemcounting` (
   `itemid` int(11) NOT NULL,                          -- -> items.id
   `qoh`    decimal(15,2) DEFAULT NULL,                -- system quantity at count time
   `qty`    decimal(15,2) DEFAULT NULL,                -- counted quantity (NULL = not counted)
+  `expdet` text,                                      -- Counting: Exp_product_Counting.Result (date:QOH:count:existing|...)
   PRIMARY KEY (`cid`,`itemid`)                        -- inferred
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8;
 
@@ -200,6 +212,10 @@ CREATE TABLE `itemcounting` (
 CREATE TABLE `employee` (
   `id`      int(11) NOT NULL,
   `empname` varchar(255) DEFAULT NULL,
+  `username` varchar(100) DEFAULT NULL,               -- LogIn: sign-in name
+  `password` varchar(64) DEFAULT NULL,                -- LogIn/ChangePassword: Encryption.GetMd5Hash
+  `role`    int(11) DEFAULT NULL,                     -- -> role.roleid (Emprole; 1 = administrator)
+  `photo`   longtext,                                 -- Base64 image (EmpPhoto), may be empty
   PRIMARY KEY (`id`)                                  -- inferred
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8;
 
@@ -349,7 +365,7 @@ CREATE TABLE `security_template` (
 -- first user: 003_POS5/src/POS5/Savevarients.vb (line 124); sitem.vb:468
 -- NOTE: must not share column names pv_id / item_id with product_variant_detail
 CREATE TABLE `product_variant` (
-  `pv_id`       int(11) NOT NULL,
+  `pv_id`       int(11) NOT NULL AUTO_INCREMENT,      -- Inventory inserts without it
   `item_id`     int(11) NOT NULL,                     -- -> items.id
   `description` varchar(255) DEFAULT NULL,
   `qoh`         decimal(15,2) NOT NULL DEFAULT 0.00,
@@ -367,7 +383,7 @@ CREATE TABLE `product_variant_detail` (
 
 -- first user: 003_POS5/src/POS5/Select_Variant.vb (line 32)
 CREATE TABLE `variant` (
-  `var_id`   int(11) NOT NULL,
+  `var_id`   int(11) NOT NULL AUTO_INCREMENT,         -- Add_Variant inserts without it
   `var_name` varchar(45) DEFAULT NULL,
   PRIMARY KEY (`var_id`)                              -- inferred
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8;
@@ -380,7 +396,45 @@ CREATE TABLE `variant_value` (
   PRIMARY KEY (`val_id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8;
 
+-- Report designs (ReportDesigner5 XML from Report.Save): saved by settings' Report Designs tab,
+-- listed and printed by reports (ReportParameters.ReportDesignID -> id). A design's SQL may use
+-- @dt1, @dt2 (the period chosen in DateSelect) and @emp (the employee chosen there, -1 = all).
+CREATE TABLE IF NOT EXISTS `report_designs` (
+  `id`          int(11) NOT NULL AUTO_INCREMENT,
+  `report_type` varchar(100) DEFAULT NULL,            -- group (settings comboBox1 "Report Type")
+  `name`        varchar(255) DEFAULT NULL,
+  `design`      longtext,
+  PRIMARY KEY (`id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8;
+
+-- Accounting link (settings' Accounting tab): settings 23 and 24 hold the chosen company and link
+-- profile; account_link_junction gives each posting (account_link) of a profile its account code.
+CREATE TABLE IF NOT EXISTS `account_company` (
+  `id`   int(11) NOT NULL,
+  `name` varchar(255) DEFAULT NULL,
+  PRIMARY KEY (`id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8;
+CREATE TABLE IF NOT EXISTS `account_link_profile` (
+  `id`      int(11) NOT NULL,
+  `profile` varchar(100) DEFAULT NULL,
+  PRIMARY KEY (`id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8;
+CREATE TABLE IF NOT EXISTS `account_link` (
+  `id`          int(11) NOT NULL,
+  `link`        varchar(100) DEFAULT NULL,
+  `description` varchar(255) DEFAULT NULL,
+  PRIMARY KEY (`id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8;
+INSERT INTO `account_company` (`id`, `name`) VALUES (1, 'Main');
+INSERT INTO `account_link_profile` (`id`, `profile`) VALUES (1, 'Default');
+INSERT INTO `account_link` (`id`, `link`, `description`) VALUES (1, 'Sales', 'Sales income'),
+  (2, 'Sales Tax', 'Tax charged on sales'), (3, 'Cash', 'Cash received and paid'),
+  (4, 'Customers', 'Amounts customers owe'), (5, 'Purchases', 'Goods bought'),
+  (6, 'Suppliers', 'Amounts owed to suppliers'), (7, 'Expenses', 'Cash out');
+
 -- The main store location, as Activate_Multistore.vb:51 inserts it, and role 1 (full access,
 -- SecurityTemplate.vb / DB_Module.SecurityVal).
 INSERT INTO `locations` (`id`, `storename`, `address`) VALUES (1, 'Main', 'Main Location');
 INSERT INTO `role` (`roleid`, `description`) VALUES (1, 'Administrator');
+-- The system category (id 1) that categories refuses to delete.
+INSERT INTO `categories` (`id`, `category`) VALUES (1, 'General');

@@ -1,0 +1,292 @@
+Imports System.Windows.Forms
+Imports POS5
+
+''' <summary>Answers the first dialog of type T that shows (within ShowDialog's message loop).</summary>
+Public Class DialogAnswer(Of T As Form)
+    Implements IDisposable
+    Private ReadOnly tm As New Timer With {.Interval = 100}
+    Public Seen As Boolean = False
+    Public Sub New(ByVal act As Action(Of T), Optional ByVal pick As Func(Of T, Boolean) = Nothing)
+        AddHandler tm.Tick, Sub()
+                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                    Dim x As T = TryCast(f, T)
+                                    If x IsNot Nothing AndAlso x.Visible AndAlso (pick Is Nothing OrElse pick(x)) Then
+                                        tm.Stop()
+                                        Seen = True
+                                        act(x)
+                                        Exit For
+                                    End If
+                                Next
+                            End Sub
+        tm.Start()
+    End Sub
+    Public Sub Dispose() Implements IDisposable.Dispose
+        tm.Dispose()
+    End Sub
+End Class
+
+<Collection("db")>
+Public Class ItemsTests
+    Private ReadOnly fx As PosDb
+
+    Public Sub New(ByVal fx As PosDb)
+        Me.fx = fx
+        fx.Use()
+        PosDb.Run("DELETE FROM items; DELETE FROM prices; DELETE FROM profile_basic; DELETE FROM profile_prices; DELETE FROM units; DELETE FROM price_profile;" &
+                  "DELETE FROM categories WHERE id <> 1; DELETE FROM itemcount; DELETE FROM itemcounting; DELETE FROM item_expiry;" &
+                  "DELETE FROM sales_orders; DELETE FROM sales; DELETE FROM purchase_orders; DELETE FROM purchases;" &
+                  "INSERT IGNORE INTO categories (id, category) VALUES (1, 'General');" &
+                  "INSERT INTO units (id, unit) VALUES (1, 'pc'), (2, 'box');")
+        DB_Module.Emprole = 1
+        DB_Module.EmpID = 1
+        DB_Module.MultiStore = False
+        DB_Module.mForm = Nothing
+    End Sub
+
+    Private Shared Function Num(ByVal sql As String) As Decimal
+        Return xVal(getDatatable(sql).Rows(0)(0))
+    End Function
+
+    Private Shared Function Grid(ByVal c As Control, Optional ByVal name As String = "dataGridView1") As DataGridView
+        Return CType(c.Controls.Find(name, True)(0), DataGridView)
+    End Function
+
+    <Fact>
+    Public Sub ItemIsAddedListedAndEdited()
+        Using f As New Inventory
+            f.Show()
+            f.textBox1.Text = "W1"
+            f.textBox2.Text = "5012345"
+            f.textBox3.Text = "Widget"
+            f.textBox4.Text = "Blue widget"
+            f.textBox5.Text = "2"
+            f.textBox6.Text = "7"
+            f.pricing.textBox6.Text = "3"
+            f.pricing.textBox7.Text = "5.50"
+            f.pricing.textBox1.Text = "5"
+            f.Button1Click(Nothing, Nothing)
+            Assert.True(f.OK)
+            Assert.True(f.ID > 0)
+        End Using
+        Dim r As DataRow = getDatatable("SELECT * FROM items WHERE i_name='Widget'").Rows(0)
+        Assert.Equal("W1", r("code"))
+        Assert.Equal("5012345", r("barcode"))
+        Assert.Equal(1, CInt(r("category_id")))
+        Assert.Equal(0, CInt(r("item_type")))
+        Assert.Equal(2, CInt(r("taxcode")))
+        Assert.Equal(7D, CDec(r("qoh")))
+        Assert.Equal(3D, CDec(r("cp")))
+        Assert.Equal(5.5D, CDec(r("up")))
+        Assert.Equal(5D, CDec(r("min_price")))
+
+        ' the list finds it by its barcode, and pages hold ItemsPerPage rows
+        PosDb.Run("INSERT INTO items (i_name) SELECT CONCAT('Filler ', seq) FROM seq_1_to_25;")
+        Dim l As New ItemList
+        l.ItemLoad("50123", 1)
+        Assert.Equal(1, l.dataGridView1.Rows.Count)
+        Assert.Equal("Widget", l.dataGridView1.Rows(0).Cells(2).Value)
+        l.textBox1.Text = "filler"
+        l.Reload(2)
+        Assert.Equal(5, l.dataGridView1.Rows.Count)
+
+        Using f As New Inventory
+            f.ID = CInt(r("id"))
+            f.Edit = True
+            f.Show()
+            Assert.Equal("Widget", f.textBox3.Text)
+            Assert.True(f.textBox6.ReadOnly)
+            Assert.Equal(5.5D, xVal(f.pricing.textBox7.Text))
+            f.textBox3.Text = "Widget XL"
+            f.pricing.textBox7.Text = "6"
+            f.Button1Click(Nothing, Nothing)
+            Assert.True(f.OK)
+        End Using
+        Assert.Equal(6D, Num("SELECT up FROM items WHERE id=" & r("id")))
+        Assert.Equal(1D, Num("SELECT COUNT(*) FROM items WHERE i_name='Widget XL' AND qoh=7"))
+    End Sub
+
+    <Fact>
+    Public Sub SecondUnitIsPricedAndChosenAsDefault()
+        Dim id As Integer
+        Using f As New Inventory
+            f.Show()
+            f.textBox3.Text = "Nails"
+            f.pricing.comboBox1.SelectedValue = "1"
+            f.pricing.ComboBox1SelectionChangeCommitted(Nothing, Nothing)
+            f.pricing.textBox6.Text = "0.50"
+            f.pricing.textBox7.Text = "1"
+            Dim g = f.pricing.metroDatagridview1
+            g.Rows(0).Cells(1).Value = 2
+            g.Rows(0).Cells(2).Value = "12"
+            g.Rows(0).Cells(3).Value = "10"
+            g.Rows(0).Cells(4).Value = "9"
+            f.pricing.MetroDatagridview1CellEndEdit(Nothing, Nothing)
+            f.pricing.LoadDefaultUnits()
+            f.pricing.comboBox2.SelectedValue = "2"
+            f.pricing.comboBox3.SelectedValue = "2"
+            f.Button1Click(Nothing, Nothing)
+            Assert.True(f.OK)
+            id = f.ID
+        End Using
+        Dim p As DataRow = getDatatable("SELECT * FROM prices WHERE items_id=" & id).Rows(0)
+        Assert.Equal(2, CInt(p("units_id")))
+        Assert.Equal(12D, CDec(p("qty")))
+        Assert.Equal(10D, CDec(p("price")))
+        Assert.Equal(9D, CDec(p("min_price")))
+        Assert.Equal(6D, CDec(p("p_price")))
+        Assert.Equal(2D, Num("SELECT dup FROM items WHERE id=" & id))
+        Assert.Equal(1D, Num("SELECT base_unit FROM items WHERE id=" & id))
+
+        ' the editor shows them again, and the sale line offers the box at its price
+        Using f As New Inventory
+            f.ID = id
+            f.Edit = True
+            f.Show()
+            Assert.Equal(2, CInt(f.pricing.metroDatagridview1.Rows(0).Cells(1).Value))
+            Assert.Equal("2", f.pricing.comboBox2.SelectedValue.ToString)
+        End Using
+        Dim s As New sitem(Nothing)
+        s.populateUnits(id, "1", 1D)
+        Dim units = CType(s.unit.DataSource, DataTable)
+        Assert.Equal(2, units.Rows.Count)
+        Assert.Equal("10", units.Rows(1)("price").ToString.Replace(".00", ""))
+    End Sub
+
+    <Fact>
+    Public Sub CategoriesAreEditedByNameAndDeletedOnlyWhenAllowed()
+        PosDb.Run("INSERT INTO categories (id, deptcode, category) VALUES (7001, 'D1', 'Tools'), (7002, 'D2', 'Toys');" &
+                  "INSERT INTO items (i_name, category_id) VALUES ('Hammer', 7001);")
+        Dim c As New categories
+        c.Reload(1)
+        Dim g As DataGridView = Grid(c)
+        Dim rowOf = Function(id As Integer) g.Rows.Cast(Of DataGridViewRow).First(Function(x) CInt(x.Cells(0).Value) = id)
+
+        ' edit shows the category's name (not its department code) and renames it
+        g.ClearSelection()
+        rowOf(7002).Selected = True
+        Dim shown As String = ""
+        Using da1 As New DialogAnswer(Of category)(Sub(d)
+                                                 shown = d.textBox1.Text
+                                                 d.textBox1.Text = "Games"
+                                                 CType(d.Controls.Find("button1", True)(0), Button).PerformClick()
+                                             End Sub)
+            c.EditCategoryToolStripMenuItemClick(Nothing, Nothing)
+        End Using
+        Assert.Equal("Toys", shown)
+        Assert.Equal("Games", Dlookup("category", "categories", "id=7002").ToString)
+
+        ' the system category and a category holding items stay; an empty one goes
+        For Each id As Integer In New Integer() {1, 7001, 7002}
+            g = Grid(c)
+            g.ClearSelection()
+            rowOf(id).Selected = True
+            Using da2 As New DialogAnswer(Of confirm)(Sub(d)
+                                                   d.Ok = True
+                                                   d.Close()
+                                               End Sub),
+                  dz As New DialogAnswer(Of Form)(Sub(d) d.Close(), Function(d) Not TypeOf d Is confirm)
+                c.DeleteCategoryToolStripMenuItemClick(Nothing, Nothing)
+            End Using
+        Next
+        Assert.Equal(1, Dcount("categories", "id=1"))
+        Assert.Equal(1, Dcount("categories", "id=7001"))
+        Assert.Equal(0, Dcount("categories", "id=7002"))
+    End Sub
+
+    <Fact>
+    Public Sub HistoryShowsTheItemsSalesAndPurchasesFromItsOwnOpeningBalance()
+        Dim m As Date = New Date(Date.Today.Year, Date.Today.Month, 1)
+        Dim d = Function(x As Date) "'" & Format(x, "yyyy-MM-dd HH:mm:ss") & "'"
+        PosDb.Run("INSERT INTO items (id, i_name, qoh) VALUES (7001, 'Soap', 12), (7002, 'Rice', 100);" &
+                  "INSERT INTO purchase_orders (id, date, held) VALUES (7001, " & d(m.AddDays(-3)) & ", 0), (7002, " & d(m.AddHours(9)) & ", 0), (7003, " & d(m.AddDays(-2)) & ", 0);" &
+                  "INSERT INTO purchases (rec_id, items_id, qty, ext_qty, cp, amount) VALUES (7001, 7001, 10, 10, 1, 10), (7002, 7001, 5, 5, 1, 5), (7003, 7002, 100, 100, 1, 100);" &
+                  "INSERT INTO sales_orders (id, date, held, trans_type) VALUES (7001, " & d(m.AddHours(8)) & ", 0, 'sale');" &
+                  "INSERT INTO sales (rec_id, items_id, qty, ext_qty, up, amount) VALUES (7001, 7001, 3, 3, 2, 6);")
+        Using f As New Inventory
+            f.ID = 7001
+            f.Edit = True
+            f.Show()
+            Dim g As DataGridView = Grid(f.history, "metroDatagridview1")
+            Assert.Equal(3, g.Rows.Count)
+            Assert.Equal(10, CInt(g.Rows(0).Cells(4).Value))
+            Assert.Equal("sale", g.Rows(1).Cells(1).Value)
+            Assert.Equal(7, CInt(g.Rows(1).Cells(4).Value))
+            Assert.Equal(12, CInt(g.Rows(2).Cells(4).Value))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClosedCountSetsStockAndExpiryBatchesAndListsClosed()
+        PosDb.Run("INSERT INTO items (id, code, i_name, qoh, has_exp_date) VALUES (7001, 'S1', 'Soap', 12, 0), (7002, 'M1', 'Milk', 9, 1);" &
+                  "INSERT INTO item_expiry (item_id, exp_date, qty) VALUES (7002, '2030-01-01', 5), (7002, '2031-01-01', 4);")
+        Dim a As New AddCountList
+        a.Show()
+        a.textBox1.Text = "Year end"
+        CType(a.Controls.Find("button1", True)(0), Button).PerformClick()
+        Assert.True(a.OK)
+        Dim id As Integer = a.ID
+        a.Dispose()
+
+        Using f As New Counting
+            f.ID = id
+            f.Edit = True
+            f.Show()
+            Dim rowOf = Function(n As Integer) f.dataGridView1.Rows.Cast(Of DataGridViewRow).First(Function(x) CInt(x.Cells(0).Value) = n).Index
+            f.dataGridView1.Rows(rowOf(7001)).Cells(4).Value = "10"
+            ' Milk is counted batch by batch: 3 left of the 2030 batch, 4 of the 2031 one
+            Using da3 As New DialogAnswer(Of Exp_product_Counting)(Sub(x)
+                                                                Dim eg As DataGridView = Grid(x)
+                                                                eg.Rows(0).Cells(2).Value = "3"
+                                                                eg.Rows(1).Cells(2).Value = "4"
+                                                                x.Button2Click(Nothing, Nothing)
+                                                            End Sub)
+                f.CountExpiry(rowOf(7002))
+            End Using
+            Assert.Equal("7", f.dataGridView1.Rows(rowOf(7002)).Cells(4).Value)
+            Using da4 As New DialogAnswer(Of confirm)(Sub(x)
+                                                   x.Ok = True
+                                                   x.Close()
+                                               End Sub)
+                f.Button2Click(Nothing, Nothing)
+            End Using
+            Assert.True(f.OK)
+        End Using
+        Assert.Equal(10D, Num("SELECT qoh FROM items WHERE id=7001"))
+        Assert.Equal(7D, Num("SELECT qoh FROM items WHERE id=7002"))
+        Assert.Equal(3D, Num("SELECT qty FROM item_expiry WHERE item_id=7002 AND exp_date='2030-01-01'"))
+        Assert.Equal(4D, Num("SELECT qty FROM item_expiry WHERE item_id=7002 AND exp_date='2031-01-01'"))
+        Assert.Equal(12D, Num("SELECT qoh FROM itemcounting WHERE cid=" & id & " AND itemid=7001"))
+
+        Dim l As New CountList
+        l.Reload(1, "year")
+        Assert.Equal("Closed", Grid(l).Rows(0).Cells(5).Value)
+        Assert.Equal(17D, xVal(Grid(l).Rows(0).Cells(2).Value))
+    End Sub
+
+    <Fact>
+    Public Sub CountListPagingKeepsTheSearch()
+        PosDb.Run("INSERT INTO itemcount (countdate, comment) SELECT NOW() - INTERVAL seq DAY, 'alpha' FROM seq_1_to_25;" &
+                  "INSERT INTO itemcount (countdate, comment) SELECT NOW() - INTERVAL seq HOUR, 'beta' FROM seq_1_to_5;")
+        Dim l As New CountList
+        CType(l.Controls.Find("textBox1", True)(0), TextBox).Text = "alpha"
+        l.Reload(1, "alpha")
+        Assert.Equal(20, Grid(l).Rows.Count)
+        l.Reload(2) ' as pagination calls it
+        Dim g As DataGridView = Grid(l)
+        Assert.Equal(5, g.Rows.Count)
+        Assert.All(g.Rows.Cast(Of DataGridViewRow), Sub(r) Assert.Equal("alpha", r.Cells(4).Value))
+    End Sub
+
+    <Fact>
+    Public Sub ExpiredItemsListsOnlyPastBatchesWithStock()
+        PosDb.Run("INSERT INTO items (id, i_name) VALUES (7001, 'Milk');" &
+                  "INSERT INTO item_expiry (item_id, exp_date, qty) VALUES (7001, '2001-01-01', 2), (7001, '2002-01-01', 0), (7001, '2099-01-01', 6);")
+        Using f As New expiredItems
+            f.Show()
+            Assert.Equal(1, f.dataGridView1.Rows.Count)
+            Assert.Equal("2001-01-01", f.dataGridView1.Rows(0).Cells(2).Value)
+            CType(f.Controls.Find("button1", True)(0), Button).PerformClick()
+            Assert.True(f.OK)
+        End Using
+    End Sub
+End Class

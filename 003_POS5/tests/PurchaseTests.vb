@@ -1,0 +1,132 @@
+Imports System.Windows.Forms
+Imports POS5
+
+<Collection("db")>
+Public Class PurchaseTests
+    Private ReadOnly fx As PosDb
+
+    Public Sub New(ByVal fx As PosDb)
+        Me.fx = fx
+        fx.Use()
+        PosDb.Run("DELETE FROM items; DELETE FROM contacts; DELETE FROM sales_orders; DELETE FROM sales; DELETE FROM purchase_orders; DELETE FROM purchases; DELETE FROM item_expiry;" &
+                  "INSERT INTO items (id, code, i_name, item_type, cp, up, qoh, has_exp_date) VALUES (1,'A1','Pen',0,8,12.50,10,0),(4,'D4','Milk',0,1,3,0,1);")
+        DB_Module.EmpID = 1
+        DB_Module.Emprole = 1
+        DB_Module.MultiStore = False
+        DB_Module.CheckQoH = False
+    End Sub
+
+    Private Shared Function Num(ByVal sql As String) As Decimal
+        Return Convert.ToDecimal(QueryTable(sql).Rows(0)(0))
+    End Function
+
+    Private Shared Function AddContact(ByVal page As customers, ByVal name As String, Optional ByVal other As Boolean = False) As Integer
+        page.NewContact()
+        page.textBox2.Text = name
+        page._flag.checkBox3.Checked = other
+        Return page.SaveContact()
+    End Function
+
+    <Fact>
+    Public Sub CustomerAddedFoundBySearchAndPaged()
+        Dim per As Integer = ItemsPerPage
+        ItemsPerPage = 2
+        Try
+            Dim h As New CustomersHolder
+            Dim c As customers = h._customer
+            For Each n As String In {"Ann", "Bob", "Cid"}
+                Assert.True(AddContact(c, n) > 0)
+            Next
+            Assert.Equal(3, SDS.Tables("customers").Rows.Count)
+            c.LoadCustomers("bo", -1, 1)
+            Assert.Equal("Bob", c.Rows.Rows(0)("name").ToString)
+            Assert.Equal(1, c.Rows.Rows.Count)
+            c.LoadCustomers("", -1, 2)
+            Assert.Equal(1, c.Rows.Rows.Count)
+            Assert.Equal("Cid", c.Rows.Rows(0)("name").ToString)
+            ' edited: made inactive, it leaves the cache the sale page reads
+            c.LoadCustomers("", CInt(c.Rows.Rows(0)("id")), 2)
+            c.checkBox1.Checked = False
+            c.SaveContact()
+            Assert.Equal(2, SDS.Tables("customers").Rows.Count)
+            Assert.Equal(3D, Num("SELECT COUNT(*) FROM contacts"))
+            ' an empty name is refused
+            Using New DialogCloser
+                Assert.Equal(0, AddContact(c, " "))
+            End Using
+        Finally
+            ItemsPerPage = per
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SupplierAddedFoundBySearchAndPaged()
+        Dim h As New SuppliersHolder
+        Dim s As suppliers = h._Supplier
+        Dim id As Integer = AddContact(s, "Acme", True)
+        AddContact(s, "Bolt")
+        AddContact(New customers, "Walk-in")
+        s.LoadSuppliers("", -1, 0)
+        Assert.Equal(2, s.Rows.Rows.Count)
+        s.LoadSuppliers("acm", -1, 1)
+        Assert.Equal(id, CInt(s.Rows.Rows(0)("id")))
+        Assert.Equal(2, SDS.Tables("supplier").Rows.Count)
+        ' Person_supplier's flag made Acme a customer as well
+        Assert.Equal(2, SDS.Tables("customers").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub PurchaseOfTwoItemsRaisesStockAndWritesOrderAndLines()
+        Dim h As New PurchaseHolder
+        Dim p As purchase = h._purchase
+        Assert.True(p.ScanItem("A1"))
+        Assert.True(p.ScanItem("D4"))
+        p.panel1.Controls.Cast(Of sitem).First(Function(l) l.ID = 4).qty.Text = "6"
+        Assert.Equal(14D, xVal(p.label2.Text))
+        Assert.True(p.SaveRec(True))
+        h.Switch(4)
+        Assert.Equal(1, h._held.Rows.Rows.Count)
+        Assert.Equal(10D, Num("SELECT qoh FROM items WHERE id = 1"))
+        h.Switch(1, p.LastRecID)
+        ' the batch date is given when the held purchase is paid
+        p.panel1.Controls.Cast(Of sitem).First(Function(l) l.ID = 4).ExpDate.Value = New Date(2031, 5, 1)
+        Assert.True(p.SaveRec(False, 14))
+        Dim id As Integer = p.LastRecID
+        Assert.Equal(11D, Num("SELECT qoh FROM items WHERE id = 1"))
+        Assert.Equal(6D, Num("SELECT qoh FROM items WHERE id = 4"))
+        Assert.Equal(6D, Num("SELECT qty FROM item_expiry WHERE item_id = 4 AND exp_date = '2031-05-01' AND purchase_id = " & id))
+        Assert.Equal("purchase", QueryTable("SELECT trans_type FROM purchase_orders WHERE id = " & id).Rows(0)(0).ToString)
+        Assert.Equal(14D, Num("SELECT total FROM purchase_orders WHERE id = " & id))
+        Assert.Equal(2D, Num("SELECT COUNT(*) FROM purchases WHERE rec_id = " & id))
+        Assert.Equal(8D, Num("SELECT cp FROM purchases WHERE items_id = 1"))
+        Assert.Equal(0D, Num("SELECT COUNT(*) FROM sales_orders"))
+    End Sub
+
+    <Fact>
+    Public Sub ContactHistoryListsItsSaleAndPurchase()
+        Dim c As New customers
+        Dim id As Integer = AddContact(c, "Both", True)
+        LoadData2("contacts", "customers", "customer = true and active = true", "cname", "id, cname")
+        LoadData2("contacts", "supplier", "supplier = true and active = true", "cname", "id, cname")
+        Dim s As New sale
+        s.LoadContact()
+        s.comboBox1.SelectedValue = id
+        s.ScanItem("1")
+        Assert.True(s.SaveRec(False, 12.5D))
+        Dim p As New purchase
+        p.LoadContact()
+        p.comboBox1.SelectedValue = id
+        p.ScanItem("1")
+        Assert.True(p.SaveRec(False, 8))
+        c.LoadCustomers("", id, 1)
+        Dim g As DataGridView = c._history.Controls.Find("dataGridView1", True)(0)
+        Assert.Equal(2, g.Rows.Count)
+        Dim types = g.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1).Value.ToString).OrderBy(Function(x) x).ToList()
+        Assert.Equal({"purchase", "sale"}, types)
+        Dim d As New SaleHistory
+        d.ID = p.LastRecID
+        d.transType = "purchase"
+        d.LoadDetail()
+        Assert.Equal(8D, CDec(d.Rows.Rows(0)("price")))
+    End Sub
+End Class
