@@ -12,6 +12,8 @@ Public Class PosDb
     Public ReadOnly Name As String = "pos_test_core_" & Guid.NewGuid().ToString("N").Substring(0, 8)
 
     Public Sub New()
+        ' The settings seed ships beside the program; under the test host the program's folder is the host's.
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "POS5.bkp"), Path.Combine(Application.StartupPath, "POS5.bkp"), True)
         Use()
         DB_Module.db = ""
         Run("CREATE DATABASE `" & Name & "`")

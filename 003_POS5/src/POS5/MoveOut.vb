@@ -22,45 +22,10 @@ Public Partial Class MoveOut
         ' This call is required by the designer.
         IsOut = MoveOut
         InitializeComponent()
-        DG.Name = "DG001"
-        DG.Width = 500
-        DG.Height = 1
-        DG.BorderStyle = BorderStyle.Fixed3D
-        DG.Font = Me.label1.Font
-        DG.Location = New Point(textBox1.Location.X, textBox1.Location.Y + (textBox1.Height))
-        Me.Controls.Add(DG)
-        DG.BringToFront()
-        DG.Width = textBox1.Width
-        DG.Anchor = AnchorStyles.Left + AnchorStyles.Top + AnchorStyles.Right
+        SetupSuggestGrid(Me, DG, textBox1, Me.label1.Font, 200)
         AddHandler DG.Leave, AddressOf TextBox1Leave
         AddHandler DG.Click, AddressOf ItemClick
         AddHandler DG.CellMouseEnter, AddressOf ItemMouseEnter
-        DG.ColumnHeadersVisible = False
-        DG.RowHeadersVisible = False
-        DG.SelectionMode = DataGridViewSelectionMode.FullRowSelect
-        DG.ReadOnly = True
-        DG.AllowUserToAddRows = False
-        DG.AllowUserToDeleteRows = False
-        DG.AllowUserToOrderColumns = False
-        DG.AllowUserToResizeColumns = False
-        DG.AllowUserToResizeRows = False
-        DG.Columns.Add("IDCol", "ID")
-        DG.Columns.Add("NameCol", "Name")
-        DG.Columns.Add("QtyCol", "Quantity")
-        DG.Columns.Add("PriceCol", "Price")
-        With DG.Columns(0)
-            .Visible = False
-        End With
-        With DG.Columns(1)
-            .AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
-        End With
-        With DG.Columns(2)
-            .Width = 200
-        End With
-        With DG.Columns(3)
-            .Width = 200
-        End With
-        DG.Visible = False
         label1.Text = "Scan Barcode/Item Code/Description"
 
 
@@ -88,17 +53,7 @@ Public Partial Class MoveOut
 
     End Sub
     Sub SetHideOnClick(ctrl As Control)
-        AddHandler ctrl.Click, AddressOf OutClick
-        For Each cinctrl As Control In ctrl.Controls
-            If LCase(cinctrl.Name) <> "textbox1" And LCase(cinctrl.Name) <> "label1" And LCase(cinctrl.Name) <> "dg001" Then
-
-
-                AddHandler cinctrl.Click, AddressOf OutClick
-                If cinctrl.HasChildren Then
-                    SetHideOnClick(cinctrl)
-                End If
-            End If
-        Next
+        HideOnClick(ctrl, AddressOf OutClick)
     End Sub
     Sub OutClick(sender As Object, e As EventArgs)
         DG.Visible = False
@@ -260,12 +215,7 @@ Public Partial Class MoveOut
         End If
     End Sub
     Public Function QtyInCart(id As Integer) As Decimal
-        QtyInCart = 0
-        For Each itemz As sItem In panel1.Controls
-            If itemz.ID = id Then
-                QtyInCart += itemz.Ext_qty
-            End If
-        Next
+        Return CartQty(panel1, id)
     End Function
 
     Private Sub ScanItem(Optional ByVal IID As String = "")
@@ -325,14 +275,7 @@ Public Partial Class MoveOut
                     End If
 
 
-                    xitem.Visible = False
-                    CloseItem(xitem, Nothing)
-                    AddHandler xitem.Enter, AddressOf CloseItem
-                    AddHandler xitem.Amount.TextChanged, AddressOf Sum
-                    AddHandler xitem.Amount.ForeColorChanged, AddressOf Sum
-                    xitem.Height = (32 * 4)
-                    xitem.Width = panel1.Width
-                    panel1.Controls.Add(xitem)
+                    AddCartLine(panel1, xitem, AddressOf CloseItem, AddressOf Sum)
                     xitem.Has_Expiry_date = con.DataReader("has_exp_date")
 
                     xitem.QuatityOnHand.Text = con.DataReader("qoh").ToString
@@ -372,14 +315,7 @@ Public Partial Class MoveOut
                     End If
 
                     'Load picture
-                    Dim bytes As Byte() = TryCast(con.DataReader("img"), Byte())
-                    If bytes IsNot Nothing Then
-                        Using ms As Stream = New MemoryStream(bytes)
-                            xitem.pictureBox1.Image = Image.FromStream(ms)
-                        End Using
-                    Else
-                        xitem.pictureBox1.Image = Nothing
-                    End If
+                    ShowItemPicture(xitem, con.DataReader("img"))
 
                     xitem.Dock = DockStyle.Top
                     xitem.BringToFront()
@@ -412,24 +348,12 @@ Public Partial Class MoveOut
     End Sub
 
     Public Sub CloseItem(sender As Object, e As EventArgs)
-        For Each itemz As sItem In panel1.Controls
-            If itemz IsNot sender Then
-                itemz.Height = 36
-                itemz.BackColor = Color.White
-            End If
-        Next
+        CollapseLines(panel1, sender)
 
     End Sub
 
     Private Sub Sum(sender As Object, e As EventArgs)
-        Dim amount As Decimal = 0
-        For Each itemz As sItem In panel1.Controls
-            If itemz.returnItem Then
-                amount -= xVal(itemz.Amount.Text)
-            Else
-                amount += xVal(itemz.Amount.Text)
-            End If
-        Next
+        Dim amount As Decimal = CartTotal(panel1)
 
         label2.Text = Money(amount, False)
         If panel1.VerticalScroll.Visible = True Then
@@ -1043,14 +967,7 @@ Public Partial Class MoveOut
 
                                     xitem.FindAmount()
                                     'Load picture
-                                    Dim bytes As Byte() = TryCast(con2.DataReader("img"), Byte())
-                                    If bytes IsNot Nothing Then
-                                        Using ms As Stream = New MemoryStream(bytes)
-                                            xitem.pictureBox1.Image = Image.FromStream(ms)
-                                        End Using
-                                    Else
-                                        xitem.pictureBox1.Image = Nothing
-                                    End If
+                                    ShowItemPicture(xitem, con2.DataReader("img"))
 
                                     xitem.Dock = DockStyle.Top
                                     xitem.BringToFront()

@@ -1,5 +1,3 @@
-Imports System.IO
-
 Namespace POS5
 ''' <summary>
 ''' The checkout page (SalesHolder page 1). It writes a sale as MoveOut writes a move: the lines are
@@ -29,34 +27,10 @@ Public Class sale
         ' This call is required by the designer.
         IsPurchase = purchase
         InitializeComponent()
-        DG.Name = "DG001"
-        DG.Height = 1
-        DG.BorderStyle = BorderStyle.Fixed3D
-        DG.Font = Me.label1.Font
-        DG.Location = New Point(textBox1.Location.X, textBox1.Location.Y + (textBox1.Height))
-        Me.Controls.Add(DG)
-        DG.BringToFront()
-        DG.Width = textBox1.Width
-        DG.Anchor = AnchorStyles.Left + AnchorStyles.Top + AnchorStyles.Right
+        SetupSuggestGrid(Me, DG, textBox1, Me.label1.Font, 120)
         AddHandler DG.Leave, AddressOf TextBox1Leave
         AddHandler DG.Click, AddressOf ItemClick
         AddHandler DG.CellMouseEnter, AddressOf ItemMouseEnter
-        DG.ColumnHeadersVisible = False
-        DG.RowHeadersVisible = False
-        DG.SelectionMode = DataGridViewSelectionMode.FullRowSelect
-        DG.ReadOnly = True
-        DG.AllowUserToAddRows = False
-        DG.AllowUserToDeleteRows = False
-        DG.AllowUserToResizeRows = False
-        DG.Columns.Add("IDCol", "ID")
-        DG.Columns.Add("NameCol", "Name")
-        DG.Columns.Add("QtyCol", "Quantity")
-        DG.Columns.Add("PriceCol", "Price")
-        DG.Columns(0).Visible = False
-        DG.Columns(1).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
-        DG.Columns(2).Width = 120
-        DG.Columns(3).Width = 120
-        DG.Visible = False
 
         _salesHeader = New saleHeader
         panel3.Controls.Add(_salesHeader)
@@ -91,15 +65,7 @@ Public Class sale
     End Property
 
     Sub SetHideOnClick(ByVal ctrl As Control)
-        AddHandler ctrl.Click, AddressOf OutClick
-        For Each cinctrl As Control In ctrl.Controls
-            If LCase(cinctrl.Name) <> "textbox1" And LCase(cinctrl.Name) <> "label1" And LCase(cinctrl.Name) <> "dg001" Then
-                AddHandler cinctrl.Click, AddressOf OutClick
-                If cinctrl.HasChildren Then
-                    SetHideOnClick(cinctrl)
-                End If
-            End If
-        Next
+        HideOnClick(ctrl, AddressOf OutClick)
     End Sub
     Sub OutClick(ByVal sender As Object, ByVal e As EventArgs)
         DG.Visible = False
@@ -200,12 +166,7 @@ Public Class sale
 
     ''' <summary>Base units of item id already in the cart (sitem's + button asks this).</summary>
     Public Function QtyInCart(ByVal id As Integer) As Decimal
-        QtyInCart = 0
-        For Each itemz As sItem In panel1.Controls
-            If itemz.ID = id Then
-                QtyInCart += itemz.Ext_qty
-            End If
-        Next
+        Return CartQty(panel1, id)
     End Function
 
     ''' <summary>
@@ -263,14 +224,7 @@ Public Class sale
             Dim xitem As New sItem(Me)
             xitem.saleItem = Not IsPurchase
             xitem.CheckQty = CheckQoH And Not IsPurchase
-            xitem.Visible = False
-            CloseItem(xitem, Nothing)
-            AddHandler xitem.Enter, AddressOf CloseItem
-            AddHandler xitem.Amount.TextChanged, AddressOf Sum
-            AddHandler xitem.Amount.ForeColorChanged, AddressOf Sum
-            xitem.Height = (32 * 4)
-            xitem.Width = panel1.Width
-            panel1.Controls.Add(xitem)
+            AddCartLine(panel1, xitem, AddressOf CloseItem, AddressOf Sum)
             xitem.ID = id
             xitem.ItemType = itype
             xitem.ki = (itype = 2)
@@ -317,14 +271,7 @@ Public Class sale
             End If
 
             'Load picture
-            Dim bytes As Byte() = TryCast(r("img"), Byte())
-            If bytes IsNot Nothing Then
-                Using ms As Stream = New MemoryStream(bytes)
-                    xitem.pictureBox1.Image = Image.FromStream(ms)
-                End Using
-            Else
-                xitem.pictureBox1.Image = Nothing
-            End If
+            ShowItemPicture(xitem, r("img"))
 
             xitem.Dock = DockStyle.Top
             xitem.BringToFront()
@@ -349,24 +296,11 @@ Public Class sale
     End Function
 
     Public Sub CloseItem(ByVal sender As Object, ByVal e As EventArgs)
-        For Each itemz As sItem In panel1.Controls
-            If itemz IsNot sender Then
-                itemz.Height = 36
-                itemz.BackColor = Color.White
-            End If
-        Next
+        CollapseLines(panel1, sender)
     End Sub
 
     Private Sub Sum(ByVal sender As Object, ByVal e As EventArgs)
-        Dim amount As Decimal = 0
-        For Each itemz As sItem In panel1.Controls
-            If itemz.returnItem Then
-                amount -= xVal(itemz.Amount.Text)
-            Else
-                amount += xVal(itemz.Amount.Text)
-            End If
-        Next
-        label2.Text = Money(amount)
+        label2.Text = Money(CartTotal(panel1))
     End Sub
 
     Sub Panel1ControlAdded(ByVal sender As Object, ByVal e As ControlEventArgs) Handles panel1.ControlAdded
