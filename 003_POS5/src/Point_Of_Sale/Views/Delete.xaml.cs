@@ -37,6 +37,9 @@ namespace Point_Of_Sale.Views
                 User LoggedUser = Controller._Context.Users.SingleOrDefault(c => c.UserName.Equals(MainController.LoggedUser));
                 if (LoggedUser.Password.Equals(PasswordBox.Password))
                 {
+                    // The employee's log rows are loaded first, so that removing the employee
+                    // unlinks them (UserName is an optional link with no cascade).
+                    Controller._Context.InventoryLogs.Where(l => l.UserName == Employee.UserName).ToList();
                     Controller._Context.Users.Remove(Employee);
                     Controller._Context.SaveChanges();
                     Controller.RefreshAll();

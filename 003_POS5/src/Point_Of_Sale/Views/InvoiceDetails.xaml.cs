@@ -1,4 +1,6 @@
+using System.Collections.Generic;
 using System.Windows;
+using Point_Of_Sale.Models;
 
 namespace Point_Of_Sale.Views
 {
@@ -7,9 +9,10 @@ namespace Point_Of_Sale.Views
     /// </summary>
     public partial class InvoiceDetails : Window
     {
-        public InvoiceDetails()
+        public InvoiceDetails(List<SellingBill> InvoiceLines)
         {
             InitializeComponent();
+            InvoiceLinesGrid.ItemsSource = InvoiceLines;
         }
     }
 }
