@@ -129,4 +129,38 @@ Public Class PurchaseTests
         d.LoadDetail()
         Assert.Equal(8D, CDec(d.Rows.Rows(0)("price")))
     End Sub
+
+    <Fact>
+    Public Sub MoveInSavedListedThenReceivedRaisesMainStockOnce()
+        PosDb.Run("DELETE FROM locations WHERE id <> 1; DELETE FROM items_qty; INSERT INTO locations (id, storename, address) VALUES (2,'Shop','Street'); INSERT INTO items_qty VALUES (1, 1, 10);")
+        MultiStore = True
+        Dim h As New PurchaseHolder
+        Dim m As MoveOut = h._MoveOut
+        Dim main As String = "SELECT lqoh FROM items_qty WHERE itemid = 1 AND locid = 1"
+        Try
+            h.Switch(5)
+            Using New DialogCloser
+                ' from the one other store into location 1
+                SalesTests.Scan(m, "A1", "A1")
+                m.ComboButton1ClickX(Nothing, Nothing)
+                Assert.Equal(10D, Num(main))
+                h.Switch(3, -1, True)
+                Assert.Equal("Shop|Draft", h._held.Rows.Rows(0)("store").ToString & "|" & h._held.Rows.Rows(0)("status").ToString)
+                Dim id As Integer = CInt(h._held.Rows.Rows(0)("id"))
+                For i As Integer = 1 To 2
+                    h._held.dataGridView1.CurrentCell = h._held.dataGridView1.Rows(0).Cells(0)
+                    h._held.Button2Click(Nothing, Nothing)
+                    Assert.Equal(2, SalesTests.Lines(m))
+                    Dim receive As ComboButton = GetType(MoveOut).GetProperty("comboButton1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(m)
+                    receive.CMS.Items(0).PerformClick()
+                    Assert.Equal(0D, Num("SELECT held FROM purchase_orders WHERE id = " & id))
+                    Assert.Equal(12D, Num(main))
+                    Assert.Equal(12D, Num("SELECT qoh FROM items WHERE id = 1"))
+                    h.Switch(3, -1, True)
+                Next
+            End Using
+        Finally
+            MultiStore = False
+        End Try
+    End Sub
 End Class

@@ -113,6 +113,18 @@ Public Class SalesTests
     End Sub
 
     <Fact>
+    Public Sub SaleLargerThanItsBatchTakesTheRestFromTheEarliestOtherBatch()
+        PosDb.Run("UPDATE items SET qoh = 11 WHERE id = 4; INSERT INTO item_expiry (item_id, exp_date, qty) VALUES (4,'2031-01-01',6);")
+        Dim s As New sale
+        s.ScanItem("D4")
+        LineOf(s, 4).button6.Text = "2031-01-01"
+        LineOf(s, 4).qty.Text = "8"
+        Assert.True(s.SaveRec(False))
+        Assert.Equal(0D, Num("SELECT qty FROM item_expiry WHERE exp_date = '2031-01-01'"))
+        Assert.Equal(3D, Num("SELECT qty FROM item_expiry WHERE exp_date = '2030-01-01'"))
+    End Sub
+
+    <Fact>
     Public Sub ItemShortOfStockIsRefused()
         Dim h As New SalesHolder
         Using New DialogCloser
@@ -130,12 +142,12 @@ Public Class SalesTests
         End Using
     End Sub
 
-    Private Shared Function Lines(ByVal m As MoveOut) As Integer
+    Friend Shared Function Lines(ByVal m As MoveOut) As Integer
         Dim p As Panel = GetType(MoveOut).GetProperty("panel1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(m)
         Return p.Controls.Count
     End Function
 
-    Private Shared Sub Scan(ByVal m As MoveOut, ByVal ParamArray codes() As String)
+    Friend Shared Sub Scan(ByVal m As MoveOut, ByVal ParamArray codes() As String)
         For Each code As String In codes
             m.textBox1.Text = code
             m.TextBox1KeyPress(Nothing, New KeyPressEventArgs(ChrW(13)))
@@ -181,6 +193,24 @@ Public Class SalesTests
         Assert.Equal(4D, Num("SELECT qty FROM item_expiry WHERE item_id = 4 AND purchase_id IS NULL"))
         Assert.Equal(0D, Num("SELECT COUNT(*) FROM purchases WHERE rec_id = 0"))
         Assert.Equal(2D, Num("SELECT COUNT(*) FROM purchases"))
+    End Sub
+
+    <Fact>
+    Public Sub FinalizedMoveIsNotPostedAgain()
+        PosDb.Run("INSERT INTO sales_orders (id, cust_id, `date`, total, held, trans_type) VALUES (7, 2, NOW(), 8, FALSE, 'move');" &
+                  "INSERT INTO sales (items_id, description, qty, up, amount, rec_id, ext_qty) VALUES (1, 'Pen', 1, 8, 8, 7, 1);")
+        Dim h As New SalesHolder
+        h.Switch(3, -1, True)
+        Assert.Equal("Finalized", h._held.Rows.Rows(0)("status").ToString)
+        Using New DialogCloser
+            h._MoveOut.LoadRec(7, True)
+            h._MoveOut.moveItems(0)
+            ' saving it would make it a draft again, to be finalized once more
+            h._MoveOut.ComboButton1ClickX(Nothing, Nothing)
+        End Using
+        Assert.Equal(0D, Num("SELECT held FROM sales_orders WHERE id = 7"))
+        Assert.Equal(10D, Num("SELECT qoh FROM items WHERE id = 1"))
+        Assert.Equal(0D, Num("SELECT COUNT(*) FROM purchase_orders"))
     End Sub
 End Class
 

@@ -47,12 +47,12 @@ Public Class HeldSales
         menuPage.Switch(If(isMove, 5, 1), id)
     End Sub
 
-    ''' <summary>Finalize (receive) a saved move: MoveOut opens it to confirm.</summary>
+    ''' <summary>Finalize (receive) a saved move: MoveOut opens it to confirm; a move in opens as saved, from purchase_orders.</summary>
     Sub Button2Click(ByVal sender As Object, ByVal e As EventArgs) Handles button2.Click
         Dim id As Integer = SelectedID()
         If id <= 0 Then Return
         menuPage.Switch(5)
-        menuPage._MoveOut.LoadRec(id, True)
+        menuPage._MoveOut.LoadRec(id, Not IsPurchase)
     End Sub
 
     Sub Button3Click(ByVal sender As Object, ByVal e As EventArgs) Handles button3.Click

@@ -46,8 +46,8 @@ Public Partial Class MoveOut
             Label9.Text = "Source"
 
         Else
-            label5.Text = "Source"
-            Label9.Text = "Destination"
+            label5.Text = "Destination"
+            Label9.Text = "Source"
 
         End If
 
@@ -483,6 +483,10 @@ Public Partial Class MoveOut
             MsgBox("Please Save the move before finalizing it.")
             Exit Sub
         End If
+        If recID > 0 AndAlso Dcount(If(IsOut, "sales_orders", "purchase_orders"), "held = FALSE AND id=" & recID) > 0 Then
+            MsgBox("This move is already finalized.")
+            Exit Sub
+        End If
 
         If Not ValidCode() Then
             MsgBox("Code validation failed. Transaction not completed")
@@ -561,6 +565,7 @@ Public Partial Class MoveOut
                     End If
 
                 Else
+                    If MultiStore Then StoreID_to = Label7.Tag
                     If recID = 0 Then
                         Integer.TryParse(DMax("purchase_orders", "id", "").ToString, recID)
                         recID += 1
@@ -574,6 +579,7 @@ Public Partial Class MoveOut
 
                     Else
                         PUpd = True
+                        If confirm Then x = 1
 
                         SQL = "UPDATE purchase_orders SET supp_id=" & StoreID_to & ", total=" & DBVAL(label2.Text, 0) & ", amt=" & DBVAL(label2.Text, 0) & ", amt_paid=" & given & ", `change`=" & change & ", to_acct=" & tax & ", held=" & IIf(x = 0, "TRUE", "FALSE") & ", employee_id=" & EmpID & " WHERE id=" & recID & ";"
 
@@ -870,7 +876,7 @@ Public Partial Class MoveOut
                         LoadStore(con.DataReader("locid"), Label7, Label10)
 
                     Else
-                        LoadStore(StoreID_to, label4, Label11)
+                        LoadStore(StoreID_to, If(IsOut, label4, Label7), If(IsOut, Label11, Label10))
                     End If
 
                     label2.Text = Money(con.DataReader("total"))

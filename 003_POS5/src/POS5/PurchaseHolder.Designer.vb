@@ -27,11 +27,13 @@ Partial Class PurchaseHolder
         Me.button1 = New System.Windows.Forms.Button()
         Me.button3 = New System.Windows.Forms.Button()
         Me.button4 = New System.Windows.Forms.Button()
+        Me.button5 = New System.Windows.Forms.Button()
         Me.panel1.SuspendLayout()
         Me.SuspendLayout()
         '
         'panel1
         '
+        Me.panel1.Controls.Add(Me.button5)
         Me.panel1.Controls.Add(Me.button4)
         Me.panel1.Controls.Add(Me.button3)
         Me.panel1.Controls.Add(Me.button1)
@@ -75,6 +77,15 @@ Partial Class PurchaseHolder
         Me.button4.UseVisualStyleBackColor = True
         Me.button4.Name = "button4"
         '
+        'button5
+        '
+        Me.button5.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.button5.Location = New System.Drawing.Point(244, 5)
+        Me.button5.Size = New System.Drawing.Size(130, 32)
+        Me.button5.Text = "Move Ins"
+        Me.button5.UseVisualStyleBackColor = True
+        Me.button5.Name = "button5"
+        '
         'PurchaseHolder
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
@@ -93,5 +104,6 @@ Partial Class PurchaseHolder
     Private WithEvents button1 As System.Windows.Forms.Button
     Private WithEvents button3 As System.Windows.Forms.Button
     Private WithEvents button4 As System.Windows.Forms.Button
+    Private WithEvents button5 As System.Windows.Forms.Button
 End Class
 End Namespace

@@ -451,14 +451,14 @@ Public Class sale
         ElseIf outward Then
             Dim fefo As New DataTable
             Dim cond As String = " AND exp_date > DATE_ADD(DATE(now()), INTERVAL " & ExpExtention & " DAY)"
-            If itemz.button6.Text.Contains("-") Then cond = " AND exp_date = '" & Format(CDate(itemz.button6.Text), "yyyy-MM-dd") & "'"
-            LoadDatatable(fefo, "item_expiry", "qty > 0 AND item_id=" & itemz.ID & cond, "exp_date ASC", "*")
+            'The chosen batch first; what it lacks comes from the other valid batches, earliest first.
+            Dim ord As String = "exp_date ASC"
+            If itemz.button6.Text.Contains("-") Then ord = "exp_date = '" & Format(CDate(itemz.button6.Text), "yyyy-MM-dd") & "' DESC, " & ord
+            LoadDatatable(fefo, "item_expiry", "qty > 0 AND item_id=" & itemz.ID & cond, ord, "*")
             Dim qtyz As Decimal = itemz.Ext_qty
             For fe As Integer = 0 To fefo.Rows.Count - 1
                 If qtyz <= 0 Then Exit For
                 Dim take As Decimal = Math.Min(qtyz, xVal(fefo.Rows(fe)("qty")))
-                'Remaining qty goes to the last batch, used when all on hand is expired.
-                If fe = fefo.Rows.Count - 1 Then take = qtyz
                 ExecParams(con, "UPDATE item_expiry SET qty = qty - @0 WHERE trans_id = @1;", take, fefo.Rows(fe)("trans_id"))
                 qtyz -= take
             Next
