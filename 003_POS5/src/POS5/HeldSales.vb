@@ -2,7 +2,7 @@ Namespace POS5
 ''' <summary>
 ''' The list of held sales, of paid receipts, or of saved moves (SalesHolder pages 4 and 3); with
 ''' IsPurchase, of held and saved purchases (PurchaseHolder). Opening a row goes back to its page
-''' with menuPage.Switch(page, id); a saved move can also be finalized (MoveOut.LoadRec(id, True)).
+''' with menuPage.Switch(page, id); a draft move can also be finalized (MoveOut.LoadRec, then Finalize or Receive).
 ''' </summary>
 Public Class HeldSales
     Public menuPage

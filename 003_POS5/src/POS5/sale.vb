@@ -429,7 +429,7 @@ Public Class sale
     ''' <summary>
     ''' Moves the stock of one line: a sale (or a purchase return) takes it out, a purchase (or a sale
     ''' return) brings it in. A kit moves its parts; a variant also its product_variant row; items
-    ''' with expiry dates take from the earliest valid batch (or the chosen one), and a purchase adds
+    ''' with expiry dates take from the chosen batch, then the earliest valid ones, and a purchase adds
     ''' a batch.
     ''' </summary>
     Private Sub PostStock(ByVal con As LNBase, ByVal itemz As sItem, ByVal id As Integer)
