@@ -2,7 +2,7 @@ Namespace POS5
 ''' <summary>
 ''' The list of held sales, of paid receipts, or of saved moves (SalesHolder pages 4 and 3); with
 ''' IsPurchase, of held and saved purchases (PurchaseHolder). Opening a row goes back to its page
-''' with menuPage.Switch(page, id); a saved move can also be finalized (MoveOut.LoadRec(id, True)).
+''' with menuPage.Switch(page, id); a draft move can also be finalized (MoveOut.LoadRec, then Finalize or Receive).
 ''' </summary>
 Public Class HeldSales
     Public menuPage
@@ -47,12 +47,12 @@ Public Class HeldSales
         menuPage.Switch(If(isMove, 5, 1), id)
     End Sub
 
-    ''' <summary>Finalize (receive) a saved move: MoveOut opens it to confirm.</summary>
+    ''' <summary>Finalize (receive) a saved move: MoveOut opens it to confirm; a move in opens as saved, from purchase_orders.</summary>
     Sub Button2Click(ByVal sender As Object, ByVal e As EventArgs) Handles button2.Click
         Dim id As Integer = SelectedID()
         If id <= 0 Then Return
         menuPage.Switch(5)
-        menuPage._MoveOut.LoadRec(id, True)
+        menuPage._MoveOut.LoadRec(id, Not IsPurchase)
     End Sub
 
     Sub Button3Click(ByVal sender As Object, ByVal e As EventArgs) Handles button3.Click
