@@ -103,6 +103,21 @@ Public Class PurchaseTests
     End Sub
 
     <Fact>
+    Public Sub WideDatedLineShowsItsDateClearOfTheDescriptionAndKeepsIt()
+        Dim h As New PurchaseHolder With {.Width = 1600}
+        ' the page sits in the main window's panel (MainForm.ChangeMenu), whose font the lines take
+        Dim page As New Panel With {.Font = New Drawing.Font("Segoe UI Light", 8.25!)}
+        page.Controls.Add(h)
+        Dim p As purchase = h._purchase
+        Assert.True(p.ScanItem("D4"))
+        Dim l As sitem = p.panel1.Controls.Cast(Of sitem).Single()
+        Assert.False(l.ExpDate.Bounds.IntersectsWith(l.Item_Description.Bounds))
+        l.ExpDate.Value = New Date(2032, 2, 3)
+        Assert.True(p.SaveRec(False, 1))
+        Assert.Equal(1D, Num("SELECT qty FROM item_expiry WHERE exp_date = '2032-02-03' AND purchase_id = " & p.LastRecID))
+    End Sub
+
+    <Fact>
     Public Sub ContactHistoryListsItsSaleAndPurchase()
         Dim c As New customers
         Dim id As Integer = AddContact(c, "Both", True)

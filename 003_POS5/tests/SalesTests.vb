@@ -130,6 +130,38 @@ Public Class SalesTests
         End Using
     End Sub
 
+    ''' <summary>Pays s through its payment box; returns the box's receipt and preview ticks as shown (checked, enabled).</summary>
+    Private Shared Function Pay(ByVal s As sale) As Boolean()
+        Dim seen() As Boolean = Nothing
+        Using t As New Timer With {.Interval = 150}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Accept_Pament In Application.OpenForms.OfType(Of Accept_Pament).ToList()
+                                       Dim r As CheckBox = f.Controls.Find("checkBox1", True)(0), v As CheckBox = f.Controls.Find("checkBox2", True)(0)
+                                       seen = {r.Checked, r.Enabled, v.Checked, v.Enabled}
+                                       r.Checked = False ' no page is printed here
+                                       f.Button1Click(Nothing, Nothing)
+                                   Next
+                               End Sub
+            t.Start()
+            s.Button3Click(Nothing, Nothing)
+        End Using
+        Return seen
+    End Function
+
+    <Fact>
+    Public Sub PaymentStartsItsReceiptTicksFromTheSettings()
+        Dim s As New sale
+        ' print after each sale, without asking: the receipt is ticked and can't be changed
+        DBSetting(27, "1") : DBSetting(28, "0") : DBSetting(29, "0")
+        s.ScanItem("1")
+        Assert.Equal({True, False, False, False}, Pay(s))
+        ' asking before printing leaves both ticks to the cashier
+        DBSetting(27, "0") : DBSetting(28, "1") : DBSetting(29, "1")
+        s.ScanItem("1")
+        Assert.Equal({False, True, True, True}, Pay(s))
+        Assert.Equal(2D, Num("SELECT COUNT(*) FROM sales_orders WHERE held = FALSE"))
+    End Sub
+
     Private Shared Function Lines(ByVal m As MoveOut) As Integer
         Dim p As Panel = GetType(MoveOut).GetProperty("panel1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(m)
         Return p.Controls.Count

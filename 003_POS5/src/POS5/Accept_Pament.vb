@@ -3,7 +3,8 @@ Namespace POS5
 ''' The payment box of a sale or purchase: the amount due (Gtotal, plus tax at the rate in settings
 ''' when addTax), the amount given (textBox2), the tax (textBox3) and the change (textBox4). OK is
 ''' refused while less than the amount due is given; without fullPayment a customer may owe up to
-''' Climit. printRec and PrintPreview tell the caller whether to print the receipt.
+''' Climit. printRec and PrintPreview start the two ticks and tell the caller whether to print the
+''' receipt; without AskPrint the ticks can't be changed.
 ''' </summary>
 Public Class Accept_Pament
     Public Climit As Decimal = 0
@@ -12,6 +13,7 @@ Public Class Accept_Pament
     Public OK As Boolean = False
     Public printRec As Boolean = False
     Public PrintPreview As Boolean = False
+    Public AskPrint As Boolean = True
     Private addTax As Boolean
     Private fullPayment As Boolean
     Public Sub New(ByVal addTax As Boolean, ByVal fullPayment As Boolean)
@@ -33,6 +35,10 @@ Public Class Accept_Pament
     Sub Accept_PamentLoad(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         textBox3.Text = Money(If(addTax, Math.Round(Gtotal * TaxRate() / 100D, 2), 0D))
         textBox3.ReadOnly = Not addTax
+        checkBox1.Checked = printRec
+        checkBox2.Checked = PrintPreview
+        checkBox1.Enabled = AskPrint
+        checkBox2.Enabled = AskPrint
         textBox2.Text = Money(Due)
         FindChange(Nothing, Nothing)
         textBox2.SelectAll()

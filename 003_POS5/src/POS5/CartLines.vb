@@ -99,9 +99,11 @@ Module CartLines
         AddHandler xitem.Enter, CloseItem
         AddHandler xitem.Amount.TextChanged, Sum
         AddHandler xitem.Amount.ForeColorChanged, Sum
+        ' Added before it is sized: joining the panel re-records (on Mono) the anchors of its parts where
+        ' they stand, and Mono does not move a hidden part (the expiry date) while the line widens.
+        panel1.Controls.Add(xitem)
         xitem.Height = (32 * 4)
         xitem.Width = panel1.Width
-        panel1.Controls.Add(xitem)
     End Sub
 
     ''' <summary>Shows the item's stored picture (img column) on its line.</summary>

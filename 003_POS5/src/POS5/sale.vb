@@ -367,6 +367,8 @@ Public Class sale
         comboBox1.Enabled = held
         button2.Visible = held
         button3.Visible = held
+        ' Print stands midway between New and Hold: Mono neither anchors it while hidden nor keeps its anchor.
+        button6.Location = New Point((button4.Left + button2.Left) \ 2, button4.Top)
         button6.Visible = Not held
         CheckBtn()
     End Sub
@@ -488,6 +490,9 @@ Public Class sale
         frmpm.Climit = 0
         frmpm.Gtotal = xVal(label2.Text)
         frmpm.custID = CInt(xVal(If(ContactID() Is DBNull.Value, 0, ContactID())))
+        frmpm.printRec = Val(DBSetting(27, "")) = 1 'Print a receipt after each sale, Show print preview, Ask before printing (Stock tab, settings 27-29)
+        frmpm.PrintPreview = Val(DBSetting(28, "")) = 1
+        frmpm.AskPrint = Val(DBSetting(29, "")) = 1
         ShowPlexiglass(frmpm, mForm)
         If frmpm.OK Then
             If SaveRec(False, xVal(frmpm.textBox2.Text), xVal(frmpm.textBox3.Text), xVal(frmpm.textBox4.Text)) Then
