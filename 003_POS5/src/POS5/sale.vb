@@ -367,7 +367,8 @@ Public Class sale
         comboBox1.Enabled = held
         button2.Visible = held
         button3.Visible = held
-        ' Print stands midway between New and Hold: Mono neither anchors it while hidden nor keeps its anchor.
+        ' Print goes midway between New and Hold, where its anchor puts it: Mono does not move a hidden
+        ' button as the page takes its size, and re-records its anchor where it stood.
         button6.Location = New Point((button4.Left + button2.Left) \ 2, button4.Top)
         button6.Visible = Not held
         CheckBtn()
