@@ -6,9 +6,9 @@ set -u
 ROOT=$(cd "$(dirname "$0")/.." && pwd)
 cd "$ROOT"
 if ! command -v mono >/dev/null || ! command -v xvfb-run >/dev/null || ! command -v mariadbd >/dev/null \
-   || ! dpkg -s cups printer-driver-cups-pdf >/dev/null 2>&1; then
+   || ! dpkg -s cups printer-driver-cups-pdf poppler-utils >/dev/null 2>&1; then
   apt-get update
-  DEBIAN_FRONTEND=noninteractive apt-get install -y mono-devel xvfb xauth mariadb-server cups printer-driver-cups-pdf
+  DEBIAN_FRONTEND=noninteractive apt-get install -y mono-devel xvfb xauth mariadb-server cups printer-driver-cups-pdf poppler-utils
 fi
 scripts/db.sh || exit 1
 scripts/printer.sh || exit 1

@@ -12,6 +12,8 @@ Public Class PrintPreviewDialogSelectPrinter
         Dim ts As ToolStrip = Nothing
         For Each c As Control In Controls
             If TypeOf c Is ToolStrip Then ts = c
+            ' Mono's dialog has a ToolBar instead, whose first (Print) button does not print.
+            If TypeOf c Is ToolBar Then AddHandler CType(c, ToolBar).ButtonClick, AddressOf ToolBarClick
         Next
         If ts IsNot Nothing AndAlso ts.Items.Count > 0 Then
             ' The first tool button is the print button; it is replaced by one that can ask for a printer.
@@ -22,6 +24,10 @@ Public Class PrintPreviewDialogSelectPrinter
             old.Visible = False
             ts.Items.Insert(0, b)
         End If
+    End Sub
+
+    Private Sub ToolBarClick(sender As Object, e As ToolBarButtonClickEventArgs)
+        If e.Button Is CType(sender, ToolBar).Buttons(0) Then PrintClick(sender, e)
     End Sub
 
     Private Sub PrintClick(sender As Object, e As EventArgs)

@@ -270,6 +270,39 @@ Public Class GroupSection
         End Set
     End Property
 
+    <System.ComponentModel.TypeConverterAttribute(GetType(FieldListConverter)), System.ComponentModel.Category("Data")> _
+    Public Property GroupField() As String
+        Get
+            Return GrpOn
+        End Get
+        Set(ByVal value As String)
+            Store()
+            GrpOn = value
+        End Set
+    End Property
+
+    <System.ComponentModel.TypeConverterAttribute(GetType(FieldListConverter)), System.ComponentModel.Category("Data")> _
+    Public Property SortField() As String
+        Get
+            Return SortOn
+        End Get
+        Set(ByVal value As String)
+            Store()
+            SortOn = value
+        End Set
+    End Property
+
+    <System.ComponentModel.Category("Data")> _
+    Public Property SortOrder() As _SortOrder
+        Get
+            Return SortBy
+        End Get
+        Set(ByVal value As _SortOrder)
+            Store()
+            SortBy = value
+        End Set
+    End Property
+
 End Class
 
 ''' <summary>

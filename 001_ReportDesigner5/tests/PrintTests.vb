@@ -1,4 +1,6 @@
+Imports System.ComponentModel
 Imports System.IO
+Imports System.Text.RegularExpressions
 Imports System.Threading
 Imports ReportDesigner5
 
@@ -11,6 +13,24 @@ Public Class PrintTests
         If id = 4 Then s.Txt = text Else s.Dfield = text
         sec.Drawings.Add(s)
         Return s
+    End Function
+
+    ''' <summary>Prints r to the PDF queue and returns pdftotext's text (opts) of the new PDF that holds marker.</summary>
+    Private Shared Function PrintedText(ByVal r As Report, ByVal opts As String, ByVal marker As String) As String
+        Dim outDir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim before As New List(Of String)(If(Directory.Exists(outDir), Directory.GetFiles(outDir), New String() {}))
+        r.Print("PDF")
+        For i As Integer = 1 To 60
+            Thread.Sleep(500)
+            If Not Directory.Exists(outDir) Then Continue For
+            For Each pdf As String In Directory.GetFiles(outDir, "*.pdf").Except(before)
+                Dim p As Process = Process.Start(New ProcessStartInfo("pdftotext", opts & " """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                Dim text As String = p.StandardOutput.ReadToEnd
+                p.WaitForExit()
+                If text.Contains(marker) Then Return text
+            Next
+        Next
+        Return ""
     End Function
 
     <Fact>
@@ -41,31 +61,78 @@ Public Class PrintTests
         r.DataSource = DT
         Dim seen As New List(Of String)
         AddHandler r.SectionPrint, Sub(ByRef g As Graphics, id As Integer, rc As Rectangle) seen.Add(id & "@" & rc.Y)
-        Dim outDir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-        Dim before As New List(Of String)(If(Directory.Exists(outDir), Directory.GetFiles(outDir), New String() {}))
-
-        r.Print("PDF")
+        Dim text As String = PrintedText(r, "-layout", "End")
 
         ' Page bottom 240-40 less the footer: 180. Lines go on while they fit, the rest moves on.
         Assert.Equal("1@40 5@180 0@60 2@90 3@110 3@130 3@150 " &
                      "1@40 5@180 4@60 2@80 3@100 3@120 4@140 " &
                      "1@40 5@180 6@60", String.Join(" ", seen))
-        Dim pdf As String = Nothing
-        For i As Integer = 1 To 60
-            If Directory.Exists(outDir) Then pdf = Directory.GetFiles(outDir, "*.pdf").Except(before).FirstOrDefault
-            If pdf IsNot Nothing Then Exit For
-            Thread.Sleep(500)
-        Next
-        Assert.NotNull(pdf)
-        Thread.Sleep(1000)
-        Dim p As Process = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim text As String = p.StandardOutput.ReadToEnd
-        p.WaitForExit()
-        Console.WriteLine(text)
         Dim pages() As String = text.Split(ChrW(12))
         Assert.Contains("Page 1 of 3", pages(0))
         Assert.Contains("a3", pages(0))
         Assert.Contains("b2", pages(1))
         Assert.Contains("End", pages(2))
+    End Sub
+
+    <Fact>
+    Public Sub TextPrintsInsideItsRectangle()
+        Dim df As New Designer
+        Dim r As Report = df.Rpt
+        Dim box As Shape = NewShape(1, New Point(300, 10))
+        box.Rec.Size = New Size(300, 40)
+        Dim t As Shape = NewShape(4, box.Rec.Location)
+        t.Rec = box.Rec : t.Txt = "Boxed" : t.TxtAlign = ContentAlignment.BottomRight
+        r.sections(3).Drawings.AddRange({box, t})           ' page footer, at the foot of the page
+        r.DataSource = New DataTable
+        Dim at As Rectangle
+        AddHandler r.SectionPrint, Sub(ByRef g As Graphics, id As Integer, rc As Rectangle) If id = 3 Then at = rc
+
+        Dim w As Match = Regex.Match(PrintedText(r, "-bbox", "Boxed"), "xMin=""([\d.]+)"" yMin=""([\d.]+)"" xMax=""([\d.]+)"" yMax=""([\d.]+)"">Boxed<")
+
+        ' PDF points are 1/72 inch, the report's units 1/100; a word's box may pass its last letter by a point.
+        Dim onPage As New RectangleF((at.X + 300) * 0.72F, (at.Y + 10) * 0.72F, 300 * 0.72F, 40 * 0.72F)
+        onPage.Inflate(2, 2)
+        Dim x1 As Single = Val(w.Groups(1).Value), y1 As Single = Val(w.Groups(2).Value)
+        Assert.True(onPage.Contains(New RectangleF(x1, y1, Val(w.Groups(3).Value) - x1, Val(w.Groups(4).Value) - y1)), onPage.ToString & " " & w.Value)
+    End Sub
+
+    <Fact>
+    Public Sub GroupFieldPickedInTheDesignerPrintsEveryRowAndPageFooter()
+        Dim df As New Designer
+        Dim r As Report = df.Rpt
+        Dim DT As New DataTable
+        DT.Columns.Add("grp") : DT.Columns.Add("item")
+        For i As Integer = 1 To 50
+            DT.Rows.Add(ChrW(65 + i Mod 5), "r" & i)
+        Next
+        r.DataSource = DT
+        Dim edit As ToolStripMenuItem = df.MainMenuStrip.Items.Find("editToolStripMenuItem", False)(0)
+        edit.DropDownItems.Find("addGroupToolStripMenuItem", False)(0).PerformClick()
+        Dim grid As PropertyGrid = df.Controls.Find("propertyGrid1", True)(0)
+        Dim field As PropertyDescriptor = TypeDescriptor.GetProperties(grid.SelectedObject)("GroupField")
+        Assert.Contains("grp", field.Converter.GetStandardValues().Cast(Of String))
+        field.SetValue(grid.SelectedObject, "grp")
+        Txt(r.sections(2), 6, "grp")
+        Txt(r.sections(3), 6, "item")
+        Txt(r.sections(5), 4, "Page [Page] of [Pages]")
+
+        ' The words of each page that lie on it.
+        Dim pages As New List(Of String), height As Single
+        For Each m As Match In Regex.Matches(PrintedText(r, "-bbox", "r50"), "<page width=""[\d.]+"" height=""([\d.]+)""|yMax=""([\d.]+)"">([^<]*)<")
+            If m.Groups(1).Success Then
+                pages.Add("") : height = Val(m.Groups(1).Value)
+            ElseIf Val(m.Groups(2).Value) <= height Then
+                pages(pages.Count - 1) &= " " & m.Groups(3).Value
+            End If
+        Next
+
+        ' 62 lines of 50 in 909 between the page header and footer: 18 a page.
+        Assert.Equal(4, pages.Count)
+        For i As Integer = 1 To 4
+            Assert.Contains("Page " & i & " of 4", pages(i - 1))
+        Next
+        For i As Integer = 1 To 50
+            Assert.Contains(" r" & i & " ", String.Join(" ", pages) & " ")
+        Next
     End Sub
 End Class
