@@ -40,6 +40,8 @@ Public Class PrintPreviewDialogSelectPrinter
                     If pd.ShowDialog(Me) <> DialogResult.OK Then Return
                 End Using
             End If
+            ' Mono's preview leaves its preview controller on the document, which would print to the preview.
+            If Document.PrintController.IsPreview Then Document.PrintController = New StandardPrintController
             Document.Print()
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error Printing")

@@ -1,5 +1,7 @@
 Imports System.ComponentModel
+Imports System.Drawing.Printing
 Imports System.IO
+Imports System.Reflection
 Imports System.Text.RegularExpressions
 Imports System.Threading
 Imports ReportDesigner5
@@ -134,5 +136,21 @@ Public Class PrintTests
         For i As Integer = 1 To 50
             Assert.Contains(" r" & i & " ", String.Join(" ", pages) & " ")
         Next
+    End Sub
+
+    <Fact>
+    Public Sub PreviewPrintButtonPrints()
+        Dim doc As New PrintDocument
+        doc.PrinterSettings.PrinterName = "PDF"
+        Dim printed As Integer = 0
+        AddHandler doc.PrintPage, Sub(s As Object, e As PrintPageEventArgs) If Not doc.PrintController.IsPreview Then printed += 1
+        Using d As New PrintPreviewDialogSelectPrinter
+            d.Document = doc
+            d.Show()
+            Application.DoEvents()
+            Dim tb As ToolBar = d.Controls.OfType(Of ToolBar).First
+            GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tb, {New ToolBarButtonClickEventArgs(tb.Buttons(0))})
+        End Using
+        Assert.Equal(1, printed)
     End Sub
 End Class
