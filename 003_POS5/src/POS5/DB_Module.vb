@@ -390,10 +390,10 @@ Public Module DB_Module
         End Try
     End Sub
 
-    ''' <summary>Writes what the logged-in employee did to the audit table.</summary>
+    ''' <summary>Writes what the logged-in employee did to the audit table, in multistore with the signed-in store.</summary>
     Public Sub AuditLog(ByVal activity As String)
         Try
-            Scalar("INSERT INTO audit (`date`, empid, activity) VALUES (NOW(), @0, @1)", EmpID, activity)
+            Scalar("INSERT INTO audit (`date`, empid, activity" & If(MultiStore, ", locid", "") & ") VALUES (NOW(), @0, @1" & If(MultiStore, ", @2", "") & ")", EmpID, activity, CInt(Val(Locations.Split(","c)(0))))
         Catch ex As Exception
         End Try
     End Sub

@@ -340,7 +340,7 @@ Partial Public Class MainForm
             Case 3
         End Select
 
-        Dim bkx As String = Application.StartupPath & "\POS_Backup.exe"
+        Dim bkx As String = IO.Path.Combine(Application.StartupPath, "POS_Backup.exe")
         If IO.File.Exists(bkx) Then
             Dim bkProcs As Process() = Process.GetProcessesByName("POS_Backup")
             If bkProcs.Length = 0 Then
@@ -476,6 +476,7 @@ Partial Public Class MainForm
                 Label11.Visible = False
             End If
 
+            button8.ForeColor = Color.Black ' so ChangeMenu shows this user's page, not the last session's
             ChangeMenu(button8)
 
             _login.Visible = False
@@ -1097,7 +1098,7 @@ Partial Public Class MainForm
                 conner = ex.Message
             End Try
         End Using
-        OnlineObj.MysqlConnected = Online
+        If OnlineObj IsNot Nothing Then OnlineObj.MysqlConnected = Online
         checkingConn = False
     End Sub
     Public Sub CheckOnlineTick(ByVal sender As Object, ByVal e As EventArgs) Handles CheckOnline.Tick
@@ -1246,8 +1247,9 @@ Partial Public Class MainForm
                 OnlineObj = Nothing
                 RemoteQuery.QueryServer.CloseServer()
                 AuditLog("Logged Out")
+                Frmclosing = True
+                Application.Exit()
             End If
-            Application.Exit()
         End If
     End Sub
     Public Sub ExpiryTimerTick(ByVal sender As Object, ByVal e As EventArgs) Handles ExpiryTimer.Tick

@@ -207,7 +207,7 @@ Public Class OnlineClass
             removeTrigger(triggerInsertName)
             removeTrigger(triggerDeletetName)
 
-            Dim ls As List(Of String) = getList($"SELECT trigger_name FROM information_schema.triggers WHERE event_object_table='{table}'")
+            Dim ls As List(Of String) = getList($"SELECT trigger_name FROM information_schema.triggers WHERE trigger_schema = DATABASE() AND event_object_table='{table}'")
             Dim errs As New StringBuilder
 
             If Not ls.Contains(triggerInsertName) Then

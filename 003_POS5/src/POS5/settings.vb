@@ -134,8 +134,7 @@ Partial Public Class settings
         Try
             If OnlineObj Is Nothing Then Return
             Dim gi As New GetInput
-            gi.Text = "Register Store"
-            gi.label1.Text = "Organisation password for " & StoreName
+            gi.Text = "Register Store - organisation password for " & StoreName
             gi.textBox1.UseSystemPasswordChar = True
             ShowPlexiglass(gi, mForm)
             Dim ok As Boolean = gi.OK
