@@ -123,6 +123,39 @@ Public Class BackupTests
     End Sub
 
     <Fact>
+    Public Sub RoutineRunsOnTheSettingsThatPOS5Seeds()
+        MakeDatabase("posbk_full", 81)
+        Dim folder As String = PointAt("posbk_full")
+        KeepingSettings(
+            Sub()
+                ' POS5 seeds the shared file from its POS5.bkp; the database and folder are this test's
+                File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "POS5.bkp"), Path.Combine(SettingsFolder, "POS5.init"), True)
+                SaveSettings.GetSetting("server")
+                SaveSettings.SaveSetting("db", "posbk_full", True)
+                SaveSettings.SaveSetting("bkl", folder, True)
+                Dim failed As Exception = Nothing
+                Dim th As New Thread(Sub()
+                                         Try
+                                             Routine()
+                                         Catch ex As Exception
+                                             failed = ex
+                                         End Try
+                                     End Sub)
+                AppOpen = True
+                th.IsBackground = True
+                th.Start()
+                For i As Integer = 1 To 60
+                    If Not th.IsAlive OrElse (File.Exists(Copy(folder, 0)) AndAlso Not running) Then Exit For
+                    Thread.Sleep(500)
+                Next
+                AppOpen = False
+                Assert.Null(failed)
+                Assert.Equal("", ErrorMsg)
+                Assert.Contains("INSERT INTO `t1`", File.ReadAllText(Copy(folder, 0)))
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub DamagedSettingsFileIsRepairedFromSeed()
         KeepingSettings(
             Sub()

@@ -60,7 +60,7 @@ Public Class LoginTests
     Public Sub New(ByVal fx As PosDb)
         Me.fx = fx
         fx.Use()
-        PosDb.Run("DELETE FROM employee; DELETE FROM employee_locations; DELETE FROM security_template; DELETE FROM settings WHERE id IN (1, 49);" &
+        PosDb.Run("DELETE FROM employee; DELETE FROM employee_locations; DELETE FROM security_template; DELETE FROM audit; DELETE FROM settings WHERE id IN (1, 49);" &
                   "INSERT INTO employee (id, empname, username, password, role) VALUES " &
                   "(1, 'Ann Admin', 'admin', '" & Encryption.GetMd5Hash("secret") & "', 1)," &
                   "(2, 'Carl Cashier', 'carl', '" & Encryption.GetMd5Hash("till") & "', 2);")
@@ -78,6 +78,70 @@ Public Class LoginTests
         mForm = mf
         Return mf
     End Function
+
+    ''' <summary>A MainForm shown as the program shows it (its Load starts the sync object's loop), run by test.</summary>
+    Private Sub WithShownMainForm(ByVal test As Action(Of MainForm))
+        Dim mf = NewMainForm()
+        Dim was = OnlineObj
+        OnlineObj = New OnlineClass()
+        Try
+            Using ans As New DialogAnswerer()
+                mf.Show()
+            End Using
+            test(mf)
+        Finally
+            If OnlineObj IsNot Nothing Then OnlineObj.StopSync()
+            OnlineObj = was
+            logged = False
+            mf.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NoAtTheClosingQuestionKeepsTheWindowAndItsSession()
+        WithShownMainForm(
+            Sub(mf)
+                logged = True
+                Dim asked As Integer = 0
+                Using ans As New DialogAnswerer(Sub(f)
+                                                    Dim ms = TryCast(f, ReportDesigner5.CustMsg)
+                                                    If ms Is Nothing Then f.Close() : Return
+                                                    asked += 1
+                                                    ' asked again: end the session, so the test ends
+                                                    If asked > 1 Then logged = False
+                                                    ms.button1.PerformClick()
+                                                End Sub)
+                    mf.Close()
+                End Using
+                Assert.Equal(1, asked)
+                Assert.True(mf.Visible)
+                Assert.True(logged)
+                ' what Yes leaves: no sync object, while the 5 s connection check runs on
+                OnlineObj = Nothing
+                mf.CheckConn()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TheNextSignInAfterALogOutShowsThatEmployeesOwnPage()
+        WithShownMainForm(
+            Sub(mf)
+                Dim lg As LogIn = mf.Controls.OfType(Of LogIn)().First()
+                Dim panel1 As Panel = SettingsTests.Ctl(mf, "panel1")
+                ' permission 11 (the dashboard) the administrator has, Carl's role has not
+                For Each who In {({"admin", "secret", "Ann Admin"}), ({"carl", "till", "Carl Cashier"}), ({"admin", "secret", "Ann Admin"})}
+                    lg.textBox1.Text = who(0)
+                    lg.textBox2.Text = who(1)
+                    Using ans As New DialogAnswerer()
+                        lg.Button1Click(Nothing, Nothing)
+                    End Using
+                    Dim shown As Control = panel1.Controls(0)
+                    Dim welcome As Label = If(who(0) = "admin", Assert.IsType(Of dashboard)(shown).label3, Assert.IsType(Of DashboardX)(shown).label3)
+                    Assert.Equal("Welcome, " & who(2), welcome.Text)
+                    mf.logout()
+                Next
+            End Sub)
+    End Sub
 
     <Fact>
     Public Sub LoginAcceptsOnlyTheRightPasswordAndRefusesWithAMessage()

@@ -28,7 +28,7 @@ Public Class SettingsTests
     End Sub
 
     ''' <summary>A control or field of o by name (WithEvents fields are properties).</summary>
-    Private Shared Function Ctl(ByVal o As Object, ByVal name As String) As Object
+    Friend Shared Function Ctl(ByVal o As Object, ByVal name As String) As Object
         Const bf As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
         Dim p As PropertyInfo = o.GetType().GetProperty(name, bf)
         If p IsNot Nothing Then Return p.GetValue(o)
@@ -239,6 +239,25 @@ Public Class SettingsTests
         CType(Ctl(s, "comboBox4"), ComboBox).SelectedValue = 1
         s.LoadAudit(1)
         Assert.Equal(0, g.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ActivityLogShowsTheStoreOfAMultistoreEntry()
+        PosDb.Run("INSERT INTO locations (id, storename) VALUES (3, 'South');")
+        MultiStore = True
+        Locations = "3"
+        Try
+            AuditLog("Logged in")
+        Finally
+            MultiStore = False
+            Locations = "1"
+        End Try
+        Dim s As settings = ShownPage()
+        s.SetPeriod(1)
+        s.LoadAudit(1)
+        Dim g As DataGridView = CType(Ctl(s, "dataGridView2"), DataGridView)
+        Assert.Equal("Logged in", g.Rows(0).Cells(2).Value)
+        Assert.Equal("South", g.Rows(0).Cells(3).Value)
     End Sub
 
     <Fact>

@@ -111,6 +111,12 @@ Public Class SyncTests
         r = Item(b, 41)
         Assert.Equal("Black tea", r("i_name"))
         Assert.Equal(3.75D, CDec(r("up")))
+        ' and back: the second database on the server has triggers of its own
+        b.Use()
+        DBSQL("UPDATE items SET i_name = 'Oolong' WHERE id = 41")
+        Pass(t2, b)
+        Pass(t1, a)
+        Assert.Equal("Oolong", Item(a, 41)("i_name"))
 
         a.Use()
         DBSQL("DELETE FROM items WHERE id = 41")
