@@ -242,15 +242,23 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub ActivityLogShowsTheStoreOfAMultistoreEntry()
-        PosDb.Run("INSERT INTO locations (id, storename) VALUES (3, 'South');")
-        MultiStore = True
-        Locations = "3"
+    Public Sub ActivityLogShowsTheStoreOfAMultistoreSignIn()
+        PosDb.Run("INSERT INTO locations (id, storename) VALUES (3, 'South'); INSERT INTO employee_locations (empid, locid) VALUES (2, 3);" &
+                  "INSERT INTO employee (id, empname, username, password, role) VALUES (2, 'Sue', 'sue', '" & Encryption.GetMd5Hash("pw") & "', 2);")
+        DBSetting(55, CStr(CInt(True)))
         Try
-            AuditLog("Logged in")
+            ' the first sign-in of a start, the employee's store being South
+            Dim lg As New LogIn()
+            lg.textBox1.Text = "sue"
+            lg.textBox2.Text = "pw"
+            Using ans As New DialogAnswerer()
+                lg.Button1Click(Nothing, Nothing)
+            End Using
         Finally
+            PosDb.Run("DELETE FROM settings WHERE id = 55")
             MultiStore = False
             Locations = "1"
+            logged = False
         End Try
         Dim s As settings = ShownPage()
         s.SetPeriod(1)

@@ -109,8 +109,9 @@ Public Class LogIn
         textBox2.Clear()
         mForm.GetLocations()
         mForm.ReadLanguages()
-        AuditLog("Logged in")
         mForm.Signin()
+        ' after Signin, which reads the multistore setting at the first sign-in
+        AuditLog("Logged in")
     End Sub
 
     Private Sub TextBoxKeyDown(sender As Object, e As KeyEventArgs) Handles textBox1.KeyDown, textBox2.KeyDown
