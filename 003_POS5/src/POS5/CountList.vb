@@ -3,6 +3,7 @@ Public Partial Class CountList
     Public Sub New()
         ' The Me.InitializeComponent call is required for Windows Forms designer support.
         Me.InitializeComponent()
+        RowMenus(dataGridView1)
     End Sub
     Public Sub Reload(Optional page As Integer = 0, Optional search As String = Nothing)
         Dim cond As String = ""

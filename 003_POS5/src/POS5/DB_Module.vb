@@ -551,6 +551,25 @@ Public Module DB_Module
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Mono's grid opens only its own menu, never a row's: there a right click on a row lends the row's
+    ''' menu to the grid until the button is released, so the grid opens it. Windows opens it itself.
+    ''' </summary>
+    Public Sub RowMenus(ByVal dg As DataGridView)
+        If Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
+        Dim own As ContextMenuStrip = Nothing, lent As ContextMenuStrip = Nothing
+        AddHandler dg.CellMouseDown, Sub(s, e)
+                                         If e.Button <> MouseButtons.Right OrElse e.RowIndex < 0 OrElse dg.Rows(e.RowIndex).ContextMenuStrip Is Nothing Then Exit Sub
+                                         own = dg.ContextMenuStrip
+                                         lent = dg.Rows(e.RowIndex).ContextMenuStrip
+                                         dg.ContextMenuStrip = lent
+                                     End Sub
+        AddHandler dg.MouseUp, Sub(s, e)
+                                   If lent IsNot Nothing AndAlso dg.ContextMenuStrip Is lent Then dg.ContextMenuStrip = own
+                                   lent = Nothing
+                               End Sub
+    End Sub
+
     ''' <summary>Message box; style 1 information, 2 warning, 3 error.</summary>
     Public Sub XMessagebox(ByVal message As String, ByVal style As Integer)
         Dim icon As MessageBoxIcon = MessageBoxIcon.None

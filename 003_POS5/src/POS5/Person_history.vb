@@ -6,6 +6,7 @@ Public Class Person_history
 
     Public Sub New()
         InitializeComponent()
+        RowMenus(dataGridView1)
     End Sub
 
     ''' <summary>

@@ -173,6 +173,7 @@ Partial Class Select_Variant
         Me.deleteVariantToolStripMenuItem.Name = "deleteVariantToolStripMenuItem"
         Me.deleteVariantToolStripMenuItem.Size = New System.Drawing.Size(164, 28)
         Me.deleteVariantToolStripMenuItem.Text = "Delete Variant"
+        AddHandler Me.deleteVariantToolStripMenuItem.Click, AddressOf Me.DeleteVariantToolStripMenuItemClick
         '
         'Select_Variant
         '

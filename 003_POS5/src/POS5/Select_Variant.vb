@@ -1,9 +1,11 @@
 Imports Core
+Imports MySql.Data.MySqlClient
 Namespace POS5
 Public Class Select_Variant
     Public Sub New()
 
         InitializeComponent()
+        RowMenus(dataGridView1)
     End Sub
 
     Public OK As Boolean = False
@@ -181,6 +183,23 @@ Public Class Select_Variant
         ff.ShowDialog
         if ff.OK = true then LoadFrm
         ff.Dispose()
+    End Sub
+
+    ''' <summary>Deletes the variant under the mouse with its values, once confirmed.</summary>
+    Public Sub DeleteVariantToolStripMenuItemClick(ByVal sender As Object, ByVal e As EventArgs)
+        If MsgBox("Are you sure you want to delete '" & dataGridView1.Rows(pp.RowIndex).Cells(2).Value & "' and its values?", MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Exit Sub
+        Using cn As New LNBase
+            Try
+                cn.SQL = "DELETE FROM variant_value WHERE variant_var_id=@1; DELETE FROM variant WHERE var_id=@1;"
+                cn.AddParameter("@1", MySqlDbType.Int32, 11, dataGridView1.Rows(pp.RowIndex).Cells(0).Value)
+                cn.OpenConnection()
+                cn.Command.ExecuteNonQuery()
+                cn.CloseConnection()
+                LoadFrm()
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, "Error Deleting variant")
+            End Try
+        End Using
     End Sub
 End Class
 End Namespace

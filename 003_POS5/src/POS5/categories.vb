@@ -4,6 +4,7 @@ Partial Public Class categories
 	
 	Public Sub New()
 		InitializeComponent()
+		RowMenus(dataGridView1)
 	End Sub
 	
 	Public Sub CategoriesLoad(sender As Object, e As EventArgs)

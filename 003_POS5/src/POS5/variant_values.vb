@@ -15,6 +15,7 @@ Public Partial Class variant_values
     Public Sub New()
         ' The InitializeComponent() call is required for Windows Forms designer support.
         Me.InitializeComponent()
+        RowMenus(dataGridView1)
     End Sub
     ''' <summary>
     ''' Last data cell the mouse entered; Edit and Delete act on its RowIndex.
