@@ -25,6 +25,32 @@ Public Class DialogAnswer(Of T As Form)
     End Sub
 End Class
 
+''' <summary>A right click as Mono's grid gets it: its own mouse events move onto row r of g and press the
+''' right button (g's page is shown first); then the menu the grid holds clicks its item named item.</summary>
+Public Module GridMouse
+    Public Sub RightClick(ByVal g As DataGridView, ByVal r As Integer, ByVal item As String)
+        If g.FindForm() Is Nothing Then
+            Dim top As Control = g
+            While top.Parent IsNot Nothing : top = top.Parent : End While
+            top.Dock = DockStyle.Fill
+            Dim f As New Form With {.Size = New Drawing.Size(1000, 700)}
+            f.Controls.Add(top)
+            f.Show()
+        End If
+        Dim b As Drawing.Rectangle = g.GetRowDisplayRectangle(r, False)
+        For Each m As String In {"OnMouseMove", "OnMouseDown"}
+            GetType(Control).GetMethod(m, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(g,
+                {New MouseEventArgs(If(m = "OnMouseDown", MouseButtons.Right, MouseButtons.None), 0, b.X + b.Width \ 2, b.Y + b.Height \ 2, 0)})
+        Next
+        g.ContextMenuStrip.Items.Cast(Of ToolStripItem).First(Function(x) x.Text = item).PerformClick()
+    End Sub
+
+    ''' <summary>Answers a message box (a modal form) with its Yes or OK button.</summary>
+    Public Sub Yes(ByVal f As Form)
+        If f.Modal Then f.Controls.OfType(Of Button).First(Function(b) b.Text = "Yes" OrElse b.Text = "OK").PerformClick()
+    End Sub
+End Module
+
 <Collection("db")>
 Public Class ItemsTests
     Private ReadOnly fx As PosDb
@@ -175,17 +201,16 @@ Public Class ItemsTests
         Assert.Equal("Toys", shown)
         Assert.Equal("Games", Dlookup("category", "categories", "id=7002").ToString)
 
-        ' the system category and a category holding items stay; an empty one goes
+        ' from a right click on its row: the system category and a category holding items stay; an empty one goes
         For Each id As Integer In New Integer() {1, 7001, 7002}
             g = Grid(c)
             g.ClearSelection()
-            rowOf(id).Selected = True
             Using da2 As New DialogAnswer(Of confirm)(Sub(d)
                                                    d.Ok = True
                                                    d.Close()
                                                End Sub),
-                  dz As New DialogAnswer(Of Form)(Sub(d) d.Close(), Function(d) Not TypeOf d Is confirm)
-                c.DeleteCategoryToolStripMenuItemClick(Nothing, Nothing)
+                  dz As New DialogAnswer(Of Form)(Sub(d) d.Close(), Function(d) d.Modal AndAlso Not TypeOf d Is confirm)
+                RightClick(g, rowOf(id).Index, "Delete Category")
             End Using
         Next
         Assert.Equal(1, Dcount("categories", "id=1"))
@@ -275,6 +300,54 @@ Public Class ItemsTests
         Dim g As DataGridView = Grid(l)
         Assert.Equal(5, g.Rows.Count)
         Assert.All(g.Rows.Cast(Of DataGridViewRow), Sub(r) Assert.Equal("alpha", r.Cells(4).Value))
+    End Sub
+
+    <Fact>
+    Public Sub CountIsDeletedFromItsRowMenu()
+        PosDb.Run("INSERT INTO itemcount (id, countdate, comment, status) VALUES (7001, NOW(), 'a', 0), (7002, NOW() - INTERVAL 1 DAY, 'b', 0);" &
+                  "INSERT INTO itemcounting (cid, itemid, qty) VALUES (7001, 1, 2), (7002, 1, 3);")
+        Dim l As New CountList
+        l.Reload(1, "")
+        Using da As New DialogAnswerer(AddressOf Yes)
+            RightClick(Grid(l), 0, "Delete")
+        End Using
+        ' the count under the mouse goes with its lines; the other stays
+        Assert.Equal("7002", Dlookup("GROUP_CONCAT(id)", "itemcount", "").ToString)
+        Assert.Equal("7002", Dlookup("GROUP_CONCAT(cid)", "itemcounting", "").ToString)
+    End Sub
+
+    <Fact>
+    Public Sub VariantValueIsEditedAndVariantDeletedFromTheirRowMenus()
+        PosDb.Run("DELETE FROM variant; DELETE FROM variant_value; INSERT INTO variant (var_id, var_name) VALUES (7001, 'Size');" &
+                  "INSERT INTO variant_value (val_id, value, variant_var_id) VALUES (7001, 'S', 7001), (7002, 'M', 7001);")
+        Dim shown As String = ""
+        Using f As New Select_Variant,
+              da1 As New DialogAnswer(Of variant_values)(Sub(v)
+                                                          RightClick(Grid(v), 1, "Edit Value")
+                                                          CType(v.Controls.Find("button1", True)(0), Button).PerformClick()
+                                                      End Sub),
+              da2 As New DialogAnswer(Of AddVariantValue)(Sub(a)
+                                                           shown = a.value
+                                                           a.Controls.Find("textBox1", True)(0).Text = "Medium"
+                                                           CType(a.Controls.Find("button1", True)(0), Button).PerformClick()
+                                                       End Sub)
+            f.Show()
+            Dim g As DataGridView = Grid(f)
+            Dim loaded = Sub()
+                             Dim t As Date = Now.AddSeconds(10)
+                             While g.Rows.Count = 0 AndAlso Now < t : Application.DoEvents() : End While
+                         End Sub
+            loaded()
+            RightClick(g, 0, "Variant Values")
+            Assert.Equal("M", shown)
+            Assert.Equal("Medium", Dlookup("value", "variant_value", "val_id=7002").ToString)
+            loaded()
+            Using da3 As New DialogAnswerer(AddressOf Yes)
+                RightClick(g, 0, "Delete Variant")
+            End Using
+        End Using
+        Assert.Equal(0, Dcount("variant", ""))
+        Assert.Equal(0, Dcount("variant_value", ""))
     End Sub
 
     <Fact>

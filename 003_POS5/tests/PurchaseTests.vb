@@ -123,10 +123,16 @@ Public Class PurchaseTests
         Assert.Equal(2, g.Rows.Count)
         Dim types = g.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1).Value.ToString).OrderBy(Function(x) x).ToList()
         Assert.Equal({"purchase", "sale"}, types)
-        Dim d As New SaleHistory
-        d.ID = p.LastRecID
-        d.transType = "purchase"
-        d.LoadDetail()
-        Assert.Equal(8D, CDec(d.Rows.Rows(0)("price")))
+        ' a right click on the purchase row, View Detail: SaleHistory shows that purchase
+        Dim shown As String = "", price As Decimal = 0
+        Using da As New DialogAnswer(Of SaleHistory)(Sub(d)
+                                                      shown = d.transType & d.ID
+                                                      price = CDec(d.Rows.Rows(0)("price"))
+                                                      d.Close()
+                                                  End Sub)
+            RightClick(g, g.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(1).Value = "purchase").Index, "View Detail")
+        End Using
+        Assert.Equal("purchase" & p.LastRecID, shown)
+        Assert.Equal(8D, price)
     End Sub
 End Class
