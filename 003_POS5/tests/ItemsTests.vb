@@ -26,14 +26,15 @@ Public Class DialogAnswer(Of T As Form)
 End Class
 
 ''' <summary>A right click as Mono's grid gets it: its own mouse events move onto row r of g and press the
-''' right button (g's page is shown first); then the menu the grid holds clicks its item named item.</summary>
+''' right button (g's page is shown for it); then the menu the grid holds clicks its item named item.</summary>
 Public Module GridMouse
     Public Sub RightClick(ByVal g As DataGridView, ByVal r As Integer, ByVal item As String)
+        Dim f As Form = Nothing
         If g.FindForm() Is Nothing Then
             Dim top As Control = g
             While top.Parent IsNot Nothing : top = top.Parent : End While
             top.Dock = DockStyle.Fill
-            Dim f As New Form With {.Size = New Drawing.Size(1000, 700)}
+            f = New Form With {.Size = New Drawing.Size(1000, 700)}
             f.Controls.Add(top)
             f.Show()
         End If
@@ -43,6 +44,7 @@ Public Module GridMouse
                 {New MouseEventArgs(If(m = "OnMouseDown", MouseButtons.Right, MouseButtons.None), 0, b.X + b.Width \ 2, b.Y + b.Height \ 2, 0)})
         Next
         g.ContextMenuStrip.Items.Cast(Of ToolStripItem).First(Function(x) x.Text = item).PerformClick()
+        If f IsNot Nothing Then f.Controls.Clear() : f.Dispose()
     End Sub
 
     ''' <summary>Answers a message box (a modal form) with its Yes or OK button.</summary>
