@@ -115,12 +115,30 @@ Public Class ItemsTests
             f.pricing.ComboBox1SelectionChangeCommitted(Nothing, Nothing)
             f.pricing.textBox6.Text = "0.50"
             f.pricing.textBox7.Text = "1"
+            ' units are picked in the grid's list as a user picks them; moving on ends the edit
             Dim g = f.pricing.metroDatagridview1
-            g.Rows(0).Cells(1).Value = 2
+            Dim pick = Sub(unit As String)
+                           g.CurrentCell = g.Rows(0).Cells(1)
+                           g.BeginEdit(True)
+                           Dim cb = CType(g.EditingControl, ComboBox)
+                           cb.SelectedIndex = cb.FindStringExact(unit)
+                           f.pricing.EC_SelectedValueChangeCommitted(cb, Nothing)
+                           g.CurrentCell = g.Rows(0).Cells(2)
+                       End Sub
+            ' a unit made with <Add New Unit> is offered at once
+            Using da As New DialogAnswer(Of New_Unit)(Sub(n)
+                                                         n.textBox1.Text = "crate"
+                                                         n.Button1Click(Nothing, Nothing)
+                                                     End Sub)
+                pick("<Add New Unit>")
+            End Using
+            pick("crate")
+            Assert.Equal("crate", g.Rows(0).Cells(1).FormattedValue)
+            pick("box")
+            Assert.Equal("box", g.Rows(0).Cells(1).FormattedValue)
             g.Rows(0).Cells(2).Value = "12"
             g.Rows(0).Cells(3).Value = "10"
             g.Rows(0).Cells(4).Value = "9"
-            f.pricing.MetroDatagridview1CellEndEdit(Nothing, Nothing)
             f.pricing.LoadDefaultUnits()
             f.pricing.comboBox2.SelectedValue = "2"
             f.pricing.comboBox3.SelectedValue = "2"
@@ -143,6 +161,7 @@ Public Class ItemsTests
             f.Edit = True
             f.Show()
             Assert.Equal(2, CInt(f.pricing.metroDatagridview1.Rows(0).Cells(1).Value))
+            Assert.Equal("box", f.pricing.metroDatagridview1.Rows(0).Cells(1).FormattedValue)
             Assert.Equal("2", f.pricing.comboBox2.SelectedValue.ToString)
         End Using
         Dim s As New sitem(Nothing)
@@ -213,6 +232,44 @@ Public Class ItemsTests
             Assert.Equal(7, CInt(g.Rows(1).Cells(4).Value))
             Assert.Equal(12, CInt(g.Rows(2).Cells(4).Value))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub HistoryOfAnItemAddedWithStockEndsAtItsQuantityOnHand()
+        Dim id As Integer
+        Using f As New Inventory
+            f.Show()
+            f.textBox3.Text = "Glue"
+            f.textBox6.Text = "42"
+            f.Button1Click(Nothing, Nothing)
+            id = f.ID
+        End Using
+        Using f As New Inventory
+            f.ID = id
+            f.Edit = True
+            f.Show()
+            Dim g As DataGridView = Grid(f.history, "metroDatagridview1")
+            Assert.Equal(42, CInt(g.Rows(g.Rows.Count - 1).Cells(4).Value))
+            Assert.Equal(42D, xVal(f.textBox6.Text))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SecondProfilesBasePriceIsShownAndKeptBySave()
+        PosDb.Run("INSERT INTO price_profile (id, profile) VALUES (1, 'Retail'), (2, 'Wholesale');" &
+                  "INSERT INTO items (id, i_name, base_unit, up) VALUES (7001, 'Soap', 1, 5);" &
+                  "INSERT INTO profile_basic (items_id, price_profile_id, min_price, up) VALUES (7001, 1, 0, 5), (7001, 2, 3, 4);")
+        Using f As New Inventory
+            f.ID = 7001
+            f.Edit = True
+            f.Show()
+            f.pricing.Profile_List.CurrentCell = f.pricing.Profile_List.Rows(1).Cells(1)
+            Assert.Equal(4D, xVal(f.pricing.textBox7.Text))
+            f.Button1Click(Nothing, Nothing)
+            Assert.True(f.OK)
+        End Using
+        Assert.Equal(4D, Num("SELECT up FROM profile_basic WHERE items_id=7001 AND price_profile_id=2"))
+        Assert.Equal(3D, Num("SELECT min_price FROM profile_basic WHERE items_id=7001 AND price_profile_id=2"))
     End Sub
 
     <Fact>
@@ -287,6 +344,36 @@ Public Class ItemsTests
             Assert.Equal("2001-01-01", f.dataGridView1.Rows(0).Cells(2).Value)
             CType(f.Controls.Find("button1", True)(0), Button).PerformClick()
             Assert.True(f.OK)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExpiryIndicatorShowsTheCountAndItsMenuOpensTheList()
+        PosDb.Run("INSERT INTO items (id, i_name) VALUES (7001, 'Milk');" &
+                  "INSERT INTO item_expiry (item_id, exp_date, qty) VALUES (7001, '2001-01-01', 2), (7001, '2002-01-01', 3);")
+        EngLang.Clear()
+        Using mf As New MainForm()
+            fx.Use()
+            mForm = mf
+            Dim lbl As Label = CType(mf.Controls.Find("ExpiredLabel", True)(0), Label)
+            lbl.Parent.Controls.Remove(lbl) ' so that Visible is its own, MainForm being unshown
+            mf.GetExpiredItemsNumber()
+            mf.ExpiryTimerTick(Nothing, Nothing)
+            Assert.True(lbl.Visible)
+            Assert.StartsWith("5 ", lbl.Text)
+            ' its menu's Expired Items opens the list; once none are left the indicator hides
+            Dim listed As Integer = -1
+            Using da As New DialogAnswer(Of expiredItems)(Sub(x)
+                                                             listed = x.dataGridView1.Rows.Count
+                                                             PosDb.Run("UPDATE item_expiry SET qty = 0;")
+                                                             CType(x.Controls.Find("button1", True)(0), Button).PerformClick()
+                                                         End Sub)
+                lbl.ContextMenuStrip.Items(0).PerformClick()
+            End Using
+            Assert.Equal(2, listed)
+            mf.ExpiryTimerTick(Nothing, Nothing)
+            Assert.False(lbl.Visible)
+            lbl.Dispose()
         End Using
     End Sub
 End Class

@@ -90,6 +90,8 @@ Public Class Inventory
         pricing.PriceList.Rows(0)("mup1") = r("min_price")
         If r("base_unit") IsNot DBNull.Value Then
             pricing.comboBox1.SelectedValue = r("base_unit").ToString
+            ' Row 0 is the base unit: with it set, LoadUnitsofMeasure fills each profile's base prices.
+            pricing.PriceList.Rows(0)("uom") = r("base_unit")
             ' The unit column must hold its list before the saved units are put in the grid.
             pricing.UpdateCombos()
             pricing.LoadUnitsofMeasure()
@@ -276,6 +278,11 @@ Public Class Inventory
                 cn.Command.ExecuteNonQuery()
                 If Not Edit Then
                     ID = CInt(cn.Command.LastInsertedId)
+                    ' The opening stock is a closed stock count, which the item's history reads.
+                    cn.Command.CommandText = "INSERT INTO itemcount (countdate, comment, employee, status) VALUES (NOW(), 'Opening stock', @17, TRUE); INSERT INTO itemcounting (cid, itemid, qoh, qty) VALUES (LAST_INSERT_ID(), @18, 0, @15);"
+                    cn.AddParameter("@17", MySqlDbType.Int32, 11, EmpID)
+                    cn.AddParameter("@18", MySqlDbType.Int32, 11, ID)
+                    If xVal(textBox6.Text) <> 0 Then cn.Command.ExecuteNonQuery()
                     If MultiStore Then cn.ExecuteTransaction("INSERT INTO items_qty (itemid, locid, lqoh) VALUES (" & ID & ", 1, " & DBVAL(textBox6.Text, "") & ");")
                 End If
                 ' Units of measure other than the base unit: PriceList rows 1 on, profile 1 prices.

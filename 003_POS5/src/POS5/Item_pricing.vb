@@ -334,6 +334,12 @@ Public Class Item_pricing
         End If
     End Sub
     Public Sub MetroDatagridview1CellEndEdit(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles metroDatagridview1.CellEndEdit
+        ' Mono's combo cell keeps the chosen unit's shown name ("" for none) as its value; .NET keeps its id.
+        Dim v As Object = metroDatagridview1.Rows(e.RowIndex).Cells(1).Value
+        If e.ColumnIndex = 1 AndAlso TypeOf v Is String Then
+            Dim u As DataRow() = CDT.Select("dm='" & v.ToString.Replace("'", "''") & "'")
+            metroDatagridview1.Rows(e.RowIndex).Cells(1).Value = If(u.Length > 0, u(0)("vm"), DBNull.Value)
+        End If
         CheckCreate()
         CacheProfile()
     End Sub
@@ -368,6 +374,22 @@ Public Class Item_pricing
         C.DataSource = CDT.Copy
         C.ValueMember = "vm"
         C.DisplayMember = "dm"
+        ' Mono gives the list only to rows added later; .NET gives it to every cell of the column.
+        For Each r As DataGridViewRow In metroDatagridview1.Rows
+            Dim cc As DataGridViewComboBoxCell = DirectCast(r.Cells(1), DataGridViewComboBoxCell)
+            cc.DataSource = C.DataSource
+            cc.ValueMember = "vm"
+            cc.DisplayMember = "dm"
+        Next
+    End Sub
+    Public Sub MetroDatagridview1CellFormatting(sender As System.Object, e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles metroDatagridview1.CellFormatting
+        ' Mono's combo cell shows its value, the unit id; .NET has already put the unit's name here.
+        For Each r As DataRow In CDT.Rows
+            If e.ColumnIndex = 1 AndAlso r("vm").Equals(e.Value) Then
+                e.Value = r("dm")
+                e.FormattingApplied = True
+            End If
+        Next
     End Sub
     Public Sub EC_SelectedValueChangeCommitted(sender As System.Object, e As System.EventArgs)
         Try
@@ -399,6 +421,8 @@ Public Class Item_pricing
                 ' and method.
                 RemoveHandler combo.SelectionChangeCommitted, New EventHandler(AddressOf EC_SelectedValueChangeCommitted)
                 AddHandler combo.SelectionChangeCommitted, New EventHandler(AddressOf EC_SelectedValueChangeCommitted)
+                ' Mono does not select the cell's unit in the list it opens; .NET already has.
+                If TypeOf metroDatagridview1.CurrentCell.Value Is Integer Then combo.SelectedValue = metroDatagridview1.CurrentCell.Value
             End If
         Catch ex As Exception
         End Try
@@ -406,8 +430,10 @@ Public Class Item_pricing
 
     Public Sub MetroDatagridview1DataError(sender As System.Object, e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles metroDatagridview1.DataError
         ' Any data error, such as a unit id missing from the combo list, blanks the unit cell
-        ' instead of showing the grid's error dialog.
-        metroDatagridview1.Rows.Item(e.RowIndex).Cells(1).Value = DBNull.Value
+        ' instead of showing the grid's error dialog. Mono fails to commit a unit chosen over a unit id
+        ' (it parses the shown name as an id): the chosen unit is kept.
+        Dim combo As ComboBox = TryCast(metroDatagridview1.EditingControl, ComboBox)
+        metroDatagridview1.Rows.Item(e.RowIndex).Cells(1).Value = If(combo IsNot Nothing AndAlso e.Context = DataGridViewDataErrorContexts.Commit, combo.SelectedValue, DBNull.Value)
         '  ignore error
     End Sub
     Dim fp As Boolean = True

@@ -57,6 +57,7 @@ Partial Class MainForm
         Me.label2 = New System.Windows.Forms.Label()
         Me.panel5 = New System.Windows.Forms.Panel()
         Me.OnlineLabel = New System.Windows.Forms.Label()
+        Me.ExpiredLabel = New System.Windows.Forms.Label()
         Me.label7 = New System.Windows.Forms.Label()
         Me.label6 = New System.Windows.Forms.Label()
         Me.pictureBox3 = New System.Windows.Forms.PictureBox()
@@ -514,6 +515,7 @@ Partial Class MainForm
         'panel5
         '
         Me.panel5.Controls.Add(Me.OnlineLabel)
+        Me.panel5.Controls.Add(Me.ExpiredLabel)
         Me.panel5.Controls.Add(Me.label7)
         Me.panel5.Controls.Add(Me.label6)
         Me.panel5.Controls.Add(Me.pictureBox3)
@@ -537,6 +539,18 @@ Partial Class MainForm
         Me.OnlineLabel.Size = New System.Drawing.Size(29, 24)
         Me.OnlineLabel.TabIndex = 8
         Me.OnlineLabel.Text = ChrW(&HF045)
+        '
+        'ExpiredLabel
+        '
+        Me.ExpiredLabel.AutoSize = True
+        Me.ExpiredLabel.BackColor = System.Drawing.Color.Red
+        Me.ExpiredLabel.ContextMenuStrip = Me.ItemStatusCMS
+        Me.ExpiredLabel.Font = New System.Drawing.Font("Calibri Light", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ExpiredLabel.ForeColor = System.Drawing.Color.White
+        Me.ExpiredLabel.Location = New System.Drawing.Point(220, 5)
+        Me.ExpiredLabel.Name = "ExpiredLabel"
+        Me.ExpiredLabel.TabIndex = 9
+        Me.ExpiredLabel.Visible = False
         '
         'label7
         '
@@ -713,5 +727,6 @@ Partial Class MainForm
     Private WithEvents panel1 As System.Windows.Forms.Panel
     Friend WithEvents Label11 As System.Windows.Forms.Label
     Friend WithEvents OnlineLabel As System.Windows.Forms.Label
+    Friend WithEvents ExpiredLabel As System.Windows.Forms.Label
 End Class
 End Namespace

@@ -440,6 +440,8 @@ Partial Public Class MainForm
                         cn.DataReader.Read()
                         If cn.DataReader("cnt") IsNot DBNull.Value Then
                             NumberOfExpiredItems = CInt(cn.DataReader("cnt"))
+                        Else
+                            NumberOfExpiredItems = 0
                         End If
                     Else
                         NumberOfExpiredItems = 0
@@ -1252,8 +1254,10 @@ Partial Public Class MainForm
     End Sub
     Public Sub ExpiryTimerTick(ByVal sender As Object, ByVal e As EventArgs) Handles ExpiryTimer.Tick
         If NumberOfExpiredItems > 0 Then
+            ExpiredLabel.Text = NumberOfExpiredItems & " expired item(s)"
+            ExpiredLabel.Visible = True
         Else
-
+            ExpiredLabel.Visible = False
         End If
 
     End Sub
