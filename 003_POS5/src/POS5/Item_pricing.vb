@@ -421,8 +421,8 @@ Public Class Item_pricing
                 ' and method.
                 RemoveHandler combo.SelectionChangeCommitted, New EventHandler(AddressOf EC_SelectedValueChangeCommitted)
                 AddHandler combo.SelectionChangeCommitted, New EventHandler(AddressOf EC_SelectedValueChangeCommitted)
-                ' Mono does not select the cell's unit in the list it opens; .NET already has.
-                If TypeOf metroDatagridview1.CurrentCell.Value Is Integer Then combo.SelectedValue = metroDatagridview1.CurrentCell.Value
+                ' Mono does not select the cell's unit (or none) in the list it opens; .NET already has.
+                If TypeOf metroDatagridview1.CurrentCell.Value Is Integer Then combo.SelectedValue = metroDatagridview1.CurrentCell.Value Else combo.SelectedIndex = -1
             End If
         Catch ex As Exception
         End Try
