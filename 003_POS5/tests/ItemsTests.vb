@@ -256,20 +256,23 @@ Public Class ItemsTests
 
     <Fact>
     Public Sub SecondProfilesBasePriceIsShownAndKeptBySave()
+        ' Soap has a base unit, Rope none
         PosDb.Run("INSERT INTO price_profile (id, profile) VALUES (1, 'Retail'), (2, 'Wholesale');" &
-                  "INSERT INTO items (id, i_name, base_unit, up) VALUES (7001, 'Soap', 1, 5);" &
-                  "INSERT INTO profile_basic (items_id, price_profile_id, min_price, up) VALUES (7001, 1, 0, 5), (7001, 2, 3, 4);")
-        Using f As New Inventory
-            f.ID = 7001
-            f.Edit = True
-            f.Show()
-            f.pricing.Profile_List.CurrentCell = f.pricing.Profile_List.Rows(1).Cells(1)
-            Assert.Equal(4D, xVal(f.pricing.textBox7.Text))
-            f.Button1Click(Nothing, Nothing)
-            Assert.True(f.OK)
-        End Using
-        Assert.Equal(4D, Num("SELECT up FROM profile_basic WHERE items_id=7001 AND price_profile_id=2"))
-        Assert.Equal(3D, Num("SELECT min_price FROM profile_basic WHERE items_id=7001 AND price_profile_id=2"))
+                  "INSERT INTO items (id, i_name, base_unit, up) VALUES (7001, 'Soap', 1, 5), (7002, 'Rope', NULL, 5);" &
+                  "INSERT INTO profile_basic (items_id, price_profile_id, min_price, up) VALUES (7001, 1, 0, 5), (7001, 2, 3, 4), (7002, 1, 0, 5), (7002, 2, 3, 4);")
+        For Each id As Integer In {7001, 7002}
+            Using f As New Inventory
+                f.ID = id
+                f.Edit = True
+                f.Show()
+                f.pricing.Profile_List.CurrentCell = f.pricing.Profile_List.Rows(1).Cells(1)
+                Assert.Equal(4D, xVal(f.pricing.textBox7.Text))
+                f.Button1Click(Nothing, Nothing)
+                Assert.True(f.OK)
+            End Using
+            Assert.Equal(4D, Num("SELECT up FROM profile_basic WHERE price_profile_id=2 AND items_id=" & id))
+            Assert.Equal(3D, Num("SELECT min_price FROM profile_basic WHERE price_profile_id=2 AND items_id=" & id))
+        Next
     End Sub
 
     <Fact>

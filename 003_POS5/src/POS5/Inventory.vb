@@ -88,10 +88,10 @@ Public Class Inventory
         pricing.textBox6.Text = r("cp").ToString
         pricing.PriceList.Rows(0)("up1") = r("up")
         pricing.PriceList.Rows(0)("mup1") = r("min_price")
+        ' Row 0 is the base unit (0 for none): with it set, LoadUnitsofMeasure fills each profile's base prices.
+        pricing.PriceList.Rows(0)("uom") = If(r("base_unit") Is DBNull.Value, 0, r("base_unit"))
         If r("base_unit") IsNot DBNull.Value Then
             pricing.comboBox1.SelectedValue = r("base_unit").ToString
-            ' Row 0 is the base unit: with it set, LoadUnitsofMeasure fills each profile's base prices.
-            pricing.PriceList.Rows(0)("uom") = r("base_unit")
             ' The unit column must hold its list before the saved units are put in the grid.
             pricing.UpdateCombos()
             pricing.LoadUnitsofMeasure()
@@ -101,6 +101,7 @@ Public Class Inventory
             pricing.metroDatagridview1.Enabled = True
             pricing.CheckCreate()
         Else
+            pricing.LoadUnitsofMeasure()
             pricing.metroDatagridview1.Enabled = False
         End If
         pricing.textBox7.Text = pricing.PriceList.Rows(0)("up1").ToString
