@@ -88,6 +88,8 @@ Public Class Inventory
         pricing.textBox6.Text = r("cp").ToString
         pricing.PriceList.Rows(0)("up1") = r("up")
         pricing.PriceList.Rows(0)("mup1") = r("min_price")
+        ' Row 0 is the base unit (0 for none): with it set, LoadUnitsofMeasure fills each profile's base prices.
+        pricing.PriceList.Rows(0)("uom") = If(r("base_unit") Is DBNull.Value, 0, r("base_unit"))
         If r("base_unit") IsNot DBNull.Value Then
             pricing.comboBox1.SelectedValue = r("base_unit").ToString
             ' The unit column must hold its list before the saved units are put in the grid.
@@ -99,6 +101,7 @@ Public Class Inventory
             pricing.metroDatagridview1.Enabled = True
             pricing.CheckCreate()
         Else
+            pricing.LoadUnitsofMeasure()
             pricing.metroDatagridview1.Enabled = False
         End If
         pricing.textBox7.Text = pricing.PriceList.Rows(0)("up1").ToString
@@ -276,6 +279,11 @@ Public Class Inventory
                 cn.Command.ExecuteNonQuery()
                 If Not Edit Then
                     ID = CInt(cn.Command.LastInsertedId)
+                    ' The opening stock is a closed stock count, which the item's history reads.
+                    cn.Command.CommandText = "INSERT INTO itemcount (countdate, comment, employee, status) VALUES (NOW(), 'Opening stock', @17, TRUE); INSERT INTO itemcounting (cid, itemid, qoh, qty) VALUES (LAST_INSERT_ID(), @18, 0, @15);"
+                    cn.AddParameter("@17", MySqlDbType.Int32, 11, EmpID)
+                    cn.AddParameter("@18", MySqlDbType.Int32, 11, ID)
+                    If xVal(textBox6.Text) <> 0 Then cn.Command.ExecuteNonQuery()
                     If MultiStore Then cn.ExecuteTransaction("INSERT INTO items_qty (itemid, locid, lqoh) VALUES (" & ID & ", 1, " & DBVAL(textBox6.Text, "") & ");")
                 End If
                 ' Units of measure other than the base unit: PriceList rows 1 on, profile 1 prices.
