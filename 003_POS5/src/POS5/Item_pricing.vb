@@ -384,10 +384,12 @@ Public Class Item_pricing
     End Sub
     Public Sub MetroDatagridview1CellFormatting(sender As System.Object, e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles metroDatagridview1.CellFormatting
         ' Mono's combo cell shows its value, the unit id; .NET has already put the unit's name here.
+        If e.ColumnIndex <> 1 Then Return
         For Each r As DataRow In CDT.Rows
-            If e.ColumnIndex = 1 AndAlso r("vm").Equals(e.Value) Then
+            If r("vm").Equals(e.Value) Then
                 e.Value = r("dm")
                 e.FormattingApplied = True
+                Exit For
             End If
         Next
     End Sub
