@@ -292,9 +292,9 @@ Public Module Module1
     End Function
 
     ''' <summary>
-    ''' Page units per unit of a string's own layout rectangle: 1, but 100/72 on Mono's printer
-    ''' Graphics (a PostScript surface, its visible clip empty), which places shapes and the
-    ''' transform in the page unit (1/100 inch) but the string's rectangle in points.
+    ''' Page units per unit of a string's own layout rectangle and font: 1, but 100/72 on Mono's
+    ''' printer Graphics (a PostScript surface, its visible clip empty), which places shapes and
+    ''' the transform in the page unit (1/100 inch) but the string's rectangle and font in points.
     ''' </summary>
     Private Function TextUnit(ByVal g As Graphics) As Single
         If Type.GetType("Mono.Runtime") Is Nothing OrElse g.PageUnit <> GraphicsUnit.Display OrElse g.VisibleClipBounds.Width > 0 Then Return 1
@@ -305,15 +305,17 @@ Public Module Module1
         If txt = "" OrElse s.TxtFont Is Nothing Then Return
         Dim u As Single = TextUnit(g)
         Using br As New SolidBrush(s.TxtColor)
-            ' Placed by the transform, which every Graphics scales as it scales shapes.
+            ' Placed (and on Mono's printer Graphics sized) by the transform, which every Graphics scales as it scales shapes.
             Dim st As Drawing2D.GraphicsState = g.Save
             If s.TxtDirection = Shape.TxtDirectn.BottomToTop Then
                 g.TranslateTransform(R.X, R.Bottom)
                 g.RotateTransform(-90)
-                g.DrawString(txt, s.TxtFont, br, New RectangleF(0, 0, R.Height / u, R.Width / u), TextFormat(s))
+                g.ScaleTransform(1 / u, 1 / u)
+                g.DrawString(txt, s.TxtFont, br, New RectangleF(0, 0, R.Height, R.Width), TextFormat(s))
             Else
                 g.TranslateTransform(R.X, R.Y)
-                g.DrawString(txt, s.TxtFont, br, New RectangleF(0, 0, R.Width / u, R.Height / u), TextFormat(s))
+                g.ScaleTransform(1 / u, 1 / u)
+                g.DrawString(txt, s.TxtFont, br, New RectangleF(0, 0, R.Width, R.Height), TextFormat(s))
             End If
             g.Restore(st)
         End Using

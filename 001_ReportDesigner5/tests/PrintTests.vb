@@ -96,6 +96,8 @@ Public Class PrintTests
         onPage.Inflate(2, 2)
         Dim x1 As Single = Val(w.Groups(1).Value), y1 As Single = Val(w.Groups(2).Value)
         Assert.True(onPage.Contains(New RectangleF(x1, y1, Val(w.Groups(3).Value) - x1, Val(w.Groups(4).Value) - y1)), onPage.ToString & " " & w.Value)
+        ' In Arial 10 "Boxed" is about 27 pt wide as the preview shows it, 38 at 100/72 of its size.
+        Assert.InRange(Val(w.Groups(3).Value) - x1, 24, 30)
     End Sub
 
     <Fact>
