@@ -296,7 +296,7 @@ Public Module Module1
     ''' printer Graphics (a PostScript surface, its visible clip empty), which places shapes and
     ''' the transform in the page unit (1/100 inch) but the string's rectangle and font in points.
     ''' </summary>
-    Private Function TextUnit(ByVal g As Graphics) As Single
+    Public Function TextUnit(ByVal g As Graphics) As Single
         If Type.GetType("Mono.Runtime") Is Nothing OrElse g.PageUnit <> GraphicsUnit.Display OrElse g.VisibleClipBounds.Width > 0 Then Return 1
         Return 100 / 72
     End Function

@@ -1264,6 +1264,8 @@ Partial Public Class settings
         Using pd As New PrintDocument
             If myPrinter <> "" Then pd.PrinterSettings.PrinterName = myPrinter
             AddHandler pd.PrintPage, Sub(s As Object, ev As PrintPageEventArgs)
+                                         Dim u As Single = ReportDesigner5.TextUnit(ev.Graphics)
+                                         ev.Graphics.ScaleTransform(1 / u, 1 / u)
                                          Dim y As Single = ev.MarginBounds.Top
                                          Dim lh As Single = Font.GetHeight(ev.Graphics)
                                          While n < lines.Count AndAlso y + lh <= ev.MarginBounds.Bottom
