@@ -413,6 +413,18 @@ Public Class ItemsTests
     End Sub
 
     <Fact>
+    Public Sub VariantValueDeletedInTheDialogIsGoneOnSave()
+        PosDb.Run("DELETE FROM variant_value; INSERT INTO variant_value (val_id, value, variant_var_id) VALUES (7001, 'S', 7001), (7002, 'M', 7001);")
+        Using v As New variant_values With {.varID = 7001}, da As New DialogAnswerer(AddressOf Yes)
+            v.Show()
+            RightClick(Grid(v), 0, "Delete Value")
+            CType(v.Controls.Find("button1", True)(0), Button).PerformClick()
+        End Using
+        Assert.Equal("M", Dlookup("value", "variant_value", "variant_var_id=7001").ToString)
+        Assert.Equal(1, Dcount("variant_value", ""))
+    End Sub
+
+    <Fact>
     Public Sub ExpiredItemsListsOnlyPastBatchesWithStock()
         PosDb.Run("INSERT INTO items (id, i_name) VALUES (7001, 'Milk');" &
                   "INSERT INTO item_expiry (item_id, exp_date, qty) VALUES (7001, '2001-01-01', 2), (7001, '2002-01-01', 0), (7001, '2099-01-01', 6);")

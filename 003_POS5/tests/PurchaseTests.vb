@@ -118,6 +118,18 @@ Public Class PurchaseTests
     End Sub
 
     <Fact>
+    Public Sub PastMonthKeyedOnALinesExpiryDateIsRefused()
+        Dim h As New PurchaseHolder
+        Assert.True(h._purchase.ScanItem("D4"))
+        Dim d As DateTimePicker = h._purchase.panel1.Controls.Cast(Of sitem).Single().ExpDate
+        ' the user's keys: Right to the year, Right to the month, Down a month back
+        For Each k As Keys In {Keys.Right, Keys.Right, Keys.Down}
+            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(d, {New KeyEventArgs(k)})
+        Next
+        Assert.Equal(Today.AddDays(1), d.Value)
+    End Sub
+
+    <Fact>
     Public Sub ContactHistoryListsItsSaleAndPurchase()
         Dim c As New customers
         Dim id As Integer = AddContact(c, "Both", True)

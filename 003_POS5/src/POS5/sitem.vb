@@ -39,6 +39,7 @@ Public Class sitem
 	Public selectedUnit As Integer = -1
     Public Has_Expiry_date As Boolean = False
 	Dim exdchanged As Boolean = True
+	Dim expMin As Date = Today.AddDays(1)
 	Public Sub New(ByVal sp As Object)
 		' This call is required by the designer.
 		InitializeComponent()
@@ -49,7 +50,9 @@ Public Class sitem
         textBox1.Location = New Point(438, 9)
         textBox1.Visible = true
         unit.Visible = False
-        ExpDate.MinDate = Today.AddDays(1)
+        ' Mono's picker throws on a keyed or picked date before its MinDate, which Windows refuses: there
+        ' ExpDateValueChanged refuses it.
+        If Type.GetType("Mono.Runtime") Is Nothing Then ExpDate.MinDate = expMin Else ExpDate.Value = expMin
         Item_Description.Text = ""
 		' Edit and return are each gated by their own SecurityVal index.
 		button5.Enabled = SecurityVal(4)
@@ -443,6 +446,9 @@ Public Class sitem
         button1.Region = New Region(gp)
     End Sub
     Sub QtyKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles qty.KeyPress
+    End Sub
+    Sub ExpDateValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ExpDate.ValueChanged
+        If ExpDate.Value < expMin Then ExpDate.Value = expMin
     End Sub
     ''' <summary>
     ''' Both the date button and the arrow open the batch menu just below the date button.

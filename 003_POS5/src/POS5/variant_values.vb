@@ -21,6 +21,10 @@ Public Partial Class variant_values
     ''' Last data cell the mouse entered; Edit and Delete act on its RowIndex.
     ''' </summary>
     Private pp As DataGridViewCellEventArgs = Nothing
+    ''' <summary>
+    ''' Saved values removed with Delete Value; Save deletes them.
+    ''' </summary>
+    Private deleted As New List(Of Integer)
     Public Sub Variant_valuesLoad(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         Using cn As New LNBase
             Try
@@ -75,6 +79,12 @@ Public Partial Class variant_values
                     End If
                     r = Nothing
                 Next
+                For Each vid As Integer In deleted
+                    cn.Command.CommandText = "DELETE FROM variant_value WHERE val_id=@1;"
+                    cn.AddParameter("@1", MySqlDbType.Int32, 11, vid)
+                    cn.Command.ExecuteNonQuery()
+                    cn.Command.Parameters.Clear()
+                Next
                 cn.CommitTransaction()
                 success = True
             Catch ex As Exception
@@ -96,6 +106,7 @@ Public Partial Class variant_values
     Private Sub DeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DeToolStripMenuItem.Click
         Dim ln As Integer = pp.RowIndex
         If MsgBox("Are you sure you want to remove '" & dataGridView1.Rows(ln).Cells(1).Value & "' from the list?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+            If dataGridView1.Rows(ln).Cells(0).Value > 0 Then deleted.Add(dataGridView1.Rows(ln).Cells(0).Value)
             dataGridView1.Rows.RemoveAt(ln)
         End If
     End Sub
