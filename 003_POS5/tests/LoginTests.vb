@@ -336,4 +336,15 @@ Public Class LoginTests
         Assert.False(lg.Authenticate("admin", "secret"))
         Assert.True(lg.Authenticate("admin", "n3w"))
     End Sub
+
+    <Fact>
+    Public Sub TheBackupCheckFindsARunningPOSBackup()
+        ' started as MainForm starts it: under Mono the process is mono's
+        Dim bk As Process = Process.Start(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "POS_Backup.exe"))
+        Try
+            Assert.True(MainForm.BackupRunning())
+        Finally
+            bk.Kill()
+        End Try
+    End Sub
 End Class

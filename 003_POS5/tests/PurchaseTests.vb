@@ -184,4 +184,19 @@ Public Class PurchaseTests
             MultiStore = False
         End Try
     End Sub
+
+    <Fact>
+    Public Sub MoveInsListOnlyMovesIntoLocation1()
+        ' MoveOut's finalize writes the move in with locid = its destination; one saved on this page keeps location 1
+        PosDb.Run("DELETE FROM locations WHERE id <> 1; INSERT INTO locations (id, storename) VALUES (2,'Shop');" &
+                  "INSERT INTO purchase_orders (id, supp_id, `date`, total, held, trans_type, locid) VALUES (1, 1, NOW(), 8, FALSE, 'move', 2), (2, 2, NOW(), 8, TRUE, 'move', 1);")
+        MultiStore = True
+        Try
+            Dim h As New PurchaseHolder
+            h.Switch(3, -1, True)
+            Assert.Equal({2}, h._held.Rows.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("id"))))
+        Finally
+            MultiStore = False
+        End Try
+    End Sub
 End Class

@@ -244,6 +244,35 @@ Public Class SalesTests
         Assert.Equal(10D, Num("SELECT qoh FROM items WHERE id = 1"))
         Assert.Equal(0D, Num("SELECT COUNT(*) FROM purchase_orders"))
     End Sub
+
+    <Fact>
+    Public Sub CancelledFinalizeLeavesANewMove()
+        PosDb.Run("INSERT INTO sales_orders (id, cust_id, `date`, total, held, trans_type, locid) VALUES (7, 2, NOW(), 8, TRUE, 'move', 1);" &
+                  "INSERT INTO sales (items_id, description, qty, up, amount, rec_id, ext_qty) VALUES (1, 'Pen', 1, 8, 8, 7, 1);")
+        MultiStore = True
+        Dim h As New SalesHolder
+        Dim m As MoveOut = h._MoveOut
+        Try
+            h.Switch(5)
+            m.LoadRec(7, True)
+            ' Mono's message box keeps its text in msgbox_text
+            Dim msg As String = ""
+            Using New DialogAnswerer(Sub(f)
+                                                msg &= f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(f)
+                                                DialogAnswerer.Dismiss(f)
+                                            End Sub)
+                m.Button6Click(Nothing, Nothing)
+                Assert.True(m.textBox1.Enabled)
+                Scan(m, "A1")
+                Assert.Equal(1, Lines(m))
+                m.ComboButton1ClickX(Nothing, Nothing)
+                Assert.Equal("Please Select Destination store.", msg)
+            End Using
+            Assert.Equal(1D, Num("SELECT COUNT(*) FROM sales_orders"))
+        Finally
+            MultiStore = False
+        End Try
+    End Sub
 End Class
 
 <Collection("db")>

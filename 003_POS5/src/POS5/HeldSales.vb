@@ -1,7 +1,8 @@
 Namespace POS5
 ''' <summary>
 ''' The list of held sales, of paid receipts, or of saved moves (SalesHolder pages 4 and 3); with
-''' IsPurchase, of held and saved purchases (PurchaseHolder). Opening a row goes back to its page
+''' IsPurchase, of held and saved purchases or of moves in (PurchaseHolder; in multistore only those
+''' into location 1, which receiving credits). Opening a row goes back to its page
 ''' with menuPage.Switch(page, id); a draft move can also be finalized (MoveOut.LoadRec, then Finalize or Receive).
 ''' </summary>
 Public Class HeldSales
@@ -24,7 +25,7 @@ Public Class HeldSales
         Dim t As DataTable
         If move Then
             t = QueryTable("SELECT o.id, o.`date`, l.storename AS store, o.total, IF(o.held, 'Draft', 'Finalized') AS status FROM " & orders & " o LEFT JOIN locations l ON l.id = o." & If(IsPurchase, "supp_id", "cust_id") &
-                           " WHERE o.trans_type = 'move' ORDER BY o.`date` DESC, o.id DESC LIMIT 500;")
+                           " WHERE o.trans_type = 'move'" & If(IsPurchase And MultiStore, " AND o.locid = @0", "") & " ORDER BY o.`date` DESC, o.id DESC LIMIT 500;", 1)
         Else
             t = QueryTable("SELECT o.id, o.`date`, c.cname AS " & If(IsPurchase, "supplier", "customer") & ", o.total, o.amt_paid AS paid FROM " & orders & " o LEFT JOIN contacts c ON c.id = o." & If(IsPurchase, "supp_id", "cust_id") &
                            " WHERE o.held = @0 AND IFNULL(o.trans_type, '') <> 'move' ORDER BY o.`date` DESC, o.id DESC LIMIT 500;", held)

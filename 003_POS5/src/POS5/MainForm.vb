@@ -342,8 +342,7 @@ Partial Public Class MainForm
 
         Dim bkx As String = IO.Path.Combine(Application.StartupPath, "POS_Backup.exe")
         If IO.File.Exists(bkx) Then
-            Dim bkProcs As Process() = Process.GetProcessesByName("POS_Backup")
-            If bkProcs.Length = 0 Then
+            If Not BackupRunning() Then
                 If MsgBox("POS Auto Backup is not running, do you want to start it?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     Dim Cmd As Process = Process.Start(bkx)
                 End If
@@ -358,6 +357,12 @@ Partial Public Class MainForm
 
         OnlineObj.StartSync()
     End Sub
+
+    ''' <summary>Whether POS_Backup runs; under Mono its process is a mono one whose command line holds POS_Backup.exe.</summary>
+    Public Shared Function BackupRunning() As Boolean
+        Return Process.GetProcessesByName("POS_Backup").Length > 0 OrElse (Type.GetType("Mono.Runtime") IsNot Nothing AndAlso
+            Process.GetProcessesByName("mono-sgen").Concat(Process.GetProcessesByName("mono")).Any(Function(p) IO.File.ReadAllText("/proc/" & p.Id & "/cmdline").Contains("POS_Backup.exe")))
+    End Function
 
     Public Sub Migrate()
         Dim tr1 As New Thread(AddressOf MigrateContacts)

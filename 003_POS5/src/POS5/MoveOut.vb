@@ -391,6 +391,10 @@ Public Partial Class MoveOut
     Public Sub NewMove()
         label4.Text = ""
         Label7.Text = ""
+        label4.Tag = Nothing
+        Label7.Tag = Nothing
+        textBox1.Enabled = True
+        button2.Enabled = True
         Label10.Text = ""
         Label11.Text = ""
         panel1.Controls.Clear()
