@@ -200,6 +200,25 @@ Public Class ItemsTests
     End Sub
 
     <Fact>
+    Public Sub UnitChosenInTheCellIsCommittedAndTheGridMovesOn()
+        Using f As New Inventory
+            f.Show()
+            f.pricing.comboBox1.SelectedValue = "1"
+            f.pricing.ComboBox1SelectionChangeCommitted(Nothing, Nothing)
+            Dim g = f.pricing.metroDatagridview1
+            g.CurrentCell = g.Rows(0).Cells(1)
+            g.BeginEdit(True)
+            Dim cb = CType(g.EditingControl, ComboBox)
+            cb.SelectedIndex = cb.FindStringExact("box")
+            f.pricing.EC_SelectedValueChangeCommitted(cb, Nothing)
+            g.CurrentCell = g.Rows(0).Cells(2)
+            Assert.False(g.Rows(0).Cells(1).IsInEditMode)
+            Assert.Equal(2, g.CurrentCell.ColumnIndex)
+            Assert.Equal(2, CInt(g.Rows(0).Cells(1).Value))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CategoriesAreEditedByNameAndDeletedOnlyWhenAllowed()
         PosDb.Run("INSERT INTO categories (id, deptcode, category) VALUES (7001, 'D1', 'Tools'), (7002, 'D2', 'Toys');" &
                   "INSERT INTO items (i_name, category_id) VALUES ('Hammer', 7001);")

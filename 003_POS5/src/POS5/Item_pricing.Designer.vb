@@ -247,6 +247,7 @@ Partial Class Item_pricing
         '
         'Column3
         '
+        Me.Column3.CellTemplate = New POS5.Item_pricing.UnitCell()
         Me.Column3.AutoComplete = False
         Me.Column3.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
         DataGridViewCellStyle10.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft

@@ -6,6 +6,18 @@ Public Class Item_pricing
         Public mup As Decimal
     End Class
     ''' <summary>
+    ''' The unit column's cell. Mono parses the chosen unit's shown name with the converter of the cell's
+    ''' value, a unit id, and the failed commit held the cell open. There it keeps the name, which
+    ''' CellEndEdit turns into the id; .NET looks the name up in the list.
+    ''' </summary>
+    Public Class UnitCell
+        Inherits DataGridViewComboBoxCell
+        Public Overrides Function ParseFormattedValue(formattedValue As Object, cellStyle As DataGridViewCellStyle, formattedValueTypeConverter As System.ComponentModel.TypeConverter, valueTypeConverter As System.ComponentModel.TypeConverter) As Object
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then Return formattedValue
+            Return MyBase.ParseFormattedValue(formattedValue, cellStyle, formattedValueTypeConverter, valueTypeConverter)
+        End Function
+    End Class
+    ''' <summary>
     ''' Keyed by Point(price profile id, unit id), with unit id 0 for the base unit. Point compares
     ''' by value, so a key built later with the same numbers finds the entry. Hashtable.Add throws
     ''' on a key already present.
@@ -405,6 +417,9 @@ Public Class Item_pricing
                 NU.Dispose()
             Else
                 metroDatagridview1.CurrentCell.Value = c.SelectedValue
+                ' Mono leaves the keys with the control that had them when the list was opened from outside the
+                ' grid, so Tab and Enter went there; .NET has them in the list.
+                If Not metroDatagridview1.ContainsFocus Then metroDatagridview1.Focus()
                 LoadDefaultUnits()
                 CheckCreate()
 
@@ -432,10 +447,8 @@ Public Class Item_pricing
 
     Public Sub MetroDatagridview1DataError(sender As System.Object, e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles metroDatagridview1.DataError
         ' Any data error, such as a unit id missing from the combo list, blanks the unit cell
-        ' instead of showing the grid's error dialog. Mono fails to commit a unit chosen over a unit id
-        ' (it parses the shown name as an id): the chosen unit is kept.
-        Dim combo As ComboBox = TryCast(metroDatagridview1.EditingControl, ComboBox)
-        metroDatagridview1.Rows.Item(e.RowIndex).Cells(1).Value = If(combo IsNot Nothing AndAlso e.Context = DataGridViewDataErrorContexts.Commit, combo.SelectedValue, DBNull.Value)
+        ' instead of showing the grid's error dialog.
+        metroDatagridview1.Rows.Item(e.RowIndex).Cells(1).Value = DBNull.Value
         '  ignore error
     End Sub
     Dim fp As Boolean = True
