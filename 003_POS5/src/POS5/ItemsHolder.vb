@@ -13,6 +13,8 @@ Public Class ItemsHolder
 
         ' This call is required by the designer.
         InitializeComponent()
+        ' Mono's flow panel ignores RightToLeft: its flow direction sets the buttons at the right as .NET does.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then flowLayoutPanel1.FlowDirection = FlowDirection.RightToLeft
 
         For Each c As Control In New Control() {_count, _categories, _items}
             c.Visible = False

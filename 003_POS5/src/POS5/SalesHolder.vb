@@ -17,6 +17,8 @@ Public Partial Class SalesHolder
 		' The InitializeComponent() call is required for Windows Forms designer support.
 		'
 		InitializeComponent()
+        ' Mono's flow panel ignores RightToLeft: its flow direction sets the buttons at the right as .NET does.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then flowLayoutPanel1.FlowDirection = FlowDirection.RightToLeft
 		'
         _allsale.Visible = False
         Me.Controls.Add(_allsale)
