@@ -54,12 +54,7 @@ Public Class SecurityItemList
             Try
                 cn.InitializeTransaction()
                 For Each it As SecItemsClass In items
-                    cn.Command.Parameters.Clear()
-                    cn.Command.CommandText = "INSERT IGNORE INTO security_items (itemid, description, parent) VALUES (@1, @2, @3);"
-                    cn.Command.Parameters.AddWithValue("@1", it.ID)
-                    cn.Command.Parameters.AddWithValue("@2", it.Name)
-                    cn.Command.Parameters.AddWithValue("@3", it.Parent)
-                    cn.Command.ExecuteNonQuery()
+                    ExecParams(cn, "INSERT IGNORE INTO security_items (itemid, description, parent) VALUES (@0, @1, @2);", it.ID, it.Name, it.Parent)
                 Next
                 cn.CommitTransaction()
             Catch ex As Exception
