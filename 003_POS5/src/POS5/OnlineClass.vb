@@ -756,7 +756,8 @@ Public Class OnlineClass
 
 
             Dim path As String = "https://www.pos-server.example/api.php"
-            If SaveSettings.GetSetting("sync_url") <> "" Then path = SaveSettings.GetSetting("sync_url")
+            Dim syncUrl As String = SaveSettings.GetSetting("sync_url")
+            If syncUrl <> "" Then path = syncUrl
             Using wc As New WebClient()
                 Try
                     If path.StartsWith("https") Then
