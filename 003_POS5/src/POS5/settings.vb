@@ -342,9 +342,8 @@ Partial Public Class settings
     End Sub
 
 #Region "Settings jobs (issue 10)"
-    ' The employee row and the account link row under the mouse (set by CellMouseEnter), the
-    ' employee in the editor (0 = a new one) and the period of the activity log.
-    Private pp As DataGridViewCellMouseEventArgs
+    ' The account link row under the mouse (set by CellMouseEnter), the employee in the editor
+    ' (0 = a new one) and the period of the activity log.
     Private pp4 As DataGridViewCellMouseEventArgs
     Private empEditID As Integer = 0
     Private dt1 As Date = Date.MinValue, dt2 As Date = Date.MaxValue
@@ -393,10 +392,6 @@ Partial Public Class settings
             Case "tabPage11"
                 LoadAccountLinks()
         End Select
-    End Sub
-
-    Private Sub TabPage4Click(sender As Object, e As EventArgs) Handles tabPage4.Click
-
     End Sub
 
     ''' <summary>Asks for a line of text in GetInput; Nothing when cancelled.</summary>
@@ -983,10 +978,6 @@ Partial Public Class settings
     Private Sub Timer1Tick(sender As Object, e As EventArgs) Handles timer1.Tick
         timer1.Stop()
         LoadEmployees(textBox6.Text, 1)
-    End Sub
-
-    Private Sub DataGridView1CellMouseEnter(sender As Object, e As DataGridViewCellEventArgs) Handles dataGridView1.CellMouseEnter
-        pp = New DataGridViewCellMouseEventArgs(e.ColumnIndex, e.RowIndex, 0, 0, New MouseEventArgs(MouseButtons.None, 0, 0, 0, 0))
     End Sub
 
     ' A right click selects the row under the mouse and shows the employee menu.
