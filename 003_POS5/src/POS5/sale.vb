@@ -418,7 +418,6 @@ Public Class sale
                 con.CommitTransaction()
             Catch ex As Exception
                 con.RollbackTransaction()
-                If isNew Then id = 0
                 MessageBox.Show(ex.Message, "Error Saving Data")
                 Return False
             End Try
