@@ -489,7 +489,7 @@ Public Class sale
         Dim frmpm As New Accept_Pament(addtax, False)
         frmpm.Climit = 0
         frmpm.Gtotal = xVal(label2.Text)
-        frmpm.custID = CInt(xVal(If(ContactID() Is DBNull.Value, 0, ContactID())))
+        frmpm.custID = CInt(xVal(ContactID()))
         frmpm.printRec = Val(DBSetting(27, "")) = 1 'Print a receipt after each sale, Show print preview, Ask before printing (Stock tab, settings 27-29)
         frmpm.PrintPreview = Val(DBSetting(28, "")) = 1
         frmpm.AskPrint = Val(DBSetting(29, "")) = 1
