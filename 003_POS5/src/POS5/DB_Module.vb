@@ -461,7 +461,8 @@ Public Module DB_Module
     ''' </summary>
     Public Sub LoadBasicSettings()
         MultiStore = Val(DBSetting(55)) <> 0
-        If Val(DBSetting(12)) > 0 Then ItemsPerPage = CInt(Val(DBSetting(12)))
+        Dim perPage As Double = Val(DBSetting(12))
+        If perPage > 0 Then ItemsPerPage = CInt(perPage)
         CheckQoH = Val(DBSetting(25)) = 1
         CheckMoveQoH = Val(DBSetting(26)) = 1
         AllowInReturn = Val(DBSetting(30)) = 1
