@@ -390,10 +390,15 @@ Public Module DB_Module
         End Try
     End Sub
 
+    ''' <summary>The signed-in store: the first of the employee's locations (a new audit, expense or openbal row goes there).</summary>
+    Public Function StoreID() As Integer
+        Return CInt(Val(Locations.Split(","c)(0)))
+    End Function
+
     ''' <summary>Writes what the logged-in employee did to the audit table, in multistore with the signed-in store.</summary>
     Public Sub AuditLog(ByVal activity As String)
         Try
-            Scalar("INSERT INTO audit (`date`, empid, activity" & If(MultiStore, ", locid", "") & ") VALUES (NOW(), @0, @1" & If(MultiStore, ", @2", "") & ")", EmpID, activity, CInt(Val(Locations.Split(","c)(0))))
+            Scalar("INSERT INTO audit (`date`, empid, activity" & If(MultiStore, ", locid", "") & ") VALUES (NOW(), @0, @1" & If(MultiStore, ", @2", "") & ")", EmpID, activity, StoreID())
         Catch ex As Exception
         End Try
     End Sub

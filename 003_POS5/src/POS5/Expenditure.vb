@@ -65,7 +65,7 @@ Public Class Expenditure
                 cn.AddParameter("@amount", MySqlDbType.Decimal, 0, amount)
                 cn.AddParameter("@description", MySqlDbType.VarChar, 255, textBox2.Text.Trim)
                 cn.AddParameter("@empid", MySqlDbType.Int32, 0, EmpID)
-                cn.AddParameter("@locid", MySqlDbType.Int32, 0, CInt(Val(Locations.Split(","c)(0))))
+                cn.AddParameter("@locid", MySqlDbType.Int32, 0, StoreID())
                 cn.OpenConnection()
                 cn.Command.ExecuteNonQuery()
                 cn.CloseConnection()

@@ -75,7 +75,7 @@ Public Class reports
                 cn.AddParameter("@date", MySqlDbType.DateTime, 0, myTime)
                 cn.AddParameter("@amount", MySqlDbType.Decimal, 0, amount)
                 cn.AddParameter("@empid", MySqlDbType.Int32, 0, EmpID)
-                cn.AddParameter("@locid", MySqlDbType.Int32, 0, CInt(Val(Locations.Split(","c)(0))))
+                cn.AddParameter("@locid", MySqlDbType.Int32, 0, StoreID())
                 cn.OpenConnection()
                 cn.Command.ExecuteNonQuery()
                 cn.CloseConnection()
