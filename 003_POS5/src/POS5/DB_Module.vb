@@ -390,10 +390,15 @@ Public Module DB_Module
         End Try
     End Sub
 
+    ''' <summary>The signed-in store: the first of the employee's locations (a new audit, expense or openbal row goes there).</summary>
+    Public Function StoreID() As Integer
+        Return CInt(Val(Locations.Split(","c)(0)))
+    End Function
+
     ''' <summary>Writes what the logged-in employee did to the audit table, in multistore with the signed-in store.</summary>
     Public Sub AuditLog(ByVal activity As String)
         Try
-            Scalar("INSERT INTO audit (`date`, empid, activity" & If(MultiStore, ", locid", "") & ") VALUES (NOW(), @0, @1" & If(MultiStore, ", @2", "") & ")", EmpID, activity, CInt(Val(Locations.Split(","c)(0))))
+            Scalar("INSERT INTO audit (`date`, empid, activity" & If(MultiStore, ", locid", "") & ") VALUES (NOW(), @0, @1" & If(MultiStore, ", @2", "") & ")", EmpID, activity, StoreID())
         Catch ex As Exception
         End Try
     End Sub
@@ -461,7 +466,8 @@ Public Module DB_Module
     ''' </summary>
     Public Sub LoadBasicSettings()
         MultiStore = Val(DBSetting(55)) <> 0
-        If Val(DBSetting(12)) > 0 Then ItemsPerPage = CInt(Val(DBSetting(12)))
+        Dim perPage As Double = Val(DBSetting(12))
+        If perPage > 0 Then ItemsPerPage = CInt(perPage)
         CheckQoH = Val(DBSetting(25)) = 1
         CheckMoveQoH = Val(DBSetting(26)) = 1
         AllowInReturn = Val(DBSetting(30)) = 1
