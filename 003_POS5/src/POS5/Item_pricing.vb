@@ -7,14 +7,15 @@ Public Class Item_pricing
     End Class
     ''' <summary>
     ''' The unit column's cell. Mono parses the chosen unit's shown name with the converter of the cell's
-    ''' value, a unit id, and the failed commit held the cell open. There it keeps the name, which
-    ''' CellEndEdit turns into the id; .NET looks the name up in the list.
+    ''' value, a unit id, and the failed commit held the cell open. There it looks the name ("" for none)
+    ''' up in its list, as .NET does.
     ''' </summary>
     Public Class UnitCell
         Inherits DataGridViewComboBoxCell
         Public Overrides Function ParseFormattedValue(formattedValue As Object, cellStyle As DataGridViewCellStyle, formattedValueTypeConverter As System.ComponentModel.TypeConverter, valueTypeConverter As System.ComponentModel.TypeConverter) As Object
-            If Type.GetType("Mono.Runtime") IsNot Nothing Then Return formattedValue
-            Return MyBase.ParseFormattedValue(formattedValue, cellStyle, formattedValueTypeConverter, valueTypeConverter)
+            If Type.GetType("Mono.Runtime") Is Nothing Then Return MyBase.ParseFormattedValue(formattedValue, cellStyle, formattedValueTypeConverter, valueTypeConverter)
+            Dim u As DataRow() = DirectCast(DataSource, DataTable).Select("dm='" & formattedValue.ToString.Replace("'", "''") & "'")
+            Return If(u.Length > 0, u(0)("vm"), DBNull.Value)
         End Function
     End Class
     ''' <summary>
@@ -346,12 +347,6 @@ Public Class Item_pricing
         End If
     End Sub
     Public Sub MetroDatagridview1CellEndEdit(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles metroDatagridview1.CellEndEdit
-        ' Mono's combo cell keeps the chosen unit's shown name ("" for none) as its value; .NET keeps its id.
-        Dim v As Object = metroDatagridview1.Rows(e.RowIndex).Cells(1).Value
-        If e.ColumnIndex = 1 AndAlso TypeOf v Is String Then
-            Dim u As DataRow() = CDT.Select("dm='" & v.ToString.Replace("'", "''") & "'")
-            metroDatagridview1.Rows(e.RowIndex).Cells(1).Value = If(u.Length > 0, u(0)("vm"), DBNull.Value)
-        End If
         CheckCreate()
         CacheProfile()
     End Sub
