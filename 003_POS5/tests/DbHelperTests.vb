@@ -44,6 +44,13 @@ Public Class PosDb
     End Sub
 End Class
 
+''' <summary>The first value of a query's first row, as a number.</summary>
+Public Module TestQueries
+    Public Function Num(ByVal sql As String) As Decimal
+        Return Convert.ToDecimal(getDatatable(sql).Rows(0)(0))
+    End Function
+End Module
+
 <CollectionDefinition("db")>
 Public Class DbCollection
     Implements ICollectionFixture(Of PosDb)

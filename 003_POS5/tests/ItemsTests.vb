@@ -71,10 +71,6 @@ Public Class ItemsTests
         DB_Module.mForm = Nothing
     End Sub
 
-    Private Shared Function Num(ByVal sql As String) As Decimal
-        Return xVal(getDatatable(sql).Rows(0)(0))
-    End Function
-
     Private Shared Function Grid(ByVal c As Control, Optional ByVal name As String = "dataGridView1") As DataGridView
         Return CType(c.Controls.Find(name, True)(0), DataGridView)
     End Function

@@ -16,10 +16,6 @@ Public Class PurchaseTests
         DB_Module.CheckQoH = False
     End Sub
 
-    Private Shared Function Num(ByVal sql As String) As Decimal
-        Return Convert.ToDecimal(QueryTable(sql).Rows(0)(0))
-    End Function
-
     Private Shared Function AddContact(ByVal page As customers, ByVal name As String, Optional ByVal other As Boolean = False) As Integer
         page.NewContact()
         page.textBox2.Text = name

@@ -36,10 +36,6 @@ Public Class SalesTests
         DB_Module.CheckMoveQoH = True
     End Sub
 
-    Private Shared Function Num(ByVal sql As String) As Decimal
-        Return Convert.ToDecimal(QueryTable(sql).Rows(0)(0))
-    End Function
-
     Private Shared Function LineOf(ByVal s As sale, ByVal id As Integer) As sitem
         Return s.panel1.Controls.Cast(Of sitem).First(Function(l) l.ID = id)
     End Function
