@@ -29,6 +29,16 @@ Public Class PosDb
         DB_Module.db = Name
     End Sub
 
+    ''' <summary>A MainForm as the program makes it, still pointed at this database.</summary>
+    Public Function NewMainForm() As MainForm
+        ' as at a new start of the program (MainForm's constructor fills EngLang)
+        EngLang.Clear()
+        Dim mf As New MainForm()
+        Use()
+        mForm = mf
+        Return mf
+    End Function
+
     Public Shared Sub Run(ByVal sql As String)
         Using cn As New LNBase
             cn.SQL = sql

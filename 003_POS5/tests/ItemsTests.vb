@@ -456,10 +456,7 @@ Public Class ItemsTests
     Public Sub ExpiryIndicatorShowsTheCountAndItsMenuOpensTheList()
         PosDb.Run("INSERT INTO items (id, i_name) VALUES (7001, 'Milk');" &
                   "INSERT INTO item_expiry (item_id, exp_date, qty) VALUES (7001, '2001-01-01', 2), (7001, '2002-01-01', 3);")
-        EngLang.Clear()
-        Using mf As New MainForm()
-            fx.Use()
-            mForm = mf
+        Using mf As MainForm = fx.NewMainForm()
             Dim lbl As Label = CType(mf.Controls.Find("ExpiredLabel", True)(0), Label)
             lbl.Parent.Controls.Remove(lbl) ' so that Visible is its own, MainForm being unshown
             mf.GetExpiredItemsNumber()

@@ -69,19 +69,9 @@ Public Class LoginTests
         Emprole = 0
     End Sub
 
-    ''' <summary>A MainForm as the program makes it, still pointed at the test database.</summary>
-    Private Function NewMainForm() As MainForm
-        ' as at a new start of the program (MainForm's constructor fills EngLang)
-        EngLang.Clear()
-        Dim mf As New MainForm()
-        fx.Use()
-        mForm = mf
-        Return mf
-    End Function
-
     ''' <summary>A MainForm shown as the program shows it (its Load starts the sync object's loop), run by test.</summary>
     Private Sub WithShownMainForm(ByVal test As Action(Of MainForm))
-        Dim mf = NewMainForm()
+        Dim mf = fx.NewMainForm()
         Dim was = OnlineObj
         OnlineObj = New OnlineClass()
         Try
@@ -171,7 +161,7 @@ Public Class LoginTests
     Public Sub LocationsAreAllForTheAdministratorAndTheOwnForOthers()
         PosDb.Run("DELETE FROM locations WHERE id > 1; INSERT INTO locations (id, storename) VALUES (2, 'North'), (3, 'South');" &
                   "INSERT INTO employee_locations (empid, locid) VALUES (2, 3);")
-        Dim mf = NewMainForm()
+        Dim mf = fx.NewMainForm()
         Emprole = 1 : EmpID = 1
         mf.GetLocations()
         Assert.Equal("1,2,3", Locations)
@@ -209,7 +199,7 @@ Public Class LoginTests
         Try
             For Each start In {1, 2}
                 LicenseKey = ""
-                Dim mf = NewMainForm()
+                Dim mf = fx.NewMainForm()
                 EmpID = 1 : Emprole = 1 : logged = True
                 Using ans As New DialogAnswerer()
                     mf.Signin()
@@ -263,7 +253,7 @@ Public Class LoginTests
         Dim lang = AppLanguage
         Try
             PosDb.Run("DELETE FROM app_lang_detail; DELETE FROM app_lang;")
-            Dim mf = NewMainForm()
+            Dim mf = fx.NewMainForm()
             AppLanguage = "en"
             mf.ReadLanguages()
             Assert.Equal("Login Panel", GetString(9))

@@ -19,9 +19,7 @@ Public Class SettingsTests
         PosDb.Run("DELETE FROM employee; DELETE FROM employee_locations; DELETE FROM audit; DELETE FROM role WHERE roleid > 1;" &
                   "DELETE FROM locations WHERE id > 1; DELETE FROM report_designs; DELETE FROM settings WHERE id < 49;" &
                   "INSERT INTO employee (id, empname, username, password, role) VALUES (1, 'admin', 'admin', 'x', 1);")
-        EngLang.Clear()
-        mForm = New MainForm()
-        fx.Use()
+        fx.NewMainForm()
         EmpID = 1
         Emprole = 1
         MultiStore = False
