@@ -141,16 +141,12 @@ Public Class SalesTests
     ''' <summary>Pays s through its payment box; returns the box's receipt and preview ticks as shown (checked, enabled).</summary>
     Private Shared Function Pay(ByVal s As sale) As Boolean()
         Dim seen() As Boolean = Nothing
-        Using t As New Timer With {.Interval = 150}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Accept_Pament In Application.OpenForms.OfType(Of Accept_Pament).ToList()
-                                       Dim r As CheckBox = f.Controls.Find("checkBox1", True)(0), v As CheckBox = f.Controls.Find("checkBox2", True)(0)
-                                       seen = {r.Checked, r.Enabled, v.Checked, v.Enabled}
-                                       r.Checked = False ' no page is printed here
-                                       f.Button1Click(Nothing, Nothing)
-                                   Next
-                               End Sub
-            t.Start()
+        Using New DialogAnswer(Of Accept_Pament)(Sub(f)
+                                                     Dim r As CheckBox = f.Controls.Find("checkBox1", True)(0), v As CheckBox = f.Controls.Find("checkBox2", True)(0)
+                                                     seen = {r.Checked, r.Enabled, v.Checked, v.Enabled}
+                                                     r.Checked = False ' no page is printed here
+                                                     f.Button1Click(Nothing, Nothing)
+                                                 End Sub)
             s.Button3Click(Nothing, Nothing)
         End Using
         Return seen
