@@ -47,7 +47,7 @@ Public Class PurchaseTests
             Assert.Equal(2, SDS.Tables("customers").Rows.Count)
             Assert.Equal(3D, Num("SELECT COUNT(*) FROM contacts"))
             ' an empty name is refused
-            Using New DialogCloser
+            Using New DialogAnswerer(Sub(f) f.Close())
                 Assert.Equal(0, AddContact(c, " "))
             End Using
         Finally
@@ -168,7 +168,7 @@ Public Class PurchaseTests
         Dim main As String = "SELECT lqoh FROM items_qty WHERE itemid = 1 AND locid = 1"
         Try
             h.Switch(5)
-            Using New DialogCloser
+            Using New DialogAnswerer(Sub(f) f.Close())
                 ' from the one other store into location 1
                 SalesTests.Scan(m, "A1", "A1")
                 m.ComboButton1ClickX(Nothing, Nothing)

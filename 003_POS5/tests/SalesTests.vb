@@ -1,23 +1,6 @@
 Imports System.Windows.Forms
 Imports POS5
 
-''' <summary>Closes every open dialog a moment after it shows (MoveOut reports with message boxes).</summary>
-Public Class DialogCloser
-    Implements IDisposable
-    Private ReadOnly t As New Timer With {.Interval = 150}
-    Public Sub New()
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   f.Close()
-                               Next
-                           End Sub
-        t.Start()
-    End Sub
-    Public Sub Dispose() Implements IDisposable.Dispose
-        t.Dispose()
-    End Sub
-End Class
-
 <Collection("db")>
 Public Class SalesTests
     Private ReadOnly fx As PosDb
@@ -123,7 +106,7 @@ Public Class SalesTests
     <Fact>
     Public Sub ItemShortOfStockIsRefused()
         Dim h As New SalesHolder
-        Using New DialogCloser
+        Using New DialogAnswerer(Sub(f) f.Close())
             Assert.False(h._sale.ScanItem("C3"))
             Assert.Equal(0, h._sale.panel1.Controls.Count)
             ' the last one in stock can be added once
@@ -184,7 +167,7 @@ Public Class SalesTests
         Dim m As MoveOut = h._MoveOut
         h.Switch(5)
         Dim id As Integer
-        Using New DialogCloser
+        Using New DialogAnswerer(Sub(f) f.Close())
             ' a kit is not moved, whatever its code (the scan query's item_type filter)
             Scan(m, "K1")
             Assert.Equal(0, Lines(m))
@@ -226,7 +209,7 @@ Public Class SalesTests
         Dim h As New SalesHolder
         h.Switch(3, -1, True)
         Assert.Equal("Finalized", h._held.Rows.Rows(0)("status").ToString)
-        Using New DialogCloser
+        Using New DialogAnswerer(Sub(f) f.Close())
             h._MoveOut.LoadRec(7, True)
             h._MoveOut.moveItems(0)
             ' saving it would make it a draft again, to be finalized once more
@@ -287,7 +270,7 @@ Public Class ReceiptTests
         ' the plain design is stored once, then found again
         Assert.Equal(rp.ReportDesignID, ReceiptDesignID(False))
         Dim rpt As ReportDesigner5.Report
-        Using New DialogCloser
+        Using New DialogAnswerer(Sub(f) f.Close())
             rpt = PrintDesign(rp)
         End Using
         Dim dt As DataTable = rpt.DataSource
