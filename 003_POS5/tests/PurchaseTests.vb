@@ -180,7 +180,7 @@ Public Class PurchaseTests
                     h._held.dataGridView1.CurrentCell = h._held.dataGridView1.Rows(0).Cells(0)
                     h._held.Button2Click(Nothing, Nothing)
                     Assert.Equal(2, SalesTests.Lines(m))
-                    Dim receive As ComboButton = GetType(MoveOut).GetProperty("comboButton1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(m)
+                    Dim receive As ComboButton = SettingsTests.Ctl(m, "comboButton1")
                     receive.CMS.Items(0).PerformClick()
                     Assert.Equal(0D, Num("SELECT held FROM purchase_orders WHERE id = " & id))
                     Assert.Equal(12D, Num(main))

@@ -150,8 +150,7 @@ Public Class SalesTests
     End Sub
 
     Friend Shared Function Lines(ByVal m As MoveOut) As Integer
-        Dim p As Panel = GetType(MoveOut).GetProperty("panel1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(m)
-        Return p.Controls.Count
+        Return CType(SettingsTests.Ctl(m, "panel1"), Panel).Controls.Count
     End Function
 
     Friend Shared Sub Scan(ByVal m As MoveOut, ByVal ParamArray codes() As String)
