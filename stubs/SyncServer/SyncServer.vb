@@ -191,13 +191,7 @@ Public Class SyncServer
             Return Ok(rows)
 
         ElseIf req.ContainsKey("download_all") Then
-            ' Everything the organisation holds becomes pending again for this terminal.
-            For Each kv In org.Tables
-                If kv.Key = "settings" Then Continue For
-                For Each r In kv.Value.Values
-                    r.Pending.Add(tid)
-                Next
-            Next
+            PendAll(org, tid)
             Return Ok()
         End If
         Return Fail("Unknown request")
@@ -241,16 +235,21 @@ Public Class SyncServer
         terminals.Add(t.Tid, t)
         org.Terminals.Add(t.Tid)
         ' A new terminal receives everything the organisation already holds.
-        For Each kv In org.Tables
-            If kv.Key = "settings" Then Continue For
-            For Each r In kv.Value.Values
-                r.Pending.Add(t.Tid)
-            Next
-        Next
+        PendAll(org, t.Tid)
         Dim row As New Hashtable
         row("code") = org.Code & "-" & t.Tid
         Return Ok(New List(Of Object) From {row})
     End Function
+
+    ''' <summary>Everything the organisation holds (but settings rows) becomes pending for terminal tid.</summary>
+    Private Sub PendAll(ByVal org As Org, ByVal tid As String)
+        For Each kv In org.Tables
+            If kv.Key = "settings" Then Continue For
+            For Each r In kv.Value.Values
+                r.Pending.Add(tid)
+            Next
+        Next
+    End Sub
 
     Private Sub StoreRow(ByVal t As Terminal, ByVal table As String, ByVal row As Hashtable)
         Dim org As Org = t.Org
