@@ -5,14 +5,12 @@ Imports POS5
 Public Class DialogAnswer(Of T As Form)
     Implements IDisposable
     Private ReadOnly tm As New Timer With {.Interval = 100}
-    Public Seen As Boolean = False
     Public Sub New(ByVal act As Action(Of T), Optional ByVal pick As Func(Of T, Boolean) = Nothing)
         AddHandler tm.Tick, Sub()
                                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                     Dim x As T = TryCast(f, T)
                                     If x IsNot Nothing AndAlso x.Visible AndAlso (pick Is Nothing OrElse pick(x)) Then
                                         tm.Stop()
-                                        Seen = True
                                         act(x)
                                         Exit For
                                     End If
