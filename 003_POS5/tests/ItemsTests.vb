@@ -5,14 +5,12 @@ Imports POS5
 Public Class DialogAnswer(Of T As Form)
     Implements IDisposable
     Private ReadOnly tm As New Timer With {.Interval = 100}
-    Public Seen As Boolean = False
     Public Sub New(ByVal act As Action(Of T), Optional ByVal pick As Func(Of T, Boolean) = Nothing)
         AddHandler tm.Tick, Sub()
                                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                     Dim x As T = TryCast(f, T)
                                     If x IsNot Nothing AndAlso x.Visible AndAlso (pick Is Nothing OrElse pick(x)) Then
                                         tm.Stop()
-                                        Seen = True
                                         act(x)
                                         Exit For
                                     End If
@@ -70,10 +68,6 @@ Public Class ItemsTests
         DB_Module.MultiStore = False
         DB_Module.mForm = Nothing
     End Sub
-
-    Private Shared Function Num(ByVal sql As String) As Decimal
-        Return xVal(getDatatable(sql).Rows(0)(0))
-    End Function
 
     Private Shared Function Grid(ByVal c As Control, Optional ByVal name As String = "dataGridView1") As DataGridView
         Return CType(c.Controls.Find(name, True)(0), DataGridView)
@@ -460,10 +454,7 @@ Public Class ItemsTests
     Public Sub ExpiryIndicatorShowsTheCountAndItsMenuOpensTheList()
         PosDb.Run("INSERT INTO items (id, i_name) VALUES (7001, 'Milk');" &
                   "INSERT INTO item_expiry (item_id, exp_date, qty) VALUES (7001, '2001-01-01', 2), (7001, '2002-01-01', 3);")
-        EngLang.Clear()
-        Using mf As New MainForm()
-            fx.Use()
-            mForm = mf
+        Using mf As MainForm = fx.NewMainForm()
             Dim lbl As Label = CType(mf.Controls.Find("ExpiredLabel", True)(0), Label)
             lbl.Parent.Controls.Remove(lbl) ' so that Visible is its own, MainForm being unshown
             mf.GetExpiredItemsNumber()

@@ -16,10 +16,6 @@ Public Class PurchaseTests
         DB_Module.CheckQoH = False
     End Sub
 
-    Private Shared Function Num(ByVal sql As String) As Decimal
-        Return Convert.ToDecimal(QueryTable(sql).Rows(0)(0))
-    End Function
-
     Private Shared Function AddContact(ByVal page As customers, ByVal name As String, Optional ByVal other As Boolean = False) As Integer
         page.NewContact()
         page.textBox2.Text = name
@@ -51,7 +47,7 @@ Public Class PurchaseTests
             Assert.Equal(2, SDS.Tables("customers").Rows.Count)
             Assert.Equal(3D, Num("SELECT COUNT(*) FROM contacts"))
             ' an empty name is refused
-            Using New DialogCloser
+            Using New DialogAnswerer(Sub(f) f.Close())
                 Assert.Equal(0, AddContact(c, " "))
             End Using
         Finally
@@ -172,7 +168,7 @@ Public Class PurchaseTests
         Dim main As String = "SELECT lqoh FROM items_qty WHERE itemid = 1 AND locid = 1"
         Try
             h.Switch(5)
-            Using New DialogCloser
+            Using New DialogAnswerer(Sub(f) f.Close())
                 ' from the one other store into location 1
                 SalesTests.Scan(m, "A1", "A1")
                 m.ComboButton1ClickX(Nothing, Nothing)
@@ -184,7 +180,7 @@ Public Class PurchaseTests
                     h._held.dataGridView1.CurrentCell = h._held.dataGridView1.Rows(0).Cells(0)
                     h._held.Button2Click(Nothing, Nothing)
                     Assert.Equal(2, SalesTests.Lines(m))
-                    Dim receive As ComboButton = GetType(MoveOut).GetProperty("comboButton1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(m)
+                    Dim receive As ComboButton = SettingsTests.Ctl(m, "comboButton1")
                     receive.CMS.Items(0).PerformClick()
                     Assert.Equal(0D, Num("SELECT held FROM purchase_orders WHERE id = " & id))
                     Assert.Equal(12D, Num(main))

@@ -1,23 +1,6 @@
 Imports System.Windows.Forms
 Imports POS5
 
-''' <summary>Closes every open dialog a moment after it shows (MoveOut reports with message boxes).</summary>
-Public Class DialogCloser
-    Implements IDisposable
-    Private ReadOnly t As New Timer With {.Interval = 150}
-    Public Sub New()
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   f.Close()
-                               Next
-                           End Sub
-        t.Start()
-    End Sub
-    Public Sub Dispose() Implements IDisposable.Dispose
-        t.Dispose()
-    End Sub
-End Class
-
 <Collection("db")>
 Public Class SalesTests
     Private ReadOnly fx As PosDb
@@ -35,10 +18,6 @@ Public Class SalesTests
         DB_Module.CheckQoH = True
         DB_Module.CheckMoveQoH = True
     End Sub
-
-    Private Shared Function Num(ByVal sql As String) As Decimal
-        Return Convert.ToDecimal(QueryTable(sql).Rows(0)(0))
-    End Function
 
     Private Shared Function LineOf(ByVal s As sale, ByVal id As Integer) As sitem
         Return s.panel1.Controls.Cast(Of sitem).First(Function(l) l.ID = id)
@@ -127,7 +106,7 @@ Public Class SalesTests
     <Fact>
     Public Sub ItemShortOfStockIsRefused()
         Dim h As New SalesHolder
-        Using New DialogCloser
+        Using New DialogAnswerer(Sub(f) f.Close())
             Assert.False(h._sale.ScanItem("C3"))
             Assert.Equal(0, h._sale.panel1.Controls.Count)
             ' the last one in stock can be added once
@@ -145,16 +124,12 @@ Public Class SalesTests
     ''' <summary>Pays s through its payment box; returns the box's receipt and preview ticks as shown (checked, enabled).</summary>
     Private Shared Function Pay(ByVal s As sale) As Boolean()
         Dim seen() As Boolean = Nothing
-        Using t As New Timer With {.Interval = 150}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Accept_Pament In Application.OpenForms.OfType(Of Accept_Pament).ToList()
-                                       Dim r As CheckBox = f.Controls.Find("checkBox1", True)(0), v As CheckBox = f.Controls.Find("checkBox2", True)(0)
-                                       seen = {r.Checked, r.Enabled, v.Checked, v.Enabled}
-                                       r.Checked = False ' no page is printed here
-                                       f.Button1Click(Nothing, Nothing)
-                                   Next
-                               End Sub
-            t.Start()
+        Using New DialogAnswer(Of Accept_Pament)(Sub(f)
+                                                     Dim r As CheckBox = f.Controls.Find("checkBox1", True)(0), v As CheckBox = f.Controls.Find("checkBox2", True)(0)
+                                                     seen = {r.Checked, r.Enabled, v.Checked, v.Enabled}
+                                                     r.Checked = False ' no page is printed here
+                                                     f.Button1Click(Nothing, Nothing)
+                                                 End Sub)
             s.Button3Click(Nothing, Nothing)
         End Using
         Return seen
@@ -175,8 +150,7 @@ Public Class SalesTests
     End Sub
 
     Friend Shared Function Lines(ByVal m As MoveOut) As Integer
-        Dim p As Panel = GetType(MoveOut).GetProperty("panel1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(m)
-        Return p.Controls.Count
+        Return CType(SettingsTests.Ctl(m, "panel1"), Panel).Controls.Count
     End Function
 
     Friend Shared Sub Scan(ByVal m As MoveOut, ByVal ParamArray codes() As String)
@@ -192,7 +166,7 @@ Public Class SalesTests
         Dim m As MoveOut = h._MoveOut
         h.Switch(5)
         Dim id As Integer
-        Using New DialogCloser
+        Using New DialogAnswerer(Sub(f) f.Close())
             ' a kit is not moved, whatever its code (the scan query's item_type filter)
             Scan(m, "K1")
             Assert.Equal(0, Lines(m))
@@ -234,7 +208,7 @@ Public Class SalesTests
         Dim h As New SalesHolder
         h.Switch(3, -1, True)
         Assert.Equal("Finalized", h._held.Rows.Rows(0)("status").ToString)
-        Using New DialogCloser
+        Using New DialogAnswerer(Sub(f) f.Close())
             h._MoveOut.LoadRec(7, True)
             h._MoveOut.moveItems(0)
             ' saving it would make it a draft again, to be finalized once more
@@ -295,7 +269,7 @@ Public Class ReceiptTests
         ' the plain design is stored once, then found again
         Assert.Equal(rp.ReportDesignID, ReceiptDesignID(False))
         Dim rpt As ReportDesigner5.Report
-        Using New DialogCloser
+        Using New DialogAnswerer(Sub(f) f.Close())
             rpt = PrintDesign(rp)
         End Using
         Dim dt As DataTable = rpt.DataSource
