@@ -184,10 +184,15 @@ Public Class LoginTests
         Assert.Equal(1, Dcount("security_items", "itemid = 30 AND parent = 0"))
 
         PosDb.Run("INSERT INTO security_template (roleid, itemid, itemval) VALUES (2, 1, 1), (2, 2, 0);")
-        Emprole = 2
+        Dim lg As New LogIn()
+        Assert.True(lg.Authenticate("carl", "till"))
         Assert.True(SecurityVal(1))
         Assert.False(SecurityVal(2))
         Assert.False(SecurityVal(10))
+        ' allowed by the administrator: the role's next sign-in has it
+        PosDb.Run("UPDATE security_template SET itemval = 1 WHERE roleid = 2 AND itemid = 2;")
+        Assert.True(lg.Authenticate("carl", "till"))
+        Assert.True(SecurityVal(2))
         Emprole = 1
         Assert.True(SecurityVal(2))
         Assert.True(SecurityVal(10))

@@ -50,7 +50,7 @@ Public Module DB_Module
 
     ' security (itemid -> allowed, for the role in SecurityRole) and accounting
     Public SecurityX As New Dictionary(Of Integer, Boolean)
-    Private SecurityRole As Integer = -1
+    Public SecurityRole As Integer = -1
     Public AccountCodes As New Dictionary(Of Integer, String)
     Public AccCompanyID As Integer = 0
     Public AccProfileID As Integer = 0

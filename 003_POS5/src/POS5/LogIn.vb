@@ -78,6 +78,8 @@ Public Class LogIn
             EmpID = CInt(.Item("id"))
             EmpName = .Item("empname").ToString
             Emprole = CInt(Val(.Item("role").ToString))
+            ' each sign-in reads its role's permissions afresh (an administrator may have changed them)
+            SecurityRole = -1
             EmpPhoto = Nothing
             Dim ph As String = .Item("photo").ToString
             If ph.Length > 50 Then
