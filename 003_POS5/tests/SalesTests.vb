@@ -51,6 +51,25 @@ Public Class SalesTests
     End Sub
 
     <Fact>
+    Public Sub BranchSaleIsStoredWithTheSignedInStoreAndCountedOnItsDashboard()
+        MultiStore = True
+        Locations = "2"
+        myTime = Date.Now
+        Try
+            Dim s As New sale
+            s.ScanItem("1")
+            Assert.True(s.SaveRec(False, 12.5D))
+            Assert.Equal(2D, Num("SELECT locid FROM sales_orders WHERE id = " & s.LastRecID))
+            Dim d As New dashboard
+            d.SetSettings()
+            Assert.Equal("1|12.50", d.SalesLabel.Text & "|" & d.SalesTotalLabel.Text)
+        Finally
+            MultiStore = False
+            Locations = "1"
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub HeldSaleIsListedReopenedAndPaidOnce()
         Dim h As New SalesHolder
         Dim s As sale = h._sale

@@ -395,8 +395,8 @@ Public Class sale
                 End If
                 con.InitializeTransaction()
                 If isNew Then
-                    ExecParams(con, "INSERT INTO " & OrderTable & " (" & ContactCol & ", `date`, total, amt, amt_paid, `change`, to_acct, id, held, employee_id, trans_type) VALUES (@0, Now(), @1, @2, @3, @4, @5, @6, @7, @8, @9);",
-                               ContactID(), total, total + tax, given, change, tax, id, held, EmpID, If(IsPurchase, "purchase", "sale"))
+                    ExecParams(con, "INSERT INTO " & OrderTable & " (" & ContactCol & ", `date`, total, amt, amt_paid, `change`, to_acct, id, held, employee_id, trans_type" & If(MultiStore, ", locid", "") & ") VALUES (@0, Now(), @1, @2, @3, @4, @5, @6, @7, @8, @9" & If(MultiStore, ", @10", "") & ");",
+                               ContactID(), total, total + tax, given, change, tax, id, held, EmpID, If(IsPurchase, "purchase", "sale"), StoreID())
                 Else
                     ExecParams(con, "UPDATE " & OrderTable & " SET " & ContactCol & "=@0, `date`=Now(), total=@1, amt=@2, amt_paid=@3, `change`=@4, to_acct=@5, held=@7, employee_id=@8 WHERE id=@6;",
                                ContactID(), total, total + tax, given, change, tax, id, held, EmpID)
