@@ -45,6 +45,16 @@ Public Module GridMouse
         If f IsNot Nothing Then f.Controls.Clear() : f.Dispose()
     End Sub
 
+    ''' <summary>Picks unit in the list of the first row's unit cell of p, as a user picks it.</summary>
+    Public Sub PickUnit(ByVal p As Item_pricing, ByVal unit As String)
+        Dim g = p.metroDatagridview1
+        g.CurrentCell = g.Rows(0).Cells(1)
+        g.BeginEdit(True)
+        Dim cb = CType(g.EditingControl, ComboBox)
+        cb.SelectedIndex = cb.FindStringExact(unit)
+        p.EC_SelectedValueChangeCommitted(cb, Nothing)
+    End Sub
+
     ''' <summary>Answers a message box (a modal form) with its Yes or OK button.</summary>
     Public Sub Yes(ByVal f As Form)
         If f.Modal Then f.Controls.OfType(Of Button).First(Function(b) b.Text = "Yes" OrElse b.Text = "OK").PerformClick()
@@ -140,11 +150,7 @@ Public Class ItemsTests
             ' units are picked in the grid's list as a user picks them; moving on ends the edit
             Dim g = f.pricing.metroDatagridview1
             Dim pick = Sub(unit As String)
-                           g.CurrentCell = g.Rows(0).Cells(1)
-                           g.BeginEdit(True)
-                           Dim cb = CType(g.EditingControl, ComboBox)
-                           cb.SelectedIndex = cb.FindStringExact(unit)
-                           f.pricing.EC_SelectedValueChangeCommitted(cb, Nothing)
+                           PickUnit(f.pricing, unit)
                            g.CurrentCell = g.Rows(0).Cells(2)
                        End Sub
             ' a unit made with <Add New Unit> is offered at once
@@ -200,11 +206,17 @@ Public Class ItemsTests
             f.pricing.comboBox1.SelectedValue = "1"
             f.pricing.ComboBox1SelectionChangeCommitted(Nothing, Nothing)
             Dim g = f.pricing.metroDatagridview1
-            g.CurrentCell = g.Rows(0).Cells(1)
-            g.BeginEdit(True)
-            Dim cb = CType(g.EditingControl, ComboBox)
-            cb.SelectedIndex = cb.FindStringExact("box")
-            f.pricing.EC_SelectedValueChangeCommitted(cb, Nothing)
+            ' after <Add New Unit> the grid has the keys back, and Tab moves on
+            Using da As New DialogAnswer(Of New_Unit)(Sub(n)
+                                                         n.textBox1.Text = "crate"
+                                                         n.Button1Click(Nothing, Nothing)
+                                                     End Sub)
+                PickUnit(f.pricing, "<Add New Unit>")
+            End Using
+            Assert.True(g.ContainsFocus)
+            GetType(DataGridView).GetMethod("ProcessDialogKey", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(g, {Keys.Tab})
+            Assert.Equal(2, g.CurrentCell.ColumnIndex)
+            PickUnit(f.pricing, "box")
             g.CurrentCell = g.Rows(0).Cells(2)
             Assert.False(g.Rows(0).Cells(1).IsInEditMode)
             Assert.Equal(2, g.CurrentCell.ColumnIndex)
@@ -426,14 +438,29 @@ Public Class ItemsTests
     End Sub
 
     <Fact>
-    Public Sub VariantValueDeletedInTheDialogIsGoneOnSave()
+    Public Sub VariantValueEditedOnTheCurrentRowIsKeptAndOneDeletedIsGoneOnSave()
         PosDb.Run("DELETE FROM variant_value; INSERT INTO variant_value (val_id, value, variant_var_id) VALUES (7001, 'S', 7001), (7002, 'M', 7001);")
-        Using v As New variant_values With {.varID = 7001}, da As New DialogAnswerer(AddressOf Yes)
+        Using v As New variant_values With {.varID = 7001}
             v.Show()
-            RightClick(Grid(v), 0, "Delete Value")
-            CType(v.Controls.Find("button1", True)(0), Button).PerformClick()
+            Using da As New DialogAnswerer(AddressOf Yes)
+                RightClick(Grid(v), 0, "Delete Value")
+            End Using
+            ' the row that is current, its cell in edit as Mono's right click leaves it
+            Dim g As DataGridView = Grid(v)
+            g.CurrentCell = g.Rows(0).Cells(1)
+            g.BeginEdit(True)
+            Using da As New DialogAnswer(Of AddVariantValue)(Sub(a)
+                                                                a.Controls.Find("textBox1", True)(0).Text = "Medium"
+                                                                CType(a.Controls.Find("button1", True)(0), Button).PerformClick()
+                                                            End Sub)
+                RightClick(g, 0, "Edit Value")
+            End Using
+            ' Save takes the focus, as its click does
+            Dim save As Button = CType(v.Controls.Find("button1", True)(0), Button)
+            save.Focus()
+            save.PerformClick()
         End Using
-        Assert.Equal("M", Dlookup("value", "variant_value", "variant_var_id=7001").ToString)
+        Assert.Equal("Medium", Dlookup("value", "variant_value", "variant_var_id=7001").ToString)
         Assert.Equal(1, Dcount("variant_value", ""))
     End Sub
 

@@ -410,6 +410,8 @@ Public Class Item_pricing
                 NU.ShowDialog()
                 If NU.OK Then UpdateCombos()
                 NU.Dispose()
+                ' Mono sends the keys on to the closed dialog's box; .NET gives them back to the grid.
+                If Not metroDatagridview1.ContainsFocus Then metroDatagridview1.Focus()
             Else
                 metroDatagridview1.CurrentCell.Value = c.SelectedValue
                 ' Mono leaves the keys with the control that had them when the list was opened from outside the

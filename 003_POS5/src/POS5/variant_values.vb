@@ -131,6 +131,8 @@ Public Partial Class variant_values
     End Sub
 
     Private Sub EditValueToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EditValueToolStripMenuItem.Click
+        ' Mono's right click leaves the current cell in edit, whose end would write its old text back.
+        dataGridView1.EndEdit()
         Dim ln As Integer = pp.RowIndex
         Dim ed As New AddVariantValue
         ed.value = dataGridView1.Rows(ln).Cells(1).Value
