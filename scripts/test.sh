@@ -26,6 +26,7 @@ for proj in 002_POSBackup/tests/POSBackup.Tests.vbproj 001_ReportDesigner5/tests
   out=$(xvfb-run -a dotnet test "$proj" 2>&1)
   echo "$out" | grep -vE "warning NU1603"
   line=$(echo "$out" | grep -E "(Passed|Failed)! +- Failed: +[0-9]+, Passed: +[0-9]+" | tail -1)
+  if echo "$out" | grep -q "Test Run Aborted"; then echo "ABORTED: $proj"; failed=$((failed + 1)); fi
   if [ -z "$line" ]; then
     echo "NO RESULT: $proj"; failed=$((failed + 1))
   else
