@@ -410,17 +410,15 @@ Public Class Item_pricing
                 NU.ShowDialog()
                 If NU.OK Then UpdateCombos()
                 NU.Dispose()
-                ' Mono sends the keys on to the closed dialog's box; .NET gives them back to the grid.
-                If Not metroDatagridview1.ContainsFocus Then metroDatagridview1.Focus()
             Else
                 metroDatagridview1.CurrentCell.Value = c.SelectedValue
-                ' Mono leaves the keys with the control that had them when the list was opened from outside the
-                ' grid, so Tab and Enter went there; .NET has them in the list.
-                If Not metroDatagridview1.ContainsFocus Then metroDatagridview1.Focus()
                 LoadDefaultUnits()
                 CheckCreate()
 
             End If
+            ' Mono leaves the keys with the control that had them when the list was opened from outside the
+            ' grid, or with the closed New_Unit dialog's box, so Tab and Enter went there; .NET has them in the grid.
+            If Not metroDatagridview1.ContainsFocus Then metroDatagridview1.Focus()
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error Selecting Unit")
         End Try
