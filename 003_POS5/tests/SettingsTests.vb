@@ -60,7 +60,7 @@ Public Class SettingsTests
         PosDb.Run("DELETE FROM settings WHERE id < 49; DELETE FROM locations WHERE id > 1; DELETE FROM role WHERE roleid > 1;" &
                   "DELETE FROM report_designs; DELETE FROM account_link_junction; DELETE FROM security_template; DELETE FROM employee_locations;")
         CheckQoH = False : CheckMoveQoH = False : AllowInReturn = False : AllowOutReturn = False
-        ItemsPerPage = 20 : StoreName = "" : EmpID = 0 : Emprole = 0 : MultiStore = False
+        ItemsPerPage = 20 : StoreName = "" : EmpID = 0 : Emprole = 0 : MultiStore = False : Locations = "1"
     End Sub
 
     Private Shared Function PageNames(s As settings) As String
@@ -207,6 +207,41 @@ Public Class SettingsTests
         Dim g As DataGridView = CType(Ctl(s, "dataGridView3"), DataGridView)
         Assert.Equal(2, g.Rows.Count)
         Assert.Equal("Town Branch", g.Rows(1).Cells(1).Value)
+    End Sub
+
+    <Fact>
+    Public Sub SelectLocationsStoresTheTicksShownAfterClicksOnTheTickBoxes()
+        PosDb.Run("INSERT INTO locations (id, storename, address) VALUES (2, 'Branch', 'Quay'), (3, 'Depot', 'Dock')")
+        Locations = "1,2"
+        Dim el As New AddEmployeeLocations With {.Locs = New List(Of Integer) From {2, 3}}
+        el.Show()
+        opened.Add(el)
+        Dim g As DataGridView = el.MetroDatagridview1
+        ' a left click on row r's tick box, as the grid's own mouse events get it
+        Dim click = Sub(r As Integer)
+                        Dim b As Drawing.Rectangle = g.GetCellDisplayRectangle(0, r, False)
+                        For Each m As String In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+                            GetType(DataGridView).GetMethod(m, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g,
+                                {New MouseEventArgs(MouseButtons.Left, 1, b.X + b.Width \ 2, b.Y + b.Height \ 2, 0)})
+                        Next
+                    End Sub
+        ' the ticks painted: a check box shows its own turned value while it holds one, else Value
+        Dim shown = Function() g.Rows.Cast(Of DataGridViewRow).Select(Function(x)
+                                                                          Dim c = CType(x.Cells(0), IDataGridViewEditingCell)
+                                                                          Return CBool(If(c.EditingCellValueChanged, c.EditingCellFormattedValue, x.Cells(0).Value))
+                                                                      End Function).ToArray()
+        click(0)
+        Assert.Equal({True, True, True}, shown())
+        ' two clicks on a tick turn it off and on; the greyed store (no access) keeps its tick
+        click(1)
+        Assert.Equal({True, False, True}, shown())
+        click(1)
+        click(2)
+        Assert.Equal({True, True, True}, shown())
+        click(1)
+        el.Button1.PerformClick()
+        Assert.True(el.OK)
+        Assert.Equal({1, 3}, el.Locs.ToArray())
     End Sub
 
     <Fact>

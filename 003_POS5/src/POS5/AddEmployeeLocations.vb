@@ -148,5 +148,13 @@ Public Class AddEmployeeLocations
             MetroDatagridview1.Rows(e.RowIndex).Cells(0).Value = Not MetroDatagridview1.Rows(e.RowIndex).Cells(0).Value
         End If
     End Sub
+
+    Private Sub MetroDatagridview1CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles MetroDatagridview1.CellContentClick
+        ' Mono's check box turns its tick over again after CellClick has turned Value, and paints
+        ' that turn; the tick painted is Value, as on Windows.
+        If e.ColumnIndex = 0 AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then
+            CType(MetroDatagridview1.Rows(e.RowIndex).Cells(0), DataGridViewCheckBoxCell).EditingCellValueChanged = False
+        End If
+    End Sub
 End Class
 End Namespace
