@@ -55,6 +55,17 @@ Public Module GridMouse
         p.EC_SelectedValueChangeCommitted(cb, Nothing)
     End Sub
 
+    ''' <summary>Types text and then Enter into the control of f that has the keys, as the keyboard's
+    ''' messages reach it (a character each, then the key that the form's dialog keys see first).</summary>
+    Public Sub TypeAndEnter(ByVal f As Form, ByVal text As String)
+        Dim c As Control = f.ActiveControl
+        For Each ch As Char In text
+            GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c,
+                {Message.Create(c.Handle, &H102, New IntPtr(AscW(ch)), IntPtr.Zero)})
+        Next
+        c.PreProcessMessage(Message.Create(c.Handle, &H100, New IntPtr(Keys.Enter), IntPtr.Zero))
+    End Sub
+
     ''' <summary>Answers a message box (a modal form) with its Yes or OK button.</summary>
     Public Sub Yes(ByVal f As Form)
         If f.Modal Then f.Controls.OfType(Of Button).First(Function(b) b.Text = "Yes" OrElse b.Text = "OK").PerformClick()
@@ -206,13 +217,12 @@ Public Class ItemsTests
             f.pricing.comboBox1.SelectedValue = "1"
             f.pricing.ComboBox1SelectionChangeCommitted(Nothing, Nothing)
             Dim g = f.pricing.metroDatagridview1
-            ' after <Add New Unit> the grid has the keys back, and Tab moves on
-            Using da As New DialogAnswer(Of New_Unit)(Sub(n)
-                                                         n.textBox1.Text = "crate"
-                                                         n.Button1Click(Nothing, Nothing)
-                                                     End Sub)
+            ' New Unit opens with its box taking the keys: a name typed and Enter saves it; then the grid
+            ' has the keys back, and Tab moves on
+            Using da As New DialogAnswer(Of New_Unit)(Sub(n) TypeAndEnter(n, "crate"))
                 PickUnit(f.pricing, "<Add New Unit>")
             End Using
+            Assert.Equal(1, Dcount("units", "unit = 'crate'"))
             Assert.True(g.ContainsFocus)
             GetType(DataGridView).GetMethod("ProcessDialogKey", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(g, {Keys.Tab})
             Assert.Equal(2, g.CurrentCell.ColumnIndex)

@@ -46,6 +46,7 @@ Partial Class AddCountList
         Me.dateTimePicker1.Location = New System.Drawing.Point(90, 15)
         Me.dateTimePicker1.Name = "dateTimePicker1"
         Me.dateTimePicker1.Size = New System.Drawing.Size(258, 20)
+        Me.dateTimePicker1.TabIndex = 0
         '
         'label2
         '
@@ -60,6 +61,7 @@ Partial Class AddCountList
         Me.textBox1.MaxLength = 255
         Me.textBox1.Name = "textBox1"
         Me.textBox1.Size = New System.Drawing.Size(258, 20)
+        Me.textBox1.TabIndex = 1
         '
         'label3
         '
@@ -74,12 +76,14 @@ Partial Class AddCountList
         Me.comboBox1.Location = New System.Drawing.Point(90, 75)
         Me.comboBox1.Name = "comboBox1"
         Me.comboBox1.Size = New System.Drawing.Size(258, 21)
+        Me.comboBox1.TabIndex = 2
         '
         'button1
         '
         Me.button1.Location = New System.Drawing.Point(150, 108)
         Me.button1.Name = "button1"
         Me.button1.Size = New System.Drawing.Size(94, 32)
+        Me.button1.TabIndex = 3
         Me.button1.Text = "Save"
         Me.button1.UseVisualStyleBackColor = True
         '
@@ -88,6 +92,7 @@ Partial Class AddCountList
         Me.button2.Location = New System.Drawing.Point(254, 108)
         Me.button2.Name = "button2"
         Me.button2.Size = New System.Drawing.Size(94, 32)
+        Me.button2.TabIndex = 4
         Me.button2.Text = "Cancel"
         Me.button2.UseVisualStyleBackColor = True
         '

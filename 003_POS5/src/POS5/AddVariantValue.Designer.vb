@@ -39,12 +39,14 @@ Partial Class AddVariantValue
         '
         Me.textBox1.Location = New System.Drawing.Point(80, 15)
         Me.textBox1.Size = New System.Drawing.Size(268, 20)
+        Me.textBox1.TabIndex = 0
         Me.textBox1.Name = "textBox1"
         '
         'button1
         '
         Me.button1.Location = New System.Drawing.Point(150, 56)
         Me.button1.Size = New System.Drawing.Size(94, 32)
+        Me.button1.TabIndex = 1
         Me.button1.Text = "OK"
         Me.button1.UseVisualStyleBackColor = True
         Me.button1.Name = "button1"
@@ -53,12 +55,14 @@ Partial Class AddVariantValue
         '
         Me.button2.Location = New System.Drawing.Point(254, 56)
         Me.button2.Size = New System.Drawing.Size(94, 32)
+        Me.button2.TabIndex = 2
         Me.button2.Text = "Cancel"
         Me.button2.UseVisualStyleBackColor = True
         Me.button2.Name = "button2"
         '
         'AddVariantValue
         '
+        Me.AcceptButton = Me.button1
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(360, 100)

@@ -40,12 +40,14 @@ Partial Class Add_Variant
         Me.textBox1.Location = New System.Drawing.Point(80, 15)
         Me.textBox1.MaxLength = 45
         Me.textBox1.Size = New System.Drawing.Size(268, 20)
+        Me.textBox1.TabIndex = 0
         Me.textBox1.Name = "textBox1"
         '
         'button1
         '
         Me.button1.Location = New System.Drawing.Point(150, 56)
         Me.button1.Size = New System.Drawing.Size(94, 32)
+        Me.button1.TabIndex = 1
         Me.button1.Text = "Save"
         Me.button1.UseVisualStyleBackColor = True
         Me.button1.Name = "button1"
@@ -54,6 +56,7 @@ Partial Class Add_Variant
         '
         Me.button2.Location = New System.Drawing.Point(254, 56)
         Me.button2.Size = New System.Drawing.Size(94, 32)
+        Me.button2.TabIndex = 2
         Me.button2.Text = "Cancel"
         Me.button2.UseVisualStyleBackColor = True
         Me.button2.Name = "button2"
