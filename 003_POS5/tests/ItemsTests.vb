@@ -59,9 +59,9 @@ Public Module GridMouse
     ''' messages reach it (a character each, then the key that the form's dialog keys see first).</summary>
     Public Sub TypeAndEnter(ByVal f As Form, ByVal text As String)
         Dim c As Control = f.ActiveControl
+        Dim wndProc = GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
         For Each ch As Char In text
-            GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c,
-                {Message.Create(c.Handle, &H102, New IntPtr(AscW(ch)), IntPtr.Zero)})
+            wndProc.Invoke(c, {Message.Create(c.Handle, &H102, New IntPtr(AscW(ch)), IntPtr.Zero)})
         Next
         c.PreProcessMessage(Message.Create(c.Handle, &H100, New IntPtr(Keys.Enter), IntPtr.Zero))
     End Sub
