@@ -231,12 +231,21 @@ Public Class ItemsTests
             Assert.False(g.Rows(0).Cells(1).IsInEditMode)
             Assert.Equal(2, g.CurrentCell.ColumnIndex)
             Assert.Equal(2, CInt(g.Rows(0).Cells(1).Value))
+            ' no base unit, then one again: the grid starts empty, and so does what Save stores
+            f.pricing.comboBox1.SelectedIndex = 0
+            f.pricing.ComboBox1SelectionChangeCommitted(Nothing, Nothing)
+            f.pricing.comboBox1.SelectedValue = "1"
+            f.pricing.ComboBox1SelectionChangeCommitted(Nothing, Nothing)
+            f.textBox3.Text = "Nails"
+            f.Button1Click(Nothing, Nothing)
+            Assert.True(f.OK)
+            Assert.Equal(0D, Num("SELECT COUNT(*) FROM prices WHERE items_id=" & f.ID))
         End Using
     End Sub
 
     <Fact>
     Public Sub CategoriesAreEditedByNameAndDeletedOnlyWhenAllowed()
-        PosDb.Run("INSERT INTO categories (id, deptcode, category) VALUES (7001, 'D1', 'Tools'), (7002, 'D2', 'Toys');" &
+        PosDb.Run("INSERT INTO categories (id, deptcode, category) VALUES (7001, 'D1', 'Tools'), (7002, 'D2', 'Toys'), (7003, 'D3', 'Towels');" &
                   "INSERT INTO items (i_name, category_id) VALUES ('Hammer', 7001);")
         Dim c As New categories
         c.Reload(1)
@@ -256,6 +265,20 @@ Public Class ItemsTests
         End Using
         Assert.Equal("Toys", shown)
         Assert.Equal("Games", Dlookup("category", "categories", "id=7002").ToString)
+        ' while a search is shown, a category renamed out of it leaves the list shorter, and is edited once
+        Dim search As TextBox = CType(c.Controls.Find("textBox1", True)(0), TextBox)
+        search.Text = "to"
+        g = Grid(c)
+        g.ClearSelection()
+        rowOf(7001).Selected = True
+        Using da3 As New DialogAnswer(Of category)(Sub(d)
+                                                 d.textBox1.Text = "Hardware"
+                                                 CType(d.Controls.Find("button1", True)(0), Button).PerformClick()
+                                             End Sub)
+            c.EditCategoryToolStripMenuItemClick(Nothing, Nothing)
+        End Using
+        Assert.Equal("Hardware", Dlookup("category", "categories", "id=7001").ToString)
+        search.Text = ""
 
         ' from a right click on its row: the system category and a category holding items stay; an empty one goes
         For Each id As Integer In New Integer() {1, 7001, 7002}
@@ -383,6 +406,17 @@ Public Class ItemsTests
         l.Reload(1, "year")
         Assert.Equal("Closed", Grid(l).Rows(0).Cells(5).Value)
         Assert.Equal(17D, xVal(Grid(l).Rows(0).Cells(2).Value))
+    End Sub
+
+    <Fact>
+    Public Sub ExpiryCountOpenedAgainWithADateTwiceKeepsTheirSum()
+        PosDb.Run("INSERT INTO items (id, i_name, has_exp_date) VALUES (7002, 'Milk', 1); INSERT INTO item_expiry (item_id, exp_date, qty) VALUES (7002, '2030-01-01', 5);")
+        Using x As New Exp_product_Counting With {.ID = 7002, .Result = "2030-01-01:5:3:1|2030-01-01:5:2:0"}
+            x.Show()
+            x.Button2Click(Nothing, Nothing)
+            Assert.Equal("2030-01-01:5.00:5:1", x.Result)
+            Assert.Equal(5D, x.Total)
+        End Using
     End Sub
 
     <Fact>

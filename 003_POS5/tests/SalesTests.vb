@@ -221,6 +221,20 @@ Public Class SalesTests
     End Sub
 
     <Fact>
+    Public Sub FinalizedMoveOfAKitLowersItsComponentsAsAPlainItemIsLowered()
+        PosDb.Run("DELETE FROM kititem_items; INSERT INTO kititem_items (items_id, kititem_id, qty) VALUES (5, 2, 2);" &
+                  "INSERT INTO sales_orders (id, cust_id, `date`, total, held, trans_type) VALUES (7, 2, NOW(), 9, TRUE, 'move');" &
+                  "INSERT INTO sales (items_id, description, qty, up, amount, rec_id, ki, ext_qty) VALUES (5, 'Kit', 1, 9, 9, 7, TRUE, 1);")
+        Dim h As New SalesHolder
+        Using New DialogAnswerer(Sub(f) f.Close())
+            h._MoveOut.LoadRec(7, True)
+            h._MoveOut.moveItems(0)
+        End Using
+        Assert.Equal(0D, Num("SELECT held FROM sales_orders WHERE id = 7"))
+        Assert.Equal(3D, Num("SELECT qoh FROM items WHERE id = 2"))
+    End Sub
+
+    <Fact>
     Public Sub FinalizedMoveIsNotPostedAgain()
         PosDb.Run("INSERT INTO sales_orders (id, cust_id, `date`, total, held, trans_type) VALUES (7, 2, NOW(), 8, FALSE, 'move');" &
                   "INSERT INTO sales (items_id, description, qty, up, amount, rec_id, ext_qty) VALUES (1, 'Pen', 1, 8, 8, 7, 1);")

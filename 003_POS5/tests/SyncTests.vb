@@ -134,6 +134,23 @@ Public Class SyncTests
     End Sub
 
     <Fact>
+    Public Sub JsonKeepsNumbersFlagsAndNullsWhateverTheCultureAndRefusesAnOpenString()
+        ' POS5's own JSON class (the server's copy has the same name)
+        Dim j As Object = Activator.CreateInstance(GetType(OnlineClass).Assembly.GetType("POS5.JSON"))
+        Dim was As Globalization.CultureInfo = Thread.CurrentThread.CurrentCulture
+        Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Assert.Equal(New Object() {12.5D, Nothing}, CType(j.Decode("[12.50, null]"), List(Of Object)).ToArray())
+            Assert.Equal("[true,1.5,null]", j.Encode(New List(Of Object) From {True, 1.5D, Nothing}))
+            Assert.Contains("""ok"": false", j.Encode(New Hashtable From {{"ok", False}}))
+        Finally
+            Thread.CurrentThread.CurrentCulture = was
+        End Try
+        ' a string without its closing quote is refused, not read for ever
+        Assert.ThrowsAny(Of Exception)(Sub() Tasks.Task.Run(Function() j.Decode("[""abc")).Wait(5000))
+    End Sub
+
+    <Fact>
     Public Sub AFailedPassIsListedInTheSyncLog()
         Dim t As New OnlineClass
         Assert.NotEqual("", Register(t, a))

@@ -4,7 +4,7 @@
 ' (createOrganization; the terminal's `cpu` header is kept as tcpuid), answers the who-am-I query on
 ' organization_terminals, keeps in memory the rows each terminal uploads by table and primary key,
 ' lists for each terminal the tables holding rows it has not confirmed, serves them (download), marks
-' them delivered (confirm_download) and passes deletions on (delete_sync and uploads of `deleted`).
+' them delivered (confirm_download) and passes deletions on (delete_sync).
 ' Answers are JSON objects written and read with the client's own JSON class.
 ' Start: mono SyncServer.exe [port]   (port 8057 by default; http://127.0.0.1:<port>/api.php)
 Imports System.Globalization
@@ -167,11 +167,7 @@ Public Class SyncServer
         ElseIf req.ContainsKey("upload") Then
             Dim table As String = CStr(req("table"))
             For Each row As Hashtable In CType(req("data"), List(Of Object))
-                If table = "deleted" Then
-                    PassDeletion(t, row)
-                Else
-                    StoreRow(t, table, row)
-                End If
+                StoreRow(t, table, row)
             Next
             Return Ok()
 
@@ -266,7 +262,7 @@ Public Class SyncServer
         org.Tables(table)(KeyOf(org, table, row, seq)) = r
     End Sub
 
-    ''' <summary>An uploaded row of the client's `deleted` table: tablename and keys_json ({"pk":"value",…}).</summary>
+    ''' <summary>A row of the client's `deleted` table sent by delete_sync: tablename and keys_json ({"pk":"value",…}).</summary>
     Private Sub PassDeletion(ByVal t As Terminal, ByVal row As Hashtable)
         Dim org As Org = t.Org
         Dim table As String = CStr(row("tablename"))

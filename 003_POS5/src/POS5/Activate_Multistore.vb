@@ -43,7 +43,7 @@ Public Class Activate_Multistore
                     If Not DB_Module.TableExists("sales", "locid") Then Squeries += ControlChars.NewLine & "ALTER TABLE sales ADD `locid` int(11) NOT NULL DEFAULT 1;"
                     If Not DB_Module.TableExists("employee_locations", "") Then Squeries += ControlChars.NewLine & "CREATE TABLE `employee_locations` (`empid` int(11) NOT NULL,`locid` int(11) NOT NULL, PRIMARY KEY (`locid`,`empid`)) ENGINE=InnoDB;"
 
-                    If DB_Module.MultiStore Then
+                    If Activate Then
                         If DB_Module.Dcount("locations", "", "*", False) = 0 Then
                             Dim Rnd As New Random()
                             Dim locid As Integer = Rnd.Next(10000, 11111)

@@ -41,7 +41,7 @@ Public Class MetroDatagridview
         ' DrawRectangle covers width plus one pixels, so the minus one keeps the right and bottom
         ' edges visible.
         Dim borderRect As New Rectangle(0, 0, Me.Width - 1, Me.Height - 1)
-        g.DrawRectangle(New Pen(Brushes.LightBlue), borderRect)
+        g.DrawRectangle(Pens.LightBlue, borderRect)
     End Sub
 
 End Class
@@ -173,13 +173,14 @@ Public Class MetroButton
         SetStyle(ControlStyles.OptimizedDoubleBuffer, True)
         DoubleBuffered = True
 
-        ' Only the normal color is derived here. The over, down and border colors keep their
-        ' defaults until BackColor changes or they are set directly.
+        ' The normal, over, down and border colors are derived from the starting BackColor, as
+        ' from every later one.
         Dim r As Integer = BackColor.R - 20, g As Integer = BackColor.G - 20, b As Integer = BackColor.B - 20
         If (r < 0) Then r = 0
         If (g < 0) Then g = 0
         If (b < 0) Then b = 0
         BGC = Color.FromArgb(r, g, b)
+        OnBackColorChanged(EventArgs.Empty)
 
         Size = New Size(105, 27)
     End Sub

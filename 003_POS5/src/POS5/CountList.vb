@@ -173,7 +173,7 @@ Public Partial Class CountList
         End If
     End Sub
     Sub DataGridView1CellMouseDoubleClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles dataGridView1.CellMouseDoubleClick
-        OpenToolStripMenuItemClick(Nothing, Nothing)
+        If e.RowIndex >= 0 Then OpenToolStripMenuItemClick(Nothing, Nothing)
     End Sub
 
     Private Sub CountList_Load(sender As Object, e As EventArgs) Handles MyBase.Load

@@ -34,7 +34,7 @@ Public Partial Class Exp_product_Counting
     
     Sub DataGridView1CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dataGridView1.CellClick
         Try
-            If e.ColumnIndex = 0 Then
+            If e.ColumnIndex = 0 And Not view Then
                 Dim oCell As DataGridViewCell = dataGridView1.Rows(e.RowIndex).Cells(0)
                 DT.Format = DateTimePickerFormat.Custom
                 DT.CustomFormat = "dd-MMM-yyyy"
@@ -153,7 +153,7 @@ Public Partial Class Exp_product_Counting
                                             Else
                                                 ' A date repeated in Result adds to the count
                                                 ' already entered.
-                                                dataGridView1.Rows(x).Cells(2).Value = DB_Module.xVal(szTOT) + DB_Module.xVal(TAX(2))
+                                                dataGridView1.Rows(x).Cells(2).Value = (DB_Module.xVal(szTOT) + DB_Module.xVal(TAX(2))).ToString
                                             End If
                                             find = True
                                             Exit For

@@ -477,6 +477,7 @@ Public Class FlatTheme : Inherits Form
         ' Runs on every paint so the buttons follow ControlBox, MaximizeBox and MinimizeBox
         ' changes.
         PositionControlBox()
+        MyBase.OnPaint(e)
     End Sub
     Protected Overrides Sub OnInvalidated(e As InvalidateEventArgs)
         MyBase.OnInvalidated(e)

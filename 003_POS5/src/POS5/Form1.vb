@@ -19,6 +19,7 @@ Public Class Form1
             ' Only the first dropped file is shown, and FromFile keeps it locked while the image
             ' is in use.
             Dim Logo As System.Drawing.Image = System.Drawing.Image.FromFile(MyFiles(0))
+            If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
             PictureBox1.Image = Logo
         End If
     End Sub

@@ -328,6 +328,8 @@ Public Class Item_pricing
         ' Below index 2 no real base unit is chosen, so the grid is cleared and disabled.
         If comboBox1.SelectedIndex < 2 Then
             metroDatagridview1.Rows.Clear()
+            ' Only row 0, the base unit, stays in PriceList, in step with the empty grid.
+            While PriceList.Rows.Count > 1 : PriceList.Rows.RemoveAt(1) : End While
             metroDatagridview1.Enabled = False
             If comboBox1.SelectedIndex = 1 Then
                 ' Reset to the blank entry before the dialog, so "<Add New Unit>" does not stay

@@ -103,6 +103,7 @@ Public Class JSON
             sb = New StringBuilder()
 
             While charAt(i) <> """"
+                If charAt(i) = "" Then Throw New Exception("Expected '""' at position " & i)
                 If charAt(i) = "\" Then
                     Dim escaped As String = charAt(i + 1)
                     Select Case escaped
@@ -270,9 +271,9 @@ Public Class JSON
             Throw New Exception("Invalid JSON string")
         End If
 
-        ' With its default number style, Decimal.TryParse rejects an exponent, so text like 1e5
-        ' gives Nothing. A lone "-" also gives Nothing.
-        If Decimal.TryParse(numStr, theDecimal) Then
+        ' Read with a point for decimals whatever the culture, and with an exponent, so 1.5e3 gives
+        ' 1500. A lone "-" gives Nothing.
+        If Decimal.TryParse(numStr, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, theDecimal) Then
             Return theDecimal
         Else
             Return Nothing
@@ -298,6 +299,9 @@ Public Class JSON
                 json.Append("[")
                 For l As Integer = 0 To obj.count - 1
                     Dim o As Object = obj(l)
+                    If o Is Nothing Then
+                        json.Append("null")
+                    Else
                     Select Case o.GetType()
                         Case GetType(String)
                             json.Append("""" & StripStr(o) & """")
@@ -305,9 +309,10 @@ Public Class JSON
                             If IsObject(o) Then
                                 json.Append(JsonEncode(o, spaceTabs + 1))
                             Else
-                                json.Append(o.ToString)
+                                json.Append(JsonScalar(o))
                             End If
                     End Select
+                    End If
                     If l < obj.count - 1 Then json.Append(",")
                 Next
                 json.Append("]")
@@ -338,7 +343,7 @@ Public Class JSON
                                 If IsObject(obj(item)) Then
                                     json.Append(JsonEncode(obj(item), spaceTabs + 1))
                                 Else
-                                    json.Append(obj(item).ToString)
+                                    json.Append(JsonScalar(obj(item)))
                                 End If
                         End Select
                     End If
@@ -439,6 +444,12 @@ Public Class JSON
             End If
         End If
         Return json.ToString
+    End Function
+
+    ''' <summary>A number or flag as JSON writes it: a point for decimals, true or false.</summary>
+    Private Function JsonScalar(ByVal obj As Object) As String
+        If TypeOf obj Is Boolean Then Return obj.ToString.ToLower
+        Return Convert.ToString(obj, Globalization.CultureInfo.InvariantCulture)
     End Function
 
     Private Function IsObject(ByVal obj As Object) As Boolean

@@ -204,9 +204,9 @@ Public Partial Class Language_Editor
                     Next
                 End If
                 For i As Integer = 0 To dt.Rows.Count - 1
-                    dataGridView1.Rows.Add()
+                    Dim r As Integer = dataGridView1.Rows.Add()
                     For j As Integer = 0 To dt.Columns.Count - 1
-                        dataGridView1.Rows(i).Cells(j).Value = dt.Rows(i)(j)
+                        dataGridView1.Rows(r).Cells(j).Value = dt.Rows(i)(j)
                     Next
                 Next
 
@@ -216,6 +216,8 @@ Public Partial Class Language_Editor
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Language file problem")
 
+        Finally
+            If xmlFile IsNot Nothing Then xmlFile.Close()
         End Try
     End Sub
 	Sub Button1Click(ByVal sender As Object, ByVal e As EventArgs)

@@ -8,10 +8,11 @@ Module Model_Sale
 
 
     ''' <summary>
-    ''' Header and items are written as separate statements with no transaction; a failure partway
-    ''' leaves earlier writes in place.
+    ''' Header and items are written in one transaction; a failure partway rolls back every write.
     ''' </summary>
     Sub SaleOrder_Up(so As SaleOrder)
+        Dim Tr As MySqlTransaction = SQLConnect.BeginTransaction()
+        Try
 
         Dim CmdInsUp As New Text.StringBuilder
         '--
@@ -56,6 +57,11 @@ Module Model_Sale
             Cmd.Parameters.AddWithValue("@total", item.Total)
             Cmd.ExecuteNonQuery()
         Next
+        Tr.Commit()
+        Catch
+            Tr.Rollback()
+            Throw
+        End Try
     End Sub
 
 End Module

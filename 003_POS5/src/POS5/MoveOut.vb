@@ -642,20 +642,21 @@ Public Partial Class MoveOut
                         LoadDatatable(kildDT, "kititem_items", "items_id=" & itemz.ID, "", "kititem_id, qty")
 
                         For kil As Integer = 0 To kildDT.Rows.Count - 1
-                            Dim kitQty As String = "- " & DBVAL(itemz.Ext_qty * kildDT.Rows(kil)(1), "")
+                            ' As for plain items below: a move out lowers the components, a move in raises them.
+                            Dim kitQty As String = "+ " & DBVAL(itemz.Ext_qty * kildDT.Rows(kil)(1), "")
                             If IsOut Then
-                                kitQty = "+ " & DBVAL(itemz.Ext_qty * kildDT.Rows(kil)(1), "")
+                                kitQty = "- " & DBVAL(itemz.Ext_qty * kildDT.Rows(kil)(1), "")
                             End If
                             If itemz.returnItem Then
-                                kitQty = "-" & kitQty
+                                kitQty = "-(" & kitQty & ")"
                             End If
 
                             If confirm Then
                                 ' update inventory for the related KIT Items
-                                KITSQL = "INSERT INTO items_qty (itemid, locid, lqoh) VALUES (" & kildDT.Rows(kil)(0) & ", 1, " & kitQty & ") ON DUPLICATE KEY UPDATE lqoh=lqoh+" & kitQty
+                                KITSQL = "UPDATE items SET qoh=qoh" & kitQty & " WHERE id=" & kildDT.Rows(kil)(0)
                                 con.ExecuteTransaction(KITSQL)
                                 If MultiStore Then
-                                    KITSQL = "UPDATE items SET qoh=qoh" & kitQty & " WHERE id=" & kildDT.Rows(kil)(0)
+                                    KITSQL = "INSERT INTO items_qty (itemid, locid, lqoh) VALUES (" & kildDT.Rows(kil)(0) & ", 1, " & kitQty & ") ON DUPLICATE KEY UPDATE lqoh=lqoh+" & kitQty
                                     con.ExecuteTransaction(KITSQL)
                                 End If
                             End If

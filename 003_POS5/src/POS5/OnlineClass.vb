@@ -93,10 +93,10 @@ Public Class OnlineClass
                     If connnected Then
 
                         uTables = getUpdatedTables()
-                        downTables = uTables.Count
+                        downTables = If(uTables Is Nothing, 0, uTables.Count)
                         '
                         'download data from the server
-                        If uTables.Count > 0 Then
+                        If downTables > 0 Then
                             CurrentMode = SyncMode.Downloading
                             download()
 
@@ -344,6 +344,8 @@ Public Class OnlineClass
         For i As Integer = 0 To tables.Count - 1
 
             Dim tb As String = tables.Item(i)
+            ' The deleted log goes up by the delete sync below.
+            If tb = "deleted" Then Continue For
             Dim tbl As DataTable = getDatatable($"SELECT *, '{OnlineCode}' as tcode FROM `{tb}` WHERE upd = 1 LIMIT 500")
             If tbl.Columns.Contains("skip_trigger") Then
                 tbl.Columns.Remove("skip_trigger")
@@ -449,8 +451,8 @@ Public Class OnlineClass
     End Function
 
     Sub download()
-        downTables = uTables.Count
         If uTables Is Nothing Then Return
+        downTables = uTables.Count
         If uTables.Contains("deleted") Then
             Dim table As String = "deleted"
             Dim hs As New Hashtable

@@ -100,9 +100,11 @@ Public Partial Class SalesHolder
          ' counts as collapsed.
          If panel1.Height < 48 Then
              panel1.Height = 74
+             opencount = 0
              timer1.Enabled = True
          Else
              panel1.Height = 41
+             timer1.Enabled = False
          End If
 	 End Sub
 
@@ -177,9 +179,8 @@ Public Partial Class SalesHolder
 
 
      Sub Timer1Tick(sender As Object, e As EventArgs)
-         ' Runs once a second while the toolbar is open. With the count starting at 0 it collapses
-         ' on the seventh tick, and the increment after the reset leaves the count at 1, so the
-         ' next opening closes after six ticks.
+         ' Runs once a second while the toolbar is open. Each opening starts the count at 0, so it
+         ' collapses on the seventh tick.
          If opencount > 5 Then
              timer1.Enabled = False
              panel1.Height = 41

@@ -105,7 +105,7 @@ Public Module SaveSettings
                 File.Copy(Filename, BkFilename, True)
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Error Saving Settings")
         End Try
     End Sub
     ''' <summary>

@@ -17,6 +17,8 @@ Public Class Select_Variant
     End Sub
 
     Public Sub LoadFrm()
+        ' The ticks shown are kept when the list is built again after a variant is added or edited.
+        If Items IsNot Nothing AndAlso dataGridView1.Rows.Count = Items.Count Then SelItems = Items.Where(Function(v, i) dataGridView1.Rows(i).Cells(1).Value = True).ToList()
         dataGridView1.Rows.Clear
         ' Reset the flag before the thread starts, so the timer cannot redraw from the previous
         ' load.
@@ -120,7 +122,7 @@ Public Class Select_Variant
     End Sub
 
     Public Sub Button1Click(ByVal sender As Object, ByVal e As EventArgs)
-        ' SelItems is replaced only on OK. Callers should check OK before reading it.
+        ' SelItems also changes when the list is built again. Callers should check OK before reading it.
         SelItems = New List (Of variants.VariantClass)
         For i = 0 To dataGridView1.Rows.Count - 1
             ' Cells that were never ticked hold Nothing, which is not equal to True, so those rows

@@ -104,6 +104,8 @@ Partial Public Class categories
                 End If
                 c.Dispose()
                 System.Threading.Thread.Sleep(200)
+                ' Reload may have changed the rows; the one selected row is edited.
+                Exit For
             End If
         Next
     End Sub
@@ -143,10 +145,12 @@ Partial Public Class categories
                     End If
                     If Not DB_Module.ValidCode() Then
                         MsgBox("Code validation failed. Transaction not completed")
+                        d.Dispose()
                         Exit For
                     End If
                     If Not SecurityVal(2) Then
                         MsgBox("This transaction cannot be completed with this account, Transaction aborted")
+                        d.Dispose()
                         Exit For
                     End If
                     If RunQuery("DELETE FROM categories WHERE id=" & dataGridView1.Rows(MyRow).Cells(0).Value, False) Then

@@ -492,6 +492,7 @@ Public Class sitem
                 End Using
                 FindAmount()
             Else
+                finder.Dispose()
                 Exit Sub
             End If
             finder.Dispose()
