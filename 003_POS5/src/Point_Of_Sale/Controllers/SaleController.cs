@@ -84,7 +84,7 @@ namespace Point_Of_Sale.Controllers
 
             Window.InvoiceGrid.ItemsSource = InvoiceList;
 
-            var sells = _Context.SellBillSummaryies.ToList();
+            var sells = _Context.SellBillSummaryies.OrderBy(s => s.Id).ToList();
 
             Window.InvoiceNumberLabel.Content = (sells.LastOrDefault()?.Id ?? 0) + 1;
             Window.InvoiceDateLabel.Content = DateTime.Now.Day + "/" + DateTime.Now.Month + "/" + DateTime.Now.Year;

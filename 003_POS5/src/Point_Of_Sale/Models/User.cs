@@ -63,6 +63,7 @@ namespace Point_Of_Sale.Models
         {
             string keystring = "<PLACEHOLDER_AES_KEY_32_CHARS__>";
             byte[] key = new byte[16];
+            if (password == null) return null; // not set yet: [Required] reports it
             byte[] cipher = Convert.FromBase64String(password);
 
             using (Aes aes = Aes.Create())

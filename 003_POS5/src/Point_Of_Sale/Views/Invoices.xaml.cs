@@ -35,8 +35,8 @@ namespace Point_Of_Sale.Views
         }
 
         /// <summary>
-        /// Clearing on focus removes the prompt, so typed text replaces it. The box shows the
-        /// prompt again whenever it loses focus.
+        /// Clearing on focus removes the prompt, so typed text replaces it. The prompt returns only
+        /// when nothing was typed.
         /// </summary>
         private void TextBox_GotFocus(object sender, RoutedEventArgs e)
         {
@@ -47,7 +47,7 @@ namespace Point_Of_Sale.Views
         private void TextBox_LostFocus(object sender, RoutedEventArgs e)
         {
             TextBox t = (TextBox)sender;
-            t.Text = "ادخل رقم الفاتورة";
+            if (string.IsNullOrWhiteSpace(t.Text)) t.Text = "ادخل رقم الفاتورة";
         }
     }
 }

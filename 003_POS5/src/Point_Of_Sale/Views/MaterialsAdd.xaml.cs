@@ -51,10 +51,12 @@ namespace Point_Of_Sale.Views
                                                 .Where(c => c.BarCode.Equals(BarCodeNumberBox.Text)).FirstOrDefault();
                     this.Controller.Fill(this, inv);
                     // The box is emptied after filling. Because the handler is detached, this does
-                    // not reopen the list.
+                    // not reopen the list. The list is emptied before its selection is cleared, so
+                    // the SelectionChanged this raises skips the block above instead of attaching
+                    // the text handler a second time.
                     this.BarCodeNumberBox.Text = "";
-                    this.BarcodeList.SelectedItem = null;
                     this.BarcodeList.Items.Clear();
+                    this.BarcodeList.SelectedItem = null;
                     this.BarcodeList.Visibility = Visibility.Hidden;
                 }
                 this.BarCodeNumberBox.TextChanged += new TextChangedEventHandler(this.BarCodeNumberBox_TextChanged);

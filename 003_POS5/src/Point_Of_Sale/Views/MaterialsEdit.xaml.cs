@@ -55,8 +55,10 @@ namespace Point_Of_Sale.Views
                     var InvItem = Controller._Context.Inventory.Where(c => c.BarCode.Equals(BarCodeNumberBox.Text)).FirstOrDefault();
                     Controller.Fill(this, InvItem);
                     BarCodeNumberBox.Text = "";
-                    BarcodeList.SelectedItem = null;
+                    // Emptied first, so the SelectionChanged raised here finds no items and does
+                    // not attach the text handler a second time.
                     BarcodeList.Items.Clear();
+                    BarcodeList.SelectedItem = null;
                     BarcodeList.Visibility = Visibility.Hidden;
                     
                 }
