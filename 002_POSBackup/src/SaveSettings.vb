@@ -201,7 +201,7 @@ Public Module SaveSettings
     Function readBC(ByVal id As String) As Color
         Dim c As Color
         Try
-            Dim setbs As New DataSet
+            Dim setbs As DataSet = _ds
             Dim v As String = setbs.Tables("theme").Rows(0)(id)
             Dim vArr(3) As String
             vArr = v.Split(",")

@@ -129,7 +129,11 @@ Module XModule
                     cmd.Connection = conn
                     conn.Open()
                     cmd.CommandText = "SET GLOBAL max_allowed_packet = 1024*1024*1024*1024*1024"
-                    cmd.ExecuteNonQuery()
+                    ' An account without the privilege to set globals exports under the server's own limit.
+                    Try
+                        cmd.ExecuteNonQuery()
+                    Catch ex As MySqlException
+                    End Try
                     conn.Close()
                 End Using
             End Using
@@ -184,6 +188,7 @@ Module XModule
         Catch ex As Exception
             ErrorMsg = ex.Message
         End Try
+        running = False
 
 
     End Sub

@@ -85,8 +85,26 @@ Public Class BackupTests
         CreateBackup()
         Assert.StartsWith("The database is detected to be corrupt", ErrorMsg)
 
+        Assert.False(running)
+
         Assert.Equal("kept", File.ReadAllText(Copy(folder, 0)))
         Assert.False(File.Exists(Copy(folder, 1)))
+    End Sub
+
+    <Fact>
+    Public Sub BacksUpWithAnAccountThatCannotSetGlobals()
+        MakeDatabase("posbk_full", 81)
+        Dim folder As String = PointAt("posbk_full")
+        Using cn As New MySqlConnection(Admin), cmd As New MySqlCommand("CREATE USER IF NOT EXISTS 'posbk_plain'@'127.0.0.1' IDENTIFIED BY 'pos'; GRANT ALL PRIVILEGES ON posbk_full.* TO 'posbk_plain'@'127.0.0.1';", cn)
+            cn.Open()
+            cmd.ExecuteNonQuery()
+        End Using
+        uid = "posbk_plain"
+
+        CreateBackup()
+
+        Assert.Equal("", ErrorMsg)
+        Assert.Contains("INSERT INTO `t1`", File.ReadAllText(Copy(folder, 0)))
     End Sub
 
     <Fact>
@@ -165,6 +183,17 @@ Public Class BackupTests
                 Assert.Equal("127.0.0.1", SaveSettings.GetSetting("server"))
                 Assert.Equal("pos", SaveSettings.GetSetting("pwd"))
                 Assert.Contains("</Settings>", File.ReadAllText(Path.Combine(SettingsFolder, "POS5.init")))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ThemeColourIsReadFromTheSettingsFile()
+        KeepingSettings(
+            Sub()
+                File.WriteAllText(Path.Combine(SettingsFolder, "POS5.init"), "<Settings><settings><server>127.0.0.1</server></settings><theme><bc>10,20,30</bc></theme></Settings>")
+
+                SaveSettings.GetSetting("server")
+                Assert.Equal(Color.FromArgb(10, 20, 30), SaveSettings.readBC("bc"))
             End Sub)
     End Sub
 End Class
