@@ -47,8 +47,8 @@ Public Partial Class ColumnOrder
 					betterDataGridView1.Rows.Add
 					betterDataGridView1.Rows(cnt).Cells(1).Value = _DF.Rpt.sections(m).Drawings(pos).Dfield
 					betterDataGridView1.Rows(cnt).Cells(1).Tag = New Point(m, pos)
-					' Hashtable.Add throws on a repeated position; the error is shown and cnt is
-					' not advanced.
+					' Hashtable.Add throws on a repeated position; the error is shown, the row
+					' just added is removed and cnt is not advanced.
 					Table.Add(New Point(m, pos), _DF.Rpt.sections(m).Drawings(pos).Partner)
 					Dim p As Point = _DF.Rpt.sections(m).Drawings(pos).Partner
 					betterDataGridView1.Rows(cnt).Cells(0).Value = _DF.Rpt.sections(p.X).Drawings(p.Y).Txt
@@ -58,6 +58,7 @@ Public Partial Class ColumnOrder
 					h = p.X
 					cnt += 1
 				Catch ex As Exception
+					If betterDataGridView1.Rows.Count > cnt Then betterDataGridView1.Rows.RemoveAt(cnt)
 					MessageBox.Show(ex.Message, "Error Reading Columns")
 				End Try
 			End If

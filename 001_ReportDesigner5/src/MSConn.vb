@@ -3,16 +3,19 @@ Imports System.Data.OleDb
 Public Class MSConn
     Private Conn As OleDbConnection
     ''' <summary>
-    ''' No Try here, so open or query errors reach the caller instead of a message box.
+    ''' No Catch here, so open or query errors reach the caller instead of a message box; the
+    ''' connection is closed either way and stays usable for the next call.
     ''' </summary>
     Public Function GetDataTable(ByVal sql As String) As DataTable
         Dim DT As New DataTable
         Conn.Open()
-        Dim CMD As New OleDbCommand(sql, Conn)
-        Dim DA As New OleDbDataAdapter(CMD)
-        DA.Fill(DT)
-        Conn.Close()
-        Conn.Dispose()
+        Try
+            Dim CMD As New OleDbCommand(sql, Conn)
+            Dim DA As New OleDbDataAdapter(CMD)
+            DA.Fill(DT)
+        Finally
+            Conn.Close()
+        End Try
 
         Return DT
     End Function
@@ -30,7 +33,6 @@ Public Class MSConn
                 If LCase(DT.Rows(Items - i).Item(3)) <> LCase("TABLE") Then DT.Rows.RemoveAt(Items - i)
             Next
             Conn.Close()
-            Conn.Dispose()
             'Check if view or table
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error Getting Database Tables")
@@ -62,8 +64,8 @@ Public Class MSConn
             DT.Rows.Clear()
             DA.Fill(DT)
             Conn.Close()
-            Conn.Dispose()
         Catch ex As Exception
+            If Conn IsNot Nothing Then Conn.Close()
             MessageBox.Show("Cannot connect to database: " & ex.Message, "Cannot connect to OLEDb database")
         End Try
     End Sub

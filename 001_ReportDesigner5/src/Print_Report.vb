@@ -32,6 +32,10 @@ Public Class PrintReport
         PrintPreviewDialog1.Document = PrintDocument1
     End Sub
     Public Sub Print(Optional ByVal Preview As Boolean = True, Optional ByVal printername As String = "", Optional ByVal psettings As PrinterSettings = Nothing)
+        ' Removed first, so that a second Print on this instance does not run each handler twice.
+        RemoveHandler PrintDocument1.BeginPrint, AddressOf PrintDocument_BeginPrint
+        RemoveHandler PrintDocument1.PrintPage, AddressOf PrintDocument_PrintPage
+        RemoveHandler PrintDocument1.EndPrint, AddressOf PrintDocument_EndPrint
         AddHandler PrintDocument1.BeginPrint, AddressOf PrintDocument_BeginPrint
         AddHandler PrintDocument1.PrintPage, AddressOf PrintDocument_PrintPage
         AddHandler PrintDocument1.EndPrint, AddressOf PrintDocument_EndPrint
@@ -141,15 +145,19 @@ Public Class PrintReport
                             ff = ff & " AND "
                         End If
 
-                        Select Case LCase(typeName.Substring(0, 2))
+                        ' A null group value matches only with IS NULL.
+                        Select Case If(IsDBNull(GrpDT.Rows(d)(n)), "null", LCase(typeName.Substring(0, 2)))
+                            Case "null"
+                                ff = ff & n & " IS NULL"
                             Case "st"
                                 ' Single quotes are doubled so that a value containing a quote
                                 ' stays a valid RowFilter string literal.
                                 ff = ff & n & "='" & GrpDT.Rows(d)(n).ToString().Replace("'", "''") & "'"
                             Case "da"
-                                ff = ff & n & "=#" & GrpDT.Rows(d)(n).ToString() & "#"
+                                ' RowFilter reads dates and numbers in the invariant culture.
+                                ff = ff & n & "=#" & Convert.ToString(GrpDT.Rows(d)(n), Globalization.CultureInfo.InvariantCulture) & "#"
                             Case Else
-                                ff = ff & n & "=" & GrpDT.Rows(d)(n).ToString() & ""
+                                ff = ff & n & "=" & Convert.ToString(GrpDT.Rows(d)(n), Globalization.CultureInfo.InvariantCulture) & ""
                         End Select
                     Next
 
@@ -248,7 +256,9 @@ Public Class PrintReport
                             StartID = n
                             GoTo jmp
                         End If
-                        ' _rows > 0 caps the number of lines per page; 0 means no cap.
+                        ' _rows > 0 caps the number of detail lines per page; 0 means no cap. As
+                        ' in PrintPage, the detail line past the cap starts the next page.
+                        If rpt.sections(ltd.SecID).SectionType = Section.SectionTypeEnum.detail_Section Then rows += 1
                         If rows > 0 Then
                             If rpt.sections(ss)._rows > 0 Then
                                 If rpt.sections(ss)._rows < rows Then
@@ -261,7 +271,6 @@ Public Class PrintReport
 
                         j += rpt.sections(ltd.SecID).h
                         StartID = n + 1
-                        rows += 1
                     End If
                     n += 1
                 End While
@@ -543,7 +552,7 @@ EndOfInit:
             Else
                 py = rpt.h
                 CurID = 0
-                page = 1
+                page = 0
                 GoTo EndOfInit
             End If
         End If

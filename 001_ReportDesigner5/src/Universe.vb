@@ -24,8 +24,8 @@ Public Class Section
     Public SortBy As _SortOrder = _SortOrder.ASC
     Public IsVisible As Boolean = True
     ''' <summary>
-    ''' Height compares each shape's Rec.Bottom with h, so shape rectangles are measured from
-    ''' the top of this section.
+    ''' Height compares each shape's lowest edge (Rec.Bottom, or Rec.Top for a line drawn upward)
+    ''' with h, so shape rectangles are measured from the top of this section.
     ''' </summary>
     Public Drawings As New List(Of Shape)
     Public BC_color As New OneColorFill(Nothing)
@@ -55,7 +55,8 @@ Public Class Section
             Dim newheight As Single = value * m_unit
             Dim mymax As Single = 0
             For i As Integer = 0 To Drawings.Count - 1
-                If Drawings(i).Rec.Bottom > mymax Then mymax = Drawings(i).Rec.Bottom
+                ' A line drawn upward has a negative height, so its start point is its lowest.
+                mymax = Math.Max(mymax, Math.Max(Drawings(i).Rec.Top, Drawings(i).Rec.Bottom))
             Next
             ' Store runs before h changes, so what it records is the height as it was before
             ' this edit.
@@ -243,8 +244,8 @@ Public Class GroupSection
             Return Describe
         End Get
         Set(ByVal value As String)
-            ' A blank name falls back to the current description.
-            If Trim(value) = "" Then value = Describe
+            ' A blank name keeps the current names (Describe already ends in Header or Footer).
+            If Trim(value) = "" Then Return
             ' The section list is laid out symmetrically: the header at index i is paired with
             ' its footer at index Count-1-i. With 7 sections GroupsCount is 6, so index 1
             ' pairs with index 5.

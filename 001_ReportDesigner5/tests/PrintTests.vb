@@ -1,5 +1,6 @@
 Imports System.ComponentModel
 Imports System.Drawing.Printing
+Imports System.Globalization
 Imports System.IO
 Imports System.Reflection
 Imports System.Text.RegularExpressions
@@ -138,6 +139,54 @@ Public Class PrintTests
         For i As Integer = 1 To 50
             Assert.Contains(" r" & i & " ", String.Join(" ", pages) & " ")
         Next
+    End Sub
+
+    <Fact>
+    Public Sub RowCapCountsItsPagesAndPrintingAgainNumbersAlike()
+        Dim df As New Designer
+        Dim r As Report = df.Rpt
+        r.sections(2)._rows = 3
+        Txt(r.sections(2), 6, "item")
+        Txt(r.sections(3), 4, "Page [Page] of [Pages]")
+        Dim DT As New DataTable
+        DT.Columns.Add("item")
+        For i As Integer = 1 To 10
+            DT.Rows.Add("r" & i)
+        Next
+        r.DataSource = DT
+        ' Three detail rows a page: ten take four pages.
+        Assert.Contains("Page 4 of 4", PrintedText(r, "-layout", "r10"))
+
+        Dim pages As New List(Of Integer)
+        Dim pr As New PrintReport(Nothing, r)
+        AddHandler pr.StartPrint, Sub(ByRef g As Graphics, e As PrintPageEventArgs, p As Integer) pages.Add(p)
+        pr.Print(False, "PDF")
+        pr.Print(False, "PDF")
+        Assert.Equal("1 2 3 4 1 2 3 4", String.Join(" ", pages))
+    End Sub
+
+    <Fact>
+    Public Sub GroupsOnADateInAnotherCultureAndOnNullKeepTheirRows()
+        Dim df As New Designer
+        Dim r As Report = df.Rpt
+        Dim edit As ToolStripMenuItem = df.MainMenuStrip.Items.Find("editToolStripMenuItem", False)(0)
+        edit.DropDownItems.Find("addGroupToolStripMenuItem", False)(0).PerformClick()
+        r.sections(2).GrpOn = "d,who"
+        Dim DT As New DataTable
+        DT.Columns.Add("d", GetType(Date)) : DT.Columns.Add("who")
+        DT.Rows.Add(#1/2/2024#, "x") : DT.Rows.Add(#1/2/2024#, DBNull.Value) : DT.Rows.Add(#3/4/2024#, "x")
+        r.DataSource = DT
+        Dim details As Integer = 0
+        AddHandler r.SectionPrint, Sub(ByRef g As Graphics, id As Integer, rc As Rectangle) If id = 3 Then details += 1
+        Dim culture As CultureInfo = Thread.CurrentThread.CurrentCulture
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("en-GB")     ' dates as 02/01/2024
+        Try
+            r.Print("PDF")
+        Finally
+            Thread.CurrentThread.CurrentCulture = culture
+        End Try
+        ' Three groups (the second with no "who"), each with its one detail line.
+        Assert.Equal(3, details)
     End Sub
 
     <Fact>
