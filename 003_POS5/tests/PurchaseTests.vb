@@ -194,6 +194,30 @@ Public Class PurchaseTests
     End Sub
 
     <Fact>
+    Public Sub ReturnedKitLineOfAMoveInLowersItsComponentsWhenReceived()
+        PosDb.Run("DELETE FROM locations WHERE id <> 1; DELETE FROM items_qty; DELETE FROM kititem_items; INSERT INTO locations (id, storename) VALUES (2,'Shop');" &
+                  "INSERT INTO items (id, code, i_name, item_type) VALUES (5,'K1','Kit',2); INSERT INTO kititem_items (items_id, kititem_id, qty) VALUES (5, 1, 2);" &
+                  "INSERT INTO purchase_orders (id, supp_id, `date`, total, held, trans_type, locid) VALUES (9, 2, NOW(), 9, TRUE, 'move', 1);" &
+                  "INSERT INTO purchases (items_id, description, qty, cp, amount, rec_id, ki, ext_qty) VALUES (5, 'Kit', 1, 9, 9, 9, TRUE, 1);")
+        MultiStore = True
+        Dim h As New PurchaseHolder
+        Dim m As MoveOut = h._MoveOut
+        Try
+            Using New DialogAnswerer(Sub(f) f.Close())
+                h.Switch(3, -1, True)
+                h._held.dataGridView1.CurrentCell = h._held.dataGridView1.Rows(0).Cells(0)
+                h._held.Button2Click(Nothing, Nothing)
+                CType(SettingsTests.Ctl(m, "panel1"), Panel).Controls.OfType(Of sItem).Single().Button2Click(Nothing, Nothing)
+                CType(SettingsTests.Ctl(m, "comboButton1"), ComboButton).CMS.Items(0).PerformClick()
+            End Using
+            Assert.Equal(0D, Num("SELECT held FROM purchase_orders WHERE id = 9"))
+            Assert.Equal(8D, Num("SELECT qoh FROM items WHERE id = 1"))
+        Finally
+            MultiStore = False
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub MoveInsListOnlyMovesIntoLocation1()
         ' MoveOut's finalize writes the move in with locid = its destination; one saved on this page keeps location 1
         PosDb.Run("DELETE FROM locations WHERE id <> 1; INSERT INTO locations (id, storename) VALUES (2,'Shop');" &
