@@ -175,11 +175,6 @@ Public Class MetroButton
 
         ' The normal, over, down and border colors are derived from the starting BackColor, as
         ' from every later one.
-        Dim r As Integer = BackColor.R - 20, g As Integer = BackColor.G - 20, b As Integer = BackColor.B - 20
-        If (r < 0) Then r = 0
-        If (g < 0) Then g = 0
-        If (b < 0) Then b = 0
-        BGC = Color.FromArgb(r, g, b)
         OnBackColorChanged(EventArgs.Empty)
 
         Size = New Size(105, 27)
