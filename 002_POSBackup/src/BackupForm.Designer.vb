@@ -20,59 +20,59 @@ Partial Class BackupForm
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        Me.label1 = New System.Windows.Forms.Label()
-        Me.label2 = New System.Windows.Forms.Label()
-        Me.label3 = New System.Windows.Forms.Label()
-        Me.button1 = New System.Windows.Forms.Button()
-        Me.timer1 = New System.Windows.Forms.Timer(Me.components)
+        Me.statusLabel = New System.Windows.Forms.Label()
+        Me.backupTimeLabel = New System.Windows.Forms.Label()
+        Me.errorLabel = New System.Windows.Forms.Label()
+        Me.backupNowButton = New System.Windows.Forms.Button()
+        Me.statusTimer = New System.Windows.Forms.Timer(Me.components)
         Me.SuspendLayout()
         '
-        'label1
+        'statusLabel
         '
-        Me.label1.AutoSize = True
-        Me.label1.Location = New System.Drawing.Point(12, 15)
-        Me.label1.Name = "label1"
-        Me.label1.Size = New System.Drawing.Size(80, 13)
-        Me.label1.TabIndex = 0
+        Me.statusLabel.AutoSize = True
+        Me.statusLabel.Location = New System.Drawing.Point(12, 15)
+        Me.statusLabel.Name = "statusLabel"
+        Me.statusLabel.Size = New System.Drawing.Size(80, 13)
+        Me.statusLabel.TabIndex = 0
         '
-        'label2
+        'backupTimeLabel
         '
-        Me.label2.AutoSize = True
-        Me.label2.Location = New System.Drawing.Point(12, 40)
-        Me.label2.Name = "label2"
-        Me.label2.Size = New System.Drawing.Size(80, 13)
-        Me.label2.TabIndex = 1
+        Me.backupTimeLabel.AutoSize = True
+        Me.backupTimeLabel.Location = New System.Drawing.Point(12, 40)
+        Me.backupTimeLabel.Name = "backupTimeLabel"
+        Me.backupTimeLabel.Size = New System.Drawing.Size(80, 13)
+        Me.backupTimeLabel.TabIndex = 1
         '
-        'label3
+        'errorLabel
         '
-        Me.label3.Location = New System.Drawing.Point(12, 65)
-        Me.label3.Name = "label3"
-        Me.label3.Size = New System.Drawing.Size(360, 60)
-        Me.label3.TabIndex = 2
+        Me.errorLabel.Location = New System.Drawing.Point(12, 65)
+        Me.errorLabel.Name = "errorLabel"
+        Me.errorLabel.Size = New System.Drawing.Size(360, 60)
+        Me.errorLabel.TabIndex = 2
         '
-        'button1
+        'backupNowButton
         '
-        Me.button1.Location = New System.Drawing.Point(272, 130)
-        Me.button1.Name = "button1"
-        Me.button1.Size = New System.Drawing.Size(100, 28)
-        Me.button1.TabIndex = 3
-        Me.button1.Text = "Backup now"
-        Me.button1.UseVisualStyleBackColor = True
+        Me.backupNowButton.Location = New System.Drawing.Point(272, 130)
+        Me.backupNowButton.Name = "backupNowButton"
+        Me.backupNowButton.Size = New System.Drawing.Size(100, 28)
+        Me.backupNowButton.TabIndex = 3
+        Me.backupNowButton.Text = "Backup now"
+        Me.backupNowButton.UseVisualStyleBackColor = True
         '
-        'timer1
+        'statusTimer
         '
-        Me.timer1.Enabled = True
-        Me.timer1.Interval = 1000
+        Me.statusTimer.Enabled = True
+        Me.statusTimer.Interval = 1000
         '
         'BackupForm
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(384, 170)
-        Me.Controls.Add(Me.button1)
-        Me.Controls.Add(Me.label3)
-        Me.Controls.Add(Me.label2)
-        Me.Controls.Add(Me.label1)
+        Me.Controls.Add(Me.backupNowButton)
+        Me.Controls.Add(Me.errorLabel)
+        Me.Controls.Add(Me.backupTimeLabel)
+        Me.Controls.Add(Me.statusLabel)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.MaximizeBox = False
         Me.Name = "BackupForm"
@@ -82,9 +82,9 @@ Partial Class BackupForm
 
     End Sub
 
-    Friend WithEvents label1 As System.Windows.Forms.Label
-    Friend WithEvents label2 As System.Windows.Forms.Label
-    Friend WithEvents label3 As System.Windows.Forms.Label
-    Friend WithEvents button1 As System.Windows.Forms.Button
-    Friend WithEvents timer1 As System.Windows.Forms.Timer
+    Friend WithEvents statusLabel As System.Windows.Forms.Label
+    Friend WithEvents backupTimeLabel As System.Windows.Forms.Label
+    Friend WithEvents errorLabel As System.Windows.Forms.Label
+    Friend WithEvents backupNowButton As System.Windows.Forms.Button
+    Friend WithEvents statusTimer As System.Windows.Forms.Timer
 End Class

@@ -10,16 +10,16 @@ Public Class BackupForm
     End Sub
 
     Private Sub ShowStatus()
-        label1.Text = If(running, "Backup running", "Waiting for the next backup")
-        label2.Text = "Daily backup time: " + BackupTime.ToShortTimeString
-        label3.Text = "Last error: " + ErrorMsg
+        statusLabel.Text = If(running, "Backup running", "Waiting for the next backup")
+        backupTimeLabel.Text = "Daily backup time: " + BackupTime.ToShortTimeString
+        errorLabel.Text = "Last error: " + ErrorMsg
     End Sub
 
-    Private Sub timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timer1.Tick
+    Private Sub statusTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles statusTimer.Tick
         ShowStatus()
     End Sub
 
-    Private Sub button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles button1.Click
+    Private Sub backupNowButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles backupNowButton.Click
         RunBackup = True
     End Sub
 
