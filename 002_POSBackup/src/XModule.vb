@@ -10,7 +10,7 @@ Module XModule
     Public BackupTime As DateTime
     Public AppOpen As Boolean = True
     Public ErrorMsg As String = ""
-    Public Bth As Threading.Thread
+    Public BackupThread As Threading.Thread
     Public running As Boolean = False
     Public RunBackup As Boolean = False
     Dim mb As MySqlBackup
@@ -19,24 +19,24 @@ Module XModule
     ''' under the current culture. Under en-US, "1 234,5" becomes 1234.5, while "1,234.50" becomes
     ''' "1.234.50", which fails and returns Nothing, that is 0.
     ''' </summary>
-    Public Function xVal(ByVal xvalue As Object) As Decimal
+    Public Function xVal(ByVal value As Object) As Decimal
         Try
-            Dim v As String = ""
-            If xvalue IsNot Nothing AndAlso Not xvalue Is DBNull.Value AndAlso Not xvalue.ToString = "" Then
-                v = xvalue.ToString
+            Dim text As String = ""
+            If value IsNot Nothing AndAlso Not value Is DBNull.Value AndAlso Not value.ToString = "" Then
+                text = value.ToString
             Else
-                v = "0"
+                text = "0"
             End If
-            If v.Contains(" ") Then
-                v = v.Replace(" ", "")
+            If text.Contains(" ") Then
+                text = text.Replace(" ", "")
             End If
-            If v.Contains(",") Then
-                v = v.Replace(",", ".")
+            If text.Contains(",") Then
+                text = text.Replace(",", ".")
             End If
             Dim retVal As Decimal = 0
-            If v = "" Then
+            If text = "" Then
                 Return 0
-            ElseIf Decimal.TryParse(v, retVal) Then
+            ElseIf Decimal.TryParse(text, retVal) Then
                 Return retVal
             End If
             Return Nothing
@@ -45,9 +45,9 @@ Module XModule
         End Try
     End Function
     Public Sub RunRoutine()
-        Bth = New Threading.Thread(AddressOf Routine)
-        Bth.IsBackground = True
-        Bth.Start()
+        BackupThread = New Threading.Thread(AddressOf Routine)
+        BackupThread.IsBackground = True
+        BackupThread.Start()
     End Sub
     ''' <summary>
     ''' Settings are reloaded on every pass, so changes to the backup time or folder take effect
@@ -63,14 +63,14 @@ Module XModule
                 End If
             End If
             Dim yesterday As DateTime = BackupTime.AddDays(-1)
-            Dim lastBK As DateTime = LastBackupTime(Dir + "\POS Auto backup.bkp")
+            Dim lastBackup As DateTime = LastBackupTime(Dir + "\POS Auto backup.bkp")
             Dim doBackup As Boolean = False
             ' A backup is due if the last dump is more than a day old, or if today's scheduled
             ' time has passed since the last dump. With bkt "2:30 PM", BackupTime is today at 2:30
             ' PM. At 3:00 PM, with a last dump at 9:00 AM, a backup runs.
-            If lastBK < DateTime.Now.AddDays(-1) Then
+            If lastBackup < DateTime.Now.AddDays(-1) Then
                 doBackup = True
-            ElseIf DateTime.Now > BackupTime And lastBK < BackupTime Then
+            ElseIf DateTime.Now > BackupTime And lastBackup < BackupTime Then
                 doBackup = True
             End If
             ' A requested backup is cleared before it runs, so a second request made during the
@@ -103,11 +103,11 @@ Module XModule
         Dim Connectionstring As String = "server=" + server + ";uid=" + uid + ";pwd=" + pwd + ";database=" + db + ";CharSet=utf8;"
         ' A test connection is opened first, so an unreachable server is reported without touching
         ' the backup files.
-        Using sconn As New MySqlConnection(Connectionstring)
+        Using testConn As New MySqlConnection(Connectionstring)
             Try
-                sconn.Open()
-                If sconn.State = System.Data.ConnectionState.Open Then
-                    sconn.Close()
+                testConn.Open()
+                If testConn.State = System.Data.ConnectionState.Open Then
+                    testConn.Close()
                 Else
                     ErrorMsg = "Could not Open Connection to Database"
                     Return
@@ -192,12 +192,12 @@ Module XModule
 
 
     End Sub
-    Private Sub BK(ByVal obj As Object)
+    Private Sub ExportBackup(ByVal filePath As Object)
         System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo("en-US")
         System.Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo("en-US")
         mb.BackupRowsData = True
         mb.BackupTableStructure = True
-        mb.Export(obj.ToString)
+        mb.Export(filePath.ToString)
         running = False
     End Sub
     Public Function LastBackupTime(ByVal filePath As String) As DateTime
@@ -205,21 +205,21 @@ Module XModule
         Dim bkTime As DateTime = DateTime.Now.AddDays(-3)
         If Not IO.File.Exists(filePath) Then Return bkTime
         Try
-            Dim cnt As Integer = 0
-            Using fs As New IO.StreamReader(filePath)
+            Dim linesRead As Integer = 0
+            Using reader As New IO.StreamReader(filePath)
                 ' Reads at most twelve lines, since the Dump time header sits near the top of the
                 ' file.
-                While fs.Peek > -1
-                    Dim s As String = fs.ReadLine()
-                    If s.StartsWith("-- Dump Time:") Then
+                While reader.Peek > -1
+                    Dim line As String = reader.ReadLine()
+                    If line.StartsWith("-- Dump Time:") Then
                         ' The 14 characters cover the 13-character "-- Dump Time:" prefix and the
                         ' space after it.
-                        s = s.Substring(14)
-                        bkTime = DateTime.Parse(s)
+                        line = line.Substring(14)
+                        bkTime = DateTime.Parse(line)
                         Exit While
                     End If
-                    If cnt > 10 Then Exit While
-                    cnt += 1
+                    If linesRead > 10 Then Exit While
+                    linesRead += 1
                 End While
             End Using
         Catch ex As Exception
