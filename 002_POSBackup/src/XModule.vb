@@ -62,7 +62,6 @@ Module XModule
                     IO.Directory.CreateDirectory(Dir)
                 End If
             End If
-            Dim yesterday As DateTime = BackupTime.AddDays(-1)
             Dim lastBackup As DateTime = LastBackupTime(Dir + "\POS Auto backup.bkp")
             Dim doBackup As Boolean = False
             ' A backup is due if the last dump is more than a day old, or if today's scheduled
