@@ -23,9 +23,9 @@ Public Module SaveSettings
     ''' </summary>
     Private Sub SetDir()
 
-        Dim configLoc As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData)
-        Filename = configLoc + "\POS\POS5.init"
-        bkFilename = configLoc + "\POS\POS5.bkp"
+        Dim commonAppData As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData)
+        Filename = commonAppData + "\POS\POS5.init"
+        bkFilename = commonAppData + "\POS\POS5.bkp"
 
         Try
             If Not Directory.Exists(configLocation) Then
@@ -58,8 +58,8 @@ Public Module SaveSettings
     Public Function CorrectConfigFile(ByVal fn As String) As Boolean
         Dim retval As Boolean = False
         If File.Exists(fn) Then
-            Dim s As String = My.Computer.FileSystem.ReadAllText(fn)
-            If s.Contains("</Settings>") Then retval = True Else retval = False
+            Dim text As String = My.Computer.FileSystem.ReadAllText(fn)
+            If text.Contains("</Settings>") Then retval = True Else retval = False
         Else
             retval = False
         End If
@@ -94,9 +94,9 @@ Public Module SaveSettings
     ''' <summary>
     ''' Changes only the in-memory row. Nothing reaches disk until SaveSetting runs.
     ''' </summary>
-    Public Sub SetSetting(ByVal key As String, ByVal Val As String)
+    Public Sub SetSetting(ByVal key As String, ByVal value As String)
         If Not _ds.Tables("settings").Columns.Contains(key) Then _ds.Tables("settings").Columns.Add(key)
-        If key = "pwd" Then _ds.Tables("settings").Rows(0)(key) = crypt.Encrypt(Val, "abcdefgh") Else _ds.Tables("settings").Rows(0)(key) = Val
+        If key = "pwd" Then _ds.Tables("settings").Rows(0)(key) = crypt.Encrypt(value, "abcdefgh") Else _ds.Tables("settings").Rows(0)(key) = value
     End Sub
 
     Public Sub SaveSetting(Optional ByVal createcopy As Boolean = False, Optional ByVal reportError As Boolean = False)
@@ -115,13 +115,13 @@ Public Module SaveSettings
     ''' <summary>
     ''' Errors are swallowed, so a failed save leaves no trace apart from the unchanged file.
     ''' </summary>
-    Public Sub SaveSetting(ByVal key As String, ByVal Val As String, ByVal CreateCopy As Boolean)
+    Public Sub SaveSetting(ByVal key As String, ByVal value As String, ByVal CreateCopy As Boolean)
         Try
             If Not _ds.Tables("settings").Columns.Contains(key) Then _ds.Tables("settings").Columns.Add(key)
             If key = "pwd" Then
-                _ds.Tables("settings").Rows(0)(key) = crypt.Encrypt(Val, "abcdefgh")
+                _ds.Tables("settings").Rows(0)(key) = crypt.Encrypt(value, "abcdefgh")
             Else
-                _ds.Tables("settings").Rows(0)(key) = Val
+                _ds.Tables("settings").Rows(0)(key) = value
             End If
             SetDir()
             saveData(Filename)
@@ -201,15 +201,13 @@ Public Module SaveSettings
     Function readBC(ByVal id As String) As Color
         Dim c As Color
         Try
-            Dim setbs As DataSet = _ds
-            Dim v As String = setbs.Tables("theme").Rows(0)(id)
-            Dim vArr(3) As String
-            vArr = v.Split(",")
+            Dim stored As String = _ds.Tables("theme").Rows(0)(id)
+            Dim rgb As String() = stored.Split(",")
             Dim i As Integer
-            For i = 0 To vArr.Length - 1
-                If xVal(vArr(i)) < 0 Or xVal(vArr(i)) > 255 Then vArr(i) = 128
+            For i = 0 To rgb.Length - 1
+                If xVal(rgb(i)) < 0 Or xVal(rgb(i)) > 255 Then rgb(i) = 128
             Next
-            c = Color.FromArgb(vArr(0), vArr(1), vArr(2))
+            c = Color.FromArgb(rgb(0), rgb(1), rgb(2))
 
         Catch
             c = Color.LightBlue
