@@ -34,9 +34,6 @@ Public Module SaveSettings
             ' A file only counts as valid if it contains a closing Settings tag. This is a
             ' case-sensitive text search, so a truncated write fails the test.
             If CorrectConfigFile(Filename) = False Then
-                If File.Exists(Filename) = True Then
-
-                End If
                 If CorrectConfigFile(bkFilename) = True Then
                     File.Copy(bkFilename, Filename, True)
                 Else
