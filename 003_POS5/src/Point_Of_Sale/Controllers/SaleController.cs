@@ -50,10 +50,10 @@ namespace Point_Of_Sale.Controllers
         {
             InvoiceSummary = new SellBillSummary();
 
-            foreach(var x in InvoiceList)
+            foreach(var line in InvoiceList)
             {
-                InvoiceSummary.TotalBuyPrice += x.BuyingPrice * x.Amount;
-                InvoiceSummary.TotalSellPrice += x.TotalPrice;
+                InvoiceSummary.TotalBuyPrice += line.BuyingPrice * line.Amount;
+                InvoiceSummary.TotalSellPrice += line.TotalPrice;
             }
             
 
@@ -84,9 +84,9 @@ namespace Point_Of_Sale.Controllers
 
             Window.InvoiceGrid.ItemsSource = InvoiceList;
 
-            var sells = _Context.SellBillSummaryies.OrderBy(s => s.Id).ToList();
+            var summaries = _Context.SellBillSummaryies.OrderBy(s => s.Id).ToList();
 
-            Window.InvoiceNumberLabel.Content = (sells.LastOrDefault()?.Id ?? 0) + 1;
+            Window.InvoiceNumberLabel.Content = (summaries.LastOrDefault()?.Id ?? 0) + 1;
             Window.InvoiceDateLabel.Content = DateTime.Now.Day + "/" + DateTime.Now.Month + "/" + DateTime.Now.Year;
             Window.NumberOfItemsLabel.Content = "0";
             Window.InvoiceValueLabel.Content = "0.00";
@@ -120,27 +120,27 @@ namespace Point_Of_Sale.Controllers
         }
         internal void AddToInvoice()
         {
-            var data = _Context.Inventory.Where(c => c.BarCode.Equals(Window.BarCodeNumberBox.Text)).ToList().LastOrDefault();
-            if (data != null)
+            var inventoryItem = _Context.Inventory.Where(c => c.BarCode.Equals(Window.BarCodeNumberBox.Text)).ToList().LastOrDefault();
+            if (inventoryItem != null)
             {
                 int index = -1;
 
                 if (InvoiceList.Count > 0)
                 {
-                    index = IsRedundant(data.ItemName);
+                    index = IndexInInvoice(inventoryItem.ItemName);
                 }
 
                 if (index == -1)
                 {
-                    int amount = GetItemsAmountFromInventory(data.ItemName);
+                    int amount = GetItemsAmountFromInventory(inventoryItem.ItemName);
                     SellingBill selling = new SellingBill()
                     {
-                        BarCode = data.BarCode,
-                        ItemName = data.ItemName,
-                        BuyingPrice = data.BuyingPrice,
-                        SellingPrice = data.SellingPrice,
+                        BarCode = inventoryItem.BarCode,
+                        ItemName = inventoryItem.ItemName,
+                        BuyingPrice = inventoryItem.BuyingPrice,
+                        SellingPrice = inventoryItem.SellingPrice,
                         Amount = 1,
-                        TotalPrice = data.SellingPrice*1
+                        TotalPrice = inventoryItem.SellingPrice*1
                     };
                     InvoiceList.Add(selling);
                     
@@ -148,9 +148,9 @@ namespace Point_Of_Sale.Controllers
                 }
                 else
                 {
-                    var dd = InvoiceList.ElementAt(index);
-                    dd.Amount += 1;
-                    dd.TotalPrice = dd.SellingPrice * dd.Amount;
+                    var line = InvoiceList.ElementAt(index);
+                    line.Amount += 1;
+                    line.TotalPrice = line.SellingPrice * line.Amount;
                     RefreshAll();
                 }
             }
@@ -163,7 +163,7 @@ namespace Point_Of_Sale.Controllers
             Refresh();
         }
 
-        private int IsRedundant(string ItemName)
+        private int IndexInInvoice(string ItemName)
         {
             for (int index = 0; index < InvoiceList.Count; index++)
             {
