@@ -30,20 +30,20 @@ namespace Point_Of_Sale.Views
         {
             if (AmountBox != null)
             {
-                int a;
-                if (int.TryParse(AmountBox.Text, out a))
+                int amount;
+                if (int.TryParse(AmountBox.Text, out amount))
                 {
-                    int? Restamount = Controller._Context.Inventory.Where(c => c.BarCode.Equals(SelectedItem.BarCode)).Select(p => (int?)p.Amount).Sum();
-                    if (a > 0 && a <= Restamount)
+                    int? amountInStock = Controller._Context.Inventory.Where(c => c.BarCode.Equals(SelectedItem.BarCode)).Select(p => (int?)p.Amount).Sum();
+                    if (amount > 0 && amount <= amountInStock)
                     {
-                        SelectedItem.Amount = a;
-                        SelectedItem.TotalPrice = SelectedItem.SellingPrice * a;
+                        SelectedItem.Amount = amount;
+                        SelectedItem.TotalPrice = SelectedItem.SellingPrice * amount;
                         Controller.Refresh();
                         Close();
                     }
                     else
                     {
-                        MessageBox.Show(" خطأ العدد يجب ان يكون اكبر من الصفر و اصغر من او يساوى العدد الموجود فى المخزن = "+ Restamount);
+                        MessageBox.Show(" خطأ العدد يجب ان يكون اكبر من الصفر و اصغر من او يساوى العدد الموجود فى المخزن = "+ amountInStock);
                     }
                 }
                 else

@@ -55,11 +55,11 @@ namespace Point_Of_Sale.Views
 
         private void DataGridCell_MouseDoubleClick(object sender, MouseButtonEventArgs e)
         {
-            var dep = (DataGridCell)sender;
-            if (dep.TabIndex == 3)
+            var cell = (DataGridCell)sender;
+            if (cell.TabIndex == 3)
             {
-                SAQ sq = new SAQ(this.Controller,(SellingBill)InvoiceGrid.SelectedItem);
-                sq.Show();
+                SAQ amountWindow = new SAQ(this.Controller,(SellingBill)InvoiceGrid.SelectedItem);
+                amountWindow.Show();
             }
         }
 
