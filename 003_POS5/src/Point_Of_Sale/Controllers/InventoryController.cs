@@ -141,19 +141,19 @@ namespace Point_Of_Sale.Controllers
                 }
                 else
                 {
-                    Item newItemClass = new Item();
-                    newItemClass.Name = inventoryLog.ItemName;
+                    Item newItem = new Item();
+                    newItem.Name = inventoryLog.ItemName;
                     // The Item row exists to supply an Id for the barcode. If saving it fails (the
                     // name is already there), the existing Item supplies the Id.
                     try
                     {
-                        _Context.Items.Add(newItemClass);
+                        _Context.Items.Add(newItem);
                         _Context.SaveChanges();
                     }
                     catch (System.Data.Entity.Infrastructure.DbUpdateException)
                     {
-                        _Context.Items.Remove(newItemClass);
-                        newItemClass = _Context.Items.Find(inventoryLog.ItemName);
+                        _Context.Items.Remove(newItem);
+                        newItem = _Context.Items.Find(inventoryLog.ItemName);
                     }
                     inventoryObject = new Inventory();
                     inventoryObject.ItemName = inventoryLog.ItemName;
@@ -164,7 +164,7 @@ namespace Point_Of_Sale.Controllers
                     // The barcode is the new Item Id followed by the code of the first two
                     // characters of the name and of the category. A name or category shorter than
                     // two characters gives fewer digits.
-                    inventoryObject.BarCode = newItemClass.Id + BarCodeGenerator(inventoryLog.ItemName.Substring(0, Math.Min(2, inventoryLog.ItemName.Length)) + inventoryObject.CategoryName.Substring(0, Math.Min(2, inventoryObject.CategoryName.Length)));
+                    inventoryObject.BarCode = newItem.Id + BarCodeGenerator(inventoryLog.ItemName.Substring(0, Math.Min(2, inventoryLog.ItemName.Length)) + inventoryObject.CategoryName.Substring(0, Math.Min(2, inventoryObject.CategoryName.Length)));
                     inventoryLog.BarCode = inventoryObject.BarCode;
                     _Context.InventoryLogs.Add(inventoryLog);
                     _Context.Inventory.Add(inventoryObject);
@@ -229,9 +229,9 @@ namespace Point_Of_Sale.Controllers
         {
             // This removes every log entry with the same name and buying price, which matches the
             // key used to find stock rows.
-            var logObject = _Context.InventoryLogs
+            var logEntries = _Context.InventoryLogs
                    .Where(p => p.ItemName == InvItem.ItemName && p.BuyingPrice == InvItem.BuyingPrice).ToList();
-            foreach (InventoryLog logEntry in logObject)
+            foreach (InventoryLog logEntry in logEntries)
             {
                 _Context.InventoryLogs.Remove(logEntry);
             }
@@ -241,16 +241,15 @@ namespace Point_Of_Sale.Controllers
         }
         private string BarCodeGenerator(string Origin)
         {
-            string BarInitial = "";
-            string code = Origin;
-            for (int i = 0; i < code.Length; i++)
+            string digits = "";
+            for (int i = 0; i < Origin.Length; i++)
             {
-                char ch = code[i];
+                char ch = Origin[i];
                 // Each character adds its code modulo 28 as decimal digits, so one character gives
                 // one or two digits. For example, 'A' (65) gives "9".
-                BarInitial += Convert.ToInt32(ch) % 28;
+                digits += Convert.ToInt32(ch) % 28;
             }
-            return BarInitial;
+            return digits;
         }
 
         internal void Dispose()
