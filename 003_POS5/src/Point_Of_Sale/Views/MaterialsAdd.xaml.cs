@@ -66,10 +66,10 @@ namespace Point_Of_Sale.Views
         private void BarCodeNumberBox_TextChanged(object sender, TextChangedEventArgs e)
         {
             // get textbox text
-            var data = this.BarCodeNumberBox.Text;
+            var typed = this.BarCodeNumberBox.Text;
 
             // create a temporary list to hold the matchind filtered items if any in it
-            List<string> matching_items = new List<string>();
+            List<string> matchingItems = new List<string>();
 
             // clear the barcode list
             BarcodeList.Items.Clear();
@@ -78,31 +78,31 @@ namespace Point_Of_Sale.Views
             var AllBarCode = (from p in this.Controller._Context.Inventory select p.BarCode).Distinct().ToList();
 
             // if the text is not white spaces or empty
-            if (!string.IsNullOrWhiteSpace(data))
+            if (!string.IsNullOrWhiteSpace(typed))
             {
                 //loop through the data to filter the barcodes starts with the text given
                 foreach (var item in AllBarCode)
                 {
 
                     // This is a prefix match, so typing 12 lists 123 and 1299 but not 312.
-                    if (item.StartsWith(data))
+                    if (item.StartsWith(typed))
                     {
-                        matching_items.Add(item);
+                        matchingItems.Add(item);
                     }
                 }
             }
             // if the temporary list contains something it means that the textbox contains a barcode that has a list
-            if (matching_items.Count > 0)
+            if (matchingItems.Count > 0)
             {
                 //add the items in the list to show them in the barcodelist
-                foreach (string item in matching_items)
+                foreach (string item in matchingItems)
                 {
                     this.BarcodeList.Items.Add(item);
                 }
                 //enable the barcodelist to appear
                 this.BarcodeList.Visibility = Visibility.Visible;
             }
-            else if (data.Equals(""))
+            else if (typed.Equals(""))
             {
 
                 //add all of the barcodes to show them in the barcodelist
@@ -137,7 +137,7 @@ namespace Point_Of_Sale.Views
                 {
                     gross = gross - buying;
                     //round up the price 
-                    gross = ((float)(Math.Round((double)(gross * 100)))) / 100;
+                    gross = ((float)(Math.Round(gross * 100))) / 100;
                     //show the gross price in the gross label
                     this.GrossLabel.Content = gross;
                 }

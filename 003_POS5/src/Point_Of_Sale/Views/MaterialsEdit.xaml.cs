@@ -68,17 +68,17 @@ namespace Point_Of_Sale.Views
 
         private void BarCodeNumberBox_TextChanged(object sender, TextChangedEventArgs e)
         {
-            var data = BarCodeNumberBox.Text;
+            var typed = BarCodeNumberBox.Text;
             List<string> suggestions = new List<string>();
             BarcodeList.Items.Clear();
-            var refresh = Controller._Context.Inventory.Select(p => p.BarCode).Distinct().ToList();
+            var allBarCodes = Controller._Context.Inventory.Select(p => p.BarCode).Distinct().ToList();
 
             // Only suggest if the value is not null or whitespace
-            if (!string.IsNullOrWhiteSpace(data))
+            if (!string.IsNullOrWhiteSpace(typed))
             {
-                foreach (var s in refresh)
+                foreach (var s in allBarCodes)
                     // Condition to check if it starts with the string or not
-                    if (s.StartsWith(data))
+                    if (s.StartsWith(typed))
                         suggestions.Add(s);
             }
 
@@ -93,10 +93,10 @@ namespace Point_Of_Sale.Views
                 BarcodeList.Visibility = Visibility.Visible;
             }
             // If text field is empty, then show all barcodes
-            else if (data.Equals(""))
+            else if (typed.Equals(""))
             {
                 BarcodeList.Items.Clear();
-                foreach (var s in refresh)
+                foreach (var s in allBarCodes)
                     BarcodeList.Items.Add(s);
 
                 // Open the listbox
@@ -114,13 +114,12 @@ namespace Point_Of_Sale.Views
         private void SellingPriceBox_TextChanged(object sender, TextChangedEventArgs e)
         {
             float BuyingPrice=0;
-            float tempnum;
-            if (!string.IsNullOrWhiteSpace(SellingPriceBox.Text) && float.TryParse(SellingPriceBox.Text, out tempnum))
+            float gross;
+            if (!string.IsNullOrWhiteSpace(SellingPriceBox.Text) && float.TryParse(SellingPriceBox.Text, out gross))
             {
                 if (float.TryParse(BuyingPriceBox.Text, out BuyingPrice))
-                    tempnum -= BuyingPrice;
-                else tempnum -= 0;
-                GrossLabel.Content = ((float)Math.Round((double)(tempnum * 100)) / 100);
+                    gross -= BuyingPrice;
+                GrossLabel.Content = ((float)Math.Round(gross * 100) / 100);
                 
             }
             else
