@@ -76,9 +76,9 @@ namespace Point_Of_Sale.Views
         {
             // The add window shares this controller, so it works through the same context the grid
             // is read from.
-            MaterialsAdd Add_Materials = new MaterialsAdd(this.Controller);
+            MaterialsAdd addWindow = new MaterialsAdd(this.Controller);
             //open the add window
-            Add_Materials.Show();
+            addWindow.Show();
 
         }
 
@@ -88,13 +88,13 @@ namespace Point_Of_Sale.Views
             //if not we need to bring a new window with empty objects with don't allow the barcode to be edited
             if (this.InventoryGrid.SelectedItem != null)
             {
-                MaterialsEdit Edit_Materials = new MaterialsEdit(this.Controller, (Inventory)this.InventoryGrid.SelectedItem);
-                Edit_Materials.Show();
+                MaterialsEdit editWindow = new MaterialsEdit(this.Controller, (Inventory)this.InventoryGrid.SelectedItem);
+                editWindow.Show();
             }
             else
             {
-                MaterialsEdit Edit_Materials = new MaterialsEdit(this.Controller);
-                Edit_Materials.Show();
+                MaterialsEdit editWindow = new MaterialsEdit(this.Controller);
+                editWindow.Show();
             }
         }
 
