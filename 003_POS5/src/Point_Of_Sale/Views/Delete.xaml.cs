@@ -15,17 +15,17 @@ namespace Point_Of_Sale.Views
         private InventoryController InvController;
         private readonly User Employee= null;
         private readonly Inventory Inventory= null;
-        public Delete(string Mess,EmployeesController controller,User user)
+        public Delete(string Message,EmployeesController controller,User user)
         {
             InitializeComponent();
-            MessageBlock.Text = Mess;
+            MessageBlock.Text = Message;
             Controller = controller;
             Employee = user;
         }
-        public Delete(string Mess, InventoryController controller,Inventory Inv)
+        public Delete(string Message, InventoryController controller,Inventory Inv)
         {
             InitializeComponent();
-            MessageBlock.Text = Mess;
+            MessageBlock.Text = Message;
             InvController = controller;
             Inventory = Inv;
         }
@@ -50,8 +50,8 @@ namespace Point_Of_Sale.Views
             }
             else if(Inventory!=null)
             { 
-                User LUser = InvController._Context.Users.SingleOrDefault(c => c.UserName.Equals(MainController.LoggedUser));
-                if (LUser.Password.Equals(PasswordBox.Password))
+                User LoggedUser = InvController._Context.Users.SingleOrDefault(c => c.UserName.Equals(MainController.LoggedUser));
+                if (LoggedUser.Password.Equals(PasswordBox.Password))
                 {
                     InvController.RemoveItem(Inventory);
                     InvController._Context.SaveChanges();
