@@ -23,12 +23,12 @@ namespace Point_Of_Sale.Views
             if(!BarcodeNumberBox.Text.Equals("ادخل رقم الباركود هنا"))
             {
                 InventoryLogGrid.ItemsSource = null;
-                InventoryLogGrid.ItemsSource = (from a in Controller._Context.InventoryLogs where a.BarCode.Equals(BarcodeNumberBox.Text) select a).ToList();
+                InventoryLogGrid.ItemsSource = (from log in Controller._Context.InventoryLogs where log.BarCode.Equals(BarcodeNumberBox.Text) select log).ToList();
             }
             else if (!ItemNameBox.Text.Equals("ادخل اسم الصنف"))
             {
                 InventoryLogGrid.ItemsSource = null;
-                InventoryLogGrid.ItemsSource = (from a in Controller._Context.InventoryLogs where a.ItemName.Equals(ItemNameBox.Text) select a).ToList();
+                InventoryLogGrid.ItemsSource = (from log in Controller._Context.InventoryLogs where log.ItemName.Equals(ItemNameBox.Text) select log).ToList();
             }
             Controller.UpdateSummary();
         }
@@ -47,31 +47,31 @@ namespace Point_Of_Sale.Views
 
         private void BarcodeNumberBox_GotFocus(object sender, RoutedEventArgs e)
         {
-            TextBox Sender = (TextBox)sender;
-            Sender.Text = string.Empty;
+            TextBox box = (TextBox)sender;
+            box.Text = string.Empty;
         }
         
         private void BarcodeNumberBox_LostFocus(object sender, RoutedEventArgs e)
         {
             if (string.IsNullOrWhiteSpace(BarcodeNumberBox.Text))
             {
-                TextBox Sender = (TextBox)sender;
-                Sender.Text = "ادخل رقم الباركود هنا";
+                TextBox box = (TextBox)sender;
+                box.Text = "ادخل رقم الباركود هنا";
             }
         }
 
         private void ItemNameBox_GotFocus(object sender, RoutedEventArgs e)
         {
-            TextBox Sender = (TextBox)sender;
-            Sender.Text = string.Empty;           
+            TextBox box = (TextBox)sender;
+            box.Text = string.Empty;           
         }
 
         private void ItemNameBox_LostFocus(object sender, RoutedEventArgs e)
         {
             if(string.IsNullOrWhiteSpace(ItemNameBox.Text))
             {
-                TextBox Sender = (TextBox)sender;
-                Sender.Text = "ادخل اسم الصنف";
+                TextBox box = (TextBox)sender;
+                box.Text = "ادخل اسم الصنف";
             }
         }
     }
