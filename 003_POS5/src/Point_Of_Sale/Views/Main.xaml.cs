@@ -67,8 +67,8 @@ namespace Point_Of_Sale.Views
 
         private void SettingsButton_Click(object sender, RoutedEventArgs e)
         {
-            Settings Settings = new Settings();
-            Settings.Show();
+            Settings settings = new Settings();
+            settings.Show();
         }
 
         private void AboutButton_Click(object sender, RoutedEventArgs e)
