@@ -32,52 +32,52 @@ namespace Point_Of_Sale.Models
         private string Encrypt(string value)
         {
             string keystring = "<PLACEHOLDER_AES_KEY_32_CHARS__>";
-            byte[] key = new byte[16];
-            byte[] array;
+            byte[] iv = new byte[16];
+            byte[] encrypted;
 
             using (Aes aes = Aes.Create())
             {
                 aes.Key = Encoding.UTF8.GetBytes(keystring);
-                aes.IV = key;
+                aes.IV = iv;
 
                 ICryptoTransform encryptor = aes.CreateEncryptor(aes.Key, aes.IV);
 
                 using (MemoryStream memoryStream = new MemoryStream())
                 {
-                    using (CryptoStream cryptoStream = new CryptoStream((Stream)memoryStream, encryptor, CryptoStreamMode.Write))
+                    using (CryptoStream cryptoStream = new CryptoStream(memoryStream, encryptor, CryptoStreamMode.Write))
                     {
-                        using (StreamWriter streamWriter = new StreamWriter((Stream)cryptoStream))
+                        using (StreamWriter streamWriter = new StreamWriter(cryptoStream))
                         {
                             streamWriter.Write(value);
                         }
 
-                        array = memoryStream.ToArray();
+                        encrypted = memoryStream.ToArray();
                     }
                 }
             }
 
-            return Convert.ToBase64String(array); // convert bytes of array to string
+            return Convert.ToBase64String(encrypted); // convert the encrypted bytes to a string
         }
 
         private string Decrypt(string password)
         {
             string keystring = "<PLACEHOLDER_AES_KEY_32_CHARS__>";
-            byte[] key = new byte[16];
+            byte[] iv = new byte[16];
             if (password == null) return null; // not set yet: [Required] reports it
             byte[] cipher = Convert.FromBase64String(password);
 
             using (Aes aes = Aes.Create())
             {
                 aes.Key = Encoding.UTF8.GetBytes(keystring);
-                aes.IV = key;
+                aes.IV = iv;
 
                 ICryptoTransform decryptor = aes.CreateDecryptor(aes.Key, aes.IV);
 
                 using (MemoryStream memoryStream = new MemoryStream(cipher))
                 {
-                    using (CryptoStream cryptoStream = new CryptoStream((Stream)memoryStream, decryptor, CryptoStreamMode.Read))
+                    using (CryptoStream cryptoStream = new CryptoStream(memoryStream, decryptor, CryptoStreamMode.Read))
                     {
-                        using (StreamReader streamReader = new StreamReader((Stream)cryptoStream))
+                        using (StreamReader streamReader = new StreamReader(cryptoStream))
                         {
                             return streamReader.ReadToEnd();
                         }
