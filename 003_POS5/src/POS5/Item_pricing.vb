@@ -80,8 +80,7 @@ Public Class Item_pricing
         DT.Rows(0)(1) = ""
         Using ObjData As New LNBase
             Try
-                Dim Q As String = ""
-                Q = unit
+                Dim Q As String = unit
                 For j As Integer = 0 To metroDatagridview1.Rows.Count - 1
                     ' A cell holding Nothing passes the DBNull test but throws on ToString. That
                     ' row is then skipped.
@@ -107,7 +106,7 @@ Public Class Item_pricing
                     Do While ObjData.DataReader.Read()
                         DT.Rows.Add()
                         DT.Rows(i)(0) = ObjData.DataReader(0)
-                        DT.Rows(i)(1) = DirectCast(ObjData.DataReader(1), Object).ToString
+                        DT.Rows(i)(1) = ObjData.DataReader(1).ToString
                         i += 1
                     Loop
                 End If
@@ -158,7 +157,7 @@ Public Class Item_pricing
                     Do While ObjData.DataReader.Read()
                         CDT.Rows.Add()
                         CDT.Rows(i)(0) = ObjData.DataReader(0)
-                        CDT.Rows(i)(1) = DirectCast(ObjData.DataReader(1), Object).ToString
+                        CDT.Rows(i)(1) = ObjData.DataReader(1).ToString
                         i += 1
                     Loop
                 End If
@@ -194,7 +193,7 @@ Public Class Item_pricing
                     Do While ObjData.DataReader.Read()
                         DT.Rows.Add()
                         DT.Rows(i)(0) = ObjData.DataReader(0)
-                        DT.Rows(i)(1) = DirectCast(ObjData.DataReader(1), Object).ToString
+                        DT.Rows(i)(1) = ObjData.DataReader(1).ToString
                         i += 1
                     Loop
                 End If
@@ -230,8 +229,8 @@ Public Class Item_pricing
                     Do While ObjData.DataReader.Read()
                         Profile_List.Rows.Add()
                         Profile_List.Rows(i).Height = 30
-                        Profile_List.Rows(i).Cells(0).Value = DirectCast(ObjData.DataReader.Item("id"), Object)
-                        Profile_List.Rows(i).Cells(1).Value = DirectCast(ObjData.DataReader.Item("profile"), Object).ToString
+                        Profile_List.Rows(i).Cells(0).Value = ObjData.DataReader.Item("id")
+                        Profile_List.Rows(i).Cells(1).Value = ObjData.DataReader.Item("profile").ToString
                         i += 1
                         ' Columns for the first profile already exist, so they are added only from
                         ' the second profile on.
@@ -317,7 +316,6 @@ Public Class Item_pricing
     End Sub
     Public Sub CreateRow()
         Try
-            Dim i As Integer = metroDatagridview1.Rows.Count
             metroDatagridview1.Rows.Add()
             PriceList.Rows.Add()
         Catch ex As Exception
@@ -546,33 +544,33 @@ Public Class Item_pricing
         End If
     End Function
     ''' <summary>
-    ''' i is the 1-based profile number, matching the column suffix, and the profile id comes from
-    ''' Profile_List row i - 1. j = 0 saves the base unit to profile_basic. j &gt; 0 saves to
+    ''' profileNo is the 1-based profile number, matching the column suffix, and the profile id comes from
+    ''' Profile_List row profileNo - 1. row = 0 saves the base unit to profile_basic. row &gt; 0 saves to
     ''' profile_prices, but only when a unit id is set. ObjData.Command must already be prepared by
     ''' the caller.
     ''' </summary>
-    Public Sub SaveUoM(ByVal ObjData As LNBase, ByVal ID As Integer, ByVal j As Integer, Optional ByVal i As Integer = 0)
-        Dim profile As Integer = CInt(Profile_List.Rows(i - 1).Cells(0).Value)
+    Public Sub SaveUoM(ByVal ObjData As LNBase, ByVal ID As Integer, ByVal row As Integer, Optional ByVal profileNo As Integer = 0)
+        Dim profile As Integer = CInt(Profile_List.Rows(profileNo - 1).Cells(0).Value)
         Dim minp As Decimal = 0
         Dim prcp As Decimal = 0
         Dim uoMid As Integer = 0
         Try
-            If PriceList.Rows(j)("mup" & i + 0) IsNot DBNull.Value Then
-                minp = xVal(CStr(PriceList.Rows(j)("mup" & i + 0)))
+            If PriceList.Rows(row)("mup" & profileNo) IsNot DBNull.Value Then
+                minp = xVal(CStr(PriceList.Rows(row)("mup" & profileNo)))
             End If
-            If PriceList.Rows(j)("up" & i + 0) IsNot DBNull.Value Then
-                prcp = xVal(CStr(PriceList.Rows(j)("up" & i + 0)))
+            If PriceList.Rows(row)("up" & profileNo) IsNot DBNull.Value Then
+                prcp = xVal(CStr(PriceList.Rows(row)("up" & profileNo)))
             End If
-            If j > 0 Then
-                If PriceList.Rows(j)("uom") IsNot DBNull.Value Then
-                    uoMid = CInt(PriceList.Rows(j)("uom"))
+            If row > 0 Then
+                If PriceList.Rows(row)("uom") IsNot DBNull.Value Then
+                    uoMid = CInt(PriceList.Rows(row)("uom"))
                 End If
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error Saving UoM")
             Exit Sub
         End Try
-        If j = 0 Then 'base unit
+        If row = 0 Then 'base unit
             ObjData.Command.CommandText = "INSERT INTO profile_basic (items_id, price_profile_id, min_price, up) VALUES(@1,@2,@3,@4);"
             ObjData.AddParameter("@1", MySqlDbType.Int16, 10, ID)
             ObjData.AddParameter("@2", MySqlDbType.Int16, 10, profile)
@@ -584,7 +582,7 @@ Public Class Item_pricing
         Else
             If uoMid > 0 Then
                 ObjData.Command.CommandText = "INSERT INTO profile_prices (units_id, items_id, price_profile_id, min_price, up) VALUES(@1,@2,@3,@4,@5);"
-                ObjData.AddParameter("@1", MySqlDbType.Int16, 10, PriceList.Rows(j)("uom"))
+                ObjData.AddParameter("@1", MySqlDbType.Int16, 10, PriceList.Rows(row)("uom"))
                 ObjData.AddParameter("@2", MySqlDbType.Int16, 10, ID)
                 ObjData.AddParameter("@3", MySqlDbType.Int16, 10, profile)
                 ObjData.AddParameter("@4", MySqlDbType.Decimal, 15, minp)
