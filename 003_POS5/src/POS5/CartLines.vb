@@ -49,11 +49,11 @@ Module CartLines
     ''' <summary>Makes a click on ctrl or any control in it (but the scan box, its label and the list) run OutClick.</summary>
     Public Sub HideOnClick(ctrl As Control, OutClick As EventHandler)
         AddHandler ctrl.Click, OutClick
-        For Each cinctrl As Control In ctrl.Controls
-            If LCase(cinctrl.Name) <> "textbox1" And LCase(cinctrl.Name) <> "label1" And LCase(cinctrl.Name) <> "dg001" Then
-                AddHandler cinctrl.Click, OutClick
-                If cinctrl.HasChildren Then
-                    HideOnClick(cinctrl, OutClick)
+        For Each child As Control In ctrl.Controls
+            If LCase(child.Name) <> "textbox1" And LCase(child.Name) <> "label1" And LCase(child.Name) <> "dg001" Then
+                AddHandler child.Click, OutClick
+                If child.HasChildren Then
+                    HideOnClick(child, OutClick)
                 End If
             End If
         Next
@@ -62,19 +62,19 @@ Module CartLines
     ''' <summary>Base units of item id in the lines of panel1.</summary>
     Public Function CartQty(panel1 As Control, id As Integer) As Decimal
         CartQty = 0
-        For Each itemz As sItem In panel1.Controls
-            If itemz.ID = id Then
-                CartQty += itemz.Ext_qty
+        For Each line As sItem In panel1.Controls
+            If line.ID = id Then
+                CartQty += line.Ext_qty
             End If
         Next
     End Function
 
     ''' <summary>Collapses every line of panel1 but sender.</summary>
     Public Sub CollapseLines(panel1 As Control, sender As Object)
-        For Each itemz As sItem In panel1.Controls
-            If itemz IsNot sender Then
-                itemz.Height = 36
-                itemz.BackColor = Color.White
+        For Each line As sItem In panel1.Controls
+            If line IsNot sender Then
+                line.Height = 36
+                line.BackColor = Color.White
             End If
         Next
     End Sub
@@ -82,11 +82,11 @@ Module CartLines
     ''' <summary>The total of the lines of panel1, returns taken off.</summary>
     Public Function CartTotal(panel1 As Control) As Decimal
         Dim amount As Decimal = 0
-        For Each itemz As sItem In panel1.Controls
-            If itemz.returnItem Then
-                amount -= xVal(itemz.Amount.Text)
+        For Each line As sItem In panel1.Controls
+            If line.returnItem Then
+                amount -= xVal(line.Amount.Text)
             Else
-                amount += xVal(itemz.Amount.Text)
+                amount += xVal(line.Amount.Text)
             End If
         Next
         Return amount
