@@ -31,18 +31,9 @@ Public Class FlatTheme : Inherits Form
     Private _borderColor As Color, _BorderlineColor As Color
     Private _movable As Boolean = False
 
-    Private HeaderRect As Rectangle
-
     Protected State As MouseState
 
-
-    Private MoveHeight As Integer
-
-
-    Private MouseP As New Point(0, 0)
     Private Cap As Boolean = False
-
-    Private HasShown As Boolean
 
     Public Declare Function ReleaseCapture Lib "user32.dll" Alias "ReleaseCapture" () As Boolean
     Public Declare Function SendMessage Lib "user32.dll" Alias "SendMessage" (ByVal hWnd As IntPtr, ByVal Msg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
@@ -128,9 +119,9 @@ Public Class FlatTheme : Inherits Form
     Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
         MyBase.OnMouseDown(e)
         If (e.Button = Windows.Forms.MouseButtons.Left) And Not WindowState = FormWindowState.Maximized Then
-            ' HTTOP is 12 here, twice BorderWidth, so the band leaves a 6 px margin on each side.
-            ' On a 300 px wide form it covers x 6..293 and y 6..29.
-            Dim rect As New Rectangle(BorderWidth, BorderWidth, Width - HTTOP, CaptionHeight)
+            ' The band leaves a BorderWidth margin on each side. On a 300 px wide form it covers
+            ' x 6..293 and y 6..29.
+            Dim rect As New Rectangle(BorderWidth, BorderWidth, Width - 2 * BorderWidth, CaptionHeight)
             If rect.Contains(e.Location) Then
                 If _movable Then MoveForm()
 
@@ -182,36 +173,36 @@ Public Class FlatTheme : Inherits Form
     ''' None leaves the code at -1, and nothing is sent.
     ''' </summary>
     Private Sub ResizeForm(direction As ResizeDirection)
-        Dim wmsza As Integer = -1
+        Dim hitCode As Integer = -1
         Select Case direction
             Case ResizeDirection.Left
-                wmsza = HTLEFT
+                hitCode = HTLEFT
                 Exit Select
             Case ResizeDirection.TopLeft
-                wmsza = HTTOPLEFT
+                hitCode = HTTOPLEFT
                 Exit Select
             Case ResizeDirection.Top
-                wmsza = HTTOP
+                hitCode = HTTOP
                 Exit Select
             Case ResizeDirection.TopRight
-                wmsza = HTTOPRIGHT
+                hitCode = HTTOPRIGHT
                 Exit Select
             Case ResizeDirection.Right
-                wmsza = HTRIGHT
+                hitCode = HTRIGHT
                 Exit Select
             Case ResizeDirection.BottomRight
-                wmsza = HTBOTTOMRIGHT
+                hitCode = HTBOTTOMRIGHT
                 Exit Select
             Case ResizeDirection.Bottom
-                wmsza = HTBOTTOM
+                hitCode = HTBOTTOM
                 Exit Select
             Case ResizeDirection.BottomLeft
-                wmsza = HTBOTTOMLEFT
+                hitCode = HTBOTTOMLEFT
                 Exit Select
         End Select
-        If wmsza <> -1 Then
+        If hitCode <> -1 Then
             ReleaseCapture()
-            SendMessage(Me.Handle, WM_NCLBUTTONDOWN, wmsza, 0)
+            SendMessage(Me.Handle, WM_NCLBUTTONDOWN, hitCode, 0)
         End If
     End Sub
 
@@ -277,7 +268,7 @@ Public Class FlatTheme : Inherits Form
             If Me.WindowState = FormWindowState.Maximized Then
                 Padding = New Padding(0, CaptionHeight + BorderWidth, 1, 1)
             Else
-                Padding = New Padding(BorderWidth, CaptionHeight + BorderWidth + 0, BorderWidth + 1, BorderWidth + 1)
+                Padding = New Padding(BorderWidth, CaptionHeight + BorderWidth, BorderWidth + 1, BorderWidth + 1)
             End If
             BorderColor = _borderColorActive
         Catch ex As Exception
@@ -397,7 +388,7 @@ Public Class FlatTheme : Inherits Form
                 ' Padding is set before the state change, so the layout triggered by the resize
                 ' already uses it.
                 If Me.WindowState = FormWindowState.Maximized Then
-                    Padding = New Padding(BorderWidth, CaptionHeight + BorderWidth + 0, BorderWidth + 1, BorderWidth + 1)
+                    Padding = New Padding(BorderWidth, CaptionHeight + BorderWidth, BorderWidth + 1, BorderWidth + 1)
                     Me.WindowState = FormWindowState.Normal
                 Else
                     Padding = New Padding(0, CaptionHeight + BorderWidth, 1, 1)
@@ -428,11 +419,6 @@ Public Class FlatTheme : Inherits Form
         Return GP
     End Function
     Protected Overrides Sub OnPaint(e As PaintEventArgs)
-        Try
-
-        Catch ex As Exception
-        End Try
-
         Dim G As Graphics = e.Graphics
         G.TextRenderingHint = TextRenderingHint.ClearTypeGridFit
         G.InterpolationMode = InterpolationMode.HighQualityBicubic
@@ -455,13 +441,13 @@ Public Class FlatTheme : Inherits Form
 
         If WindowState = FormWindowState.Maximized Then
 
-            Recta = New Rectangle(0, BorderWidth + CaptionHeight, Me.Width - 0 - 1, Me.Height - 1 - CaptionHeight - 0)
+            Recta = New Rectangle(0, BorderWidth + CaptionHeight, Me.Width - 1, Me.Height - 1 - CaptionHeight)
             G.FillRectangle(New SolidBrush(BackColor), Recta)
 
         Else
 
             ' For a 300x200 form this fills x 6, y 30, 287 wide, 163 high.
-            Recta = New Rectangle(BorderWidth, BorderWidth + CaptionHeight, Me.Width - HTTOP - 1, Me.Height - 1 - CaptionHeight - HTTOP)
+            Recta = New Rectangle(BorderWidth, BorderWidth + CaptionHeight, Me.Width - 2 * BorderWidth - 1, Me.Height - 1 - CaptionHeight - 2 * BorderWidth)
             G.FillRectangle(New SolidBrush(BackColor), Recta)
 
             Recta = New Rectangle(0, 0, Me.Width - 1, Me.Height - 1)
