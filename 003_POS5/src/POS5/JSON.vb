@@ -494,19 +494,19 @@ Public Class JSON
     End Function
 
     Public Function JSON_str(str As String) As String
-        Dim j00 As String = "\u0000|\u0001|\u0002|\u0003|\u0004|\u0005|\u0006|\u0007|\b|\t|\n|\u000B|\f|\r|\u000E|\u000F|\u0010|\u0011|\u0012|\u0013|\u0014|\u0015|\u0016|\u0017|\u0018|\u0019|\u001A|\u001B|\u001C|\u001D|\u001E|\u001F"
-        ' jr(n) holds the escape for control code n, so code 10 gives \n.
-        Dim jr() As String = j00.Split("|"c)
+        Dim escapeList As String = "\u0000|\u0001|\u0002|\u0003|\u0004|\u0005|\u0006|\u0007|\b|\t|\n|\u000B|\f|\r|\u000E|\u000F|\u0010|\u0011|\u0012|\u0013|\u0014|\u0015|\u0016|\u0017|\u0018|\u0019|\u001A|\u001B|\u001C|\u001D|\u001E|\u001F"
+        ' escapes(n) holds the escape for control code n, so code 10 gives \n.
+        Dim escapes() As String = escapeList.Split("|"c)
         Dim sb As New StringBuilder
         For i As Integer = 0 To str.Length - 1
-            Dim num As Integer = AscW(str.Chars(i))
+            Dim code As Integer = AscW(str.Chars(i))
             ' Codes 32 to 159 are copied unchanged.
-            If num >= 32 And num < 160 Then
-                sb.Append(ChrW(num))
-            ElseIf num >= 0 And num < 32 Then
-                sb.Append(jr(num))
+            If code >= 32 And code < 160 Then
+                sb.Append(ChrW(code))
+            ElseIf code >= 0 And code < 32 Then
+                sb.Append(escapes(code))
             Else
-                sb.Append("\u" & Right("0000" & Hex(num), 4))
+                sb.Append("\u" & Right("0000" & Hex(code), 4))
             End If
         Next
         Return sb.ToString()
