@@ -16,8 +16,7 @@ Public Partial Class CountList
             cond = "lcase(countdate) Like " & "'%" & search & "%' OR lcase(cname) Like " & "'%" & search & "%' OR lcase(comment) Like '%" & search & "%'"
         End If
 
-        Dim count = 0
-        count = Dcount("itemcount LEFT JOIN contacts ON contacts.id=itemcount.employee", cond, "*", False)
+        Dim count As Integer = Dcount("itemcount LEFT JOIN contacts ON contacts.id=itemcount.employee", cond, "*", False)
         pagination1.myParent = Me
         pagination1.Paginate(count)
         ' The default page 0, or any negative page, is treated as the first page.
@@ -34,10 +33,10 @@ Public Partial Class CountList
                 ' Sums counted quantity per session. With the LEFT JOIN, a session with no counted
                 ' lines still appears, and its NULL total shows as an empty cell; lines of 3 and 5
                 ' show 8.
-                Dim buf As String = "(SELECT SUM(qty) as cqoh, cid FROM itemcounting GROUP BY cid) C"
+                Dim sums As String = "(SELECT SUM(qty) as cqoh, cid FROM itemcounting GROUP BY cid) C"
                 ' Newest sessions come first; at the same date, a truthy status (closed) sorts
                 ' before open.
-                db.SQL = "SELECT * FROM (itemcount LEFT JOIN " & buf & " ON C.cid=itemcount.id) LEFT JOIN contacts ON contacts.id=itemcount.employee WHERE 1=1 " & cond & " GROUP BY itemcount.id ORDER BY countdate DESC, status DESC LIMIT " & CInt((page - 1) * ItemsPerPage) & ", " & ItemsPerPage & ";"
+                db.SQL = "SELECT * FROM (itemcount LEFT JOIN " & sums & " ON C.cid=itemcount.id) LEFT JOIN contacts ON contacts.id=itemcount.employee WHERE 1=1 " & cond & " GROUP BY itemcount.id ORDER BY countdate DESC, status DESC LIMIT " & CInt((page - 1) * ItemsPerPage) & ", " & ItemsPerPage & ";"
                 db.InitializeCommand()
                 db.OpenConnection()
                 db.DataReader = db.Command.ExecuteReader
@@ -70,8 +69,6 @@ Public Partial Class CountList
                         dataGridView1.Rows(i).ContextMenuStrip = contextMenuStrip1
                         i = i + 1
                     End While
-                Else
-                    
                 End If
 
                 pagination1.ItemsCount(i, page)

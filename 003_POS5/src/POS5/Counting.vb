@@ -149,8 +149,8 @@ Public Class Counting
                         cn.ExecuteTransaction("UPDATE items SET qoh = " & DBVAL(qty, "") & " WHERE id=" & item & ";")
                     End If
                     ' Batches: "date:QOH:count:existing|..." from Exp_product_Counting.
-                    For Each b As String In expdet.Split("|"c)
-                        Dim p() As String = b.Split(":"c)
+                    For Each batch As String In expdet.Split("|"c)
+                        Dim p() As String = batch.Split(":"c)
                         If p.Length < 3 Then Continue For
                         Dim cond As String = " WHERE item_id=@2 AND exp_date=@6" & If(MultiStore, " AND locid=@7", "")
                         cn.Command.Parameters.Clear()
