@@ -55,8 +55,6 @@ Public Partial Class Exp_product_Counting
                 DT.Location = oRect.Location
                 DT.Focus
                 DT.Visible = True
-            Else
-                
             End If
         Catch ex As Exception
             DT.Visible = False
@@ -135,37 +133,37 @@ Public Partial Class Exp_product_Counting
             Next
 
             ' An empty Result gives one empty entry, which the length check skips.
-            Dim Tex() As String = Result.Split("|"c)
-            If Tex.Length > 0 Then
-                For I As Integer = 0 To Tex.Length - 1
-                    Dim TAX() As String = Tex(I).Split(":"c)
+            Dim entries() As String = Result.Split("|"c)
+            If entries.Length > 0 Then
+                For I As Integer = 0 To entries.Length - 1
+                    Dim fields() As String = entries(I).Split(":"c)
                     ' Entries with fewer than three fields are ignored.
-                    If TAX.Length > 2 Then
+                    If fields.Length > 2 Then
                         
-                                Dim find As Boolean = False
+                                Dim found As Boolean = False
                                 For x As Integer = 0 To dataGridView1.Rows.Count - 1
                                     Dim szDate As String = TryCast(dataGridView1.Rows(x).Cells(0).Value, String) 
                                     If Not String.IsNullOrEmpty(szDate) Then
-                                        If szDate=TAX(0) Then
+                                        If szDate=fields(0) Then
                                             Dim szTOT As String = TryCast(dataGridView1.Rows(x).Cells(2).Value, String) 
                                             If String.IsNullOrEmpty(szTOT) Then
-                                                dataGridView1.Rows(x).Cells(2).Value = TAX(2)
+                                                dataGridView1.Rows(x).Cells(2).Value = fields(2)
                                             Else
                                                 ' A date repeated in Result adds to the count
                                                 ' already entered.
-                                                dataGridView1.Rows(x).Cells(2).Value = (DB_Module.xVal(szTOT) + DB_Module.xVal(TAX(2))).ToString
+                                                dataGridView1.Rows(x).Cells(2).Value = (DB_Module.xVal(szTOT) + DB_Module.xVal(fields(2))).ToString
                                             End If
-                                            find = True
+                                            found = True
                                             Exit For
                                         End If
                                     
                                     End If 
                                 Next
-                                If find = False Then
+                                If found = False Then
                                     dataGridView1.Rows.Add()
-                                     dataGridView1.Rows(index).Cells(0).Value = TAX(0)
-                                     dataGridView1.Rows(index).Cells(1).Value = TAX(1)
-                                     dataGridView1.Rows(index).Cells(2).Value = TAX(2)
+                                     dataGridView1.Rows(index).Cells(0).Value = fields(0)
+                                     dataGridView1.Rows(index).Cells(1).Value = fields(1)
+                                     dataGridView1.Rows(index).Cells(2).Value = fields(2)
                                      dataGridView1.Rows(index).Cells(3).Value = 0
                                      index +=1 
                                 End If
