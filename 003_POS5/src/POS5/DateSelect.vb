@@ -1,7 +1,7 @@
 Namespace POS5
 Public Class DateSelect
 
-    Public rtp As String
+    Public reportType As String
     Public dt1 As DateTime
     Public dt2 As DateTime
     ''' <summary>

@@ -95,14 +95,14 @@ Public Class reports
         p.ReportDesignID = CInt(dataGridView1.CurrentRow.Cells(0).Value)
         p.Preview = preview
         Dim ds As New DateSelect
-        ds.rtp = dataGridView1.CurrentRow.Cells(2).Value.ToString
-        ds.Text = ds.rtp
+        ds.reportType = dataGridView1.CurrentRow.Cells(2).Value.ToString
+        ds.Text = ds.reportType
         ShowPlexiglass(ds, mForm)
         Dim emp As Integer = -1
         If ds.comboBox2.SelectedValue IsNot Nothing Then emp = CInt(Val(ds.comboBox2.SelectedValue.ToString))
         If ds.OK Then
             PrintDesign(p, ds.dt1, ds.dt2, emp)
-            AuditLog("Printed report " & ds.rtp & " " & Format(ds.dt1, "yyyy-MM-dd") & " - " & Format(ds.dt2, "yyyy-MM-dd"))
+            AuditLog("Printed report " & ds.reportType & " " & Format(ds.dt1, "yyyy-MM-dd") & " - " & Format(ds.dt2, "yyyy-MM-dd"))
         End If
         ds.Dispose()
     End Sub
