@@ -8,7 +8,7 @@ Public Class ItemsHolder
     Public _items As New ItemList
     Public _categories As New categories
     Public _count As New CountList
-    Private pg As String = "item" 'current page
+    Private currentPage As String = "item"
     Public Sub New()
 
         ' This call is required by the designer.
@@ -25,7 +25,7 @@ Public Class ItemsHolder
         _items.Visible = True
     End Sub
     Public Sub Moveto(ByVal page As String)
-        pg = page
+        currentPage = page
         Select Case page
             Case "item"
                 _categories.Visible = False
@@ -50,9 +50,9 @@ Public Class ItemsHolder
     End Sub
     ''' <summary>Hides the button of the page already shown.</summary>
     Public Sub ShowMenu()
-        button1.Visible = pg <> "item"
-        button2.Visible = pg <> "category"
-        button3.Visible = pg <> "count"
+        button1.Visible = currentPage <> "item"
+        button2.Visible = currentPage <> "category"
+        button3.Visible = currentPage <> "count"
     End Sub
     Sub Button1Click(sender As Object, e As EventArgs) Handles button1.Click
         Moveto("item")
