@@ -78,33 +78,33 @@ Public Class Item_transaction
                 Dim since As String = ""
                 Dim lastCount As Object = Dlookup("countdate", "itemcount INNER JOIN itemcounting ON (id=cid)", "status = TRUE AND itemid = " & ID & " AND countdate <='" & Format(dateTimePicker1.Value, "yyyy-MM-dd 00:00:00") & "'", False, "countdate")
                 If lastCount.ToString <> "" Then since = " AND date > '" & Format(lastCount, "yyyy-MM-dd HH:mm:ss") & "'"
-                Dim x As Integer = 0, qoh As Integer = CInt(DSum("purchases INNER JOIN purchase_orders ON purchase_orders.id=purchases.rec_id", "ext_qty", "items_id=" & ID & " AND date < '" & Format(dateTimePicker1.Value, "yyyy-MM-dd 00:00:00") & "' AND held = false" & since).ToString) - CInt(DSum("sales INNER JOIN sales_orders ON sales_orders.id=sales.rec_id", "ext_qty", "items_id=" & ID & " AND date < '" & Format(dateTimePicker1.Value, "yyyy-MM-dd 00:00:00") & "'  AND held = false" & since).ToString)
+                Dim row As Integer = 0, qoh As Integer = CInt(DSum("purchases INNER JOIN purchase_orders ON purchase_orders.id=purchases.rec_id", "ext_qty", "items_id=" & ID & " AND date < '" & Format(dateTimePicker1.Value, "yyyy-MM-dd 00:00:00") & "' AND held = false" & since)) - CInt(DSum("sales INNER JOIN sales_orders ON sales_orders.id=sales.rec_id", "ext_qty", "items_id=" & ID & " AND date < '" & Format(dateTimePicker1.Value, "yyyy-MM-dd 00:00:00") & "'  AND held = false" & since))
                 ' Val returns 0 when no count is found, so a missing count adds nothing.
                 qoh = CInt(qoh + Val(Dlookup("if(qty is null, qoh, qty) as q", "itemcount INNER JOIN itemcounting ON (id=cid)", "status = TRUE AND itemid = " & ID & " AND countdate <='" & Format(dateTimePicker1.Value, "yyyy-MM-dd 00:00:00") & "'", False, "countdate")))
                 ' Row 0 is the opening balance; only its Qoh cell holds a quantity.
                 metroDatagridview1.Rows.Add()
-                metroDatagridview1.Rows(x).Cells(0).Value = 0
-                metroDatagridview1.Rows(x).Cells(1).Value = "Starting QOH"
-                metroDatagridview1.Rows(x).Cells(2).Value = Format(dateTimePicker1.Value, "yyyy-MM-dd 00:00:00")
-                metroDatagridview1.Rows(x).Cells(4).Value = qoh
-                x += 1
+                metroDatagridview1.Rows(row).Cells(0).Value = 0
+                metroDatagridview1.Rows(row).Cells(1).Value = "Starting QOH"
+                metroDatagridview1.Rows(row).Cells(2).Value = Format(dateTimePicker1.Value, "yyyy-MM-dd 00:00:00")
+                metroDatagridview1.Rows(row).Cells(4).Value = qoh
+                row += 1
                 If db.DataReader.HasRows Then
                     While db.DataReader.Read
                         metroDatagridview1.Rows.Add()
-                        metroDatagridview1.Rows(x).Cells(0).Value = db.DataReader("x")
-                        metroDatagridview1.Rows(x).Cells(1).Value = db.DataReader("trans_type").ToString
+                        metroDatagridview1.Rows(row).Cells(0).Value = db.DataReader("x")
+                        metroDatagridview1.Rows(row).Cells(1).Value = db.DataReader("trans_type").ToString
                         ' hh with tt gives a 12-hour clock.
-                        metroDatagridview1.Rows(x).Cells(2).Value = Format(db.DataReader("date"), "yyyy-MM-dd hh:mm:ss tt")
+                        metroDatagridview1.Rows(row).Cells(2).Value = Format(db.DataReader("date"), "yyyy-MM-dd hh:mm:ss tt")
                         ' Count rows set the running quantity to the counted figure; sales and
                         ' purchases add n. For example, 10 on hand, then a sale with ext_qty 3
                         ' gives 7, then a count of 5 gives 5.
                         If db.DataReader("trans_type").ToString = "count" Then qoh = db.DataReader("n") Else qoh += db.DataReader("n")
-                        metroDatagridview1.Rows(x).Cells(3).Value = db.DataReader("aqty")
-                        metroDatagridview1.Rows(x).Cells(4).Value = qoh
-                        metroDatagridview1.Rows(x).Cells(5).Value = db.DataReader("u")
-                        metroDatagridview1.Rows(x).Cells(6).Value = Money(db.DataReader("p"))
-                        metroDatagridview1.Rows(x).Cells(7).Value = Money(db.DataReader("amount"))
-                        x += 1
+                        metroDatagridview1.Rows(row).Cells(3).Value = db.DataReader("aqty")
+                        metroDatagridview1.Rows(row).Cells(4).Value = qoh
+                        metroDatagridview1.Rows(row).Cells(5).Value = db.DataReader("u")
+                        metroDatagridview1.Rows(row).Cells(6).Value = Money(db.DataReader("p"))
+                        metroDatagridview1.Rows(row).Cells(7).Value = Money(db.DataReader("amount"))
+                        row += 1
                     End While
                 End If
                 db.DataReader.Close()
