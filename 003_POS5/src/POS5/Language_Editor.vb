@@ -75,7 +75,7 @@ Public Partial Class Language_Editor
 
     Sub SavetoDB()
         Dim success As Boolean = False
-        Dim records As Integer = 0
+        Dim phraseId As Integer = 0
 
         Using cmnd As New LNBase
             Try
@@ -96,11 +96,11 @@ Public Partial Class Language_Editor
                             ' The phrase id comes from column 0. A row with a blank id takes the
                             ' previous row's id plus one, so ids 5 and then a blank save as 5 and
                             ' 6. Row order in the grid therefore decides new ids.
-                            records = Val(tmpStr)
+                            phraseId = Val(tmpStr)
                         Else
-                            records += 1
+                            phraseId += 1
                         End If
-                        cmnd.AddParameter("@1", MySql.Data.MySqlClient.MySqlDbType.Int16, 10, records)
+                        cmnd.AddParameter("@1", MySql.Data.MySqlClient.MySqlDbType.Int16, 10, phraseId)
                         cmnd.AddParameter("@2", MySql.Data.MySqlClient.MySqlDbType.Int16, 10, 1)
                         tmpStr = ""
                         If dataGridView1.Rows(i).Cells(1).Value IsNot Nothing AndAlso dataGridView1.Rows(i).Cells(1).Value.ToString <> "" Then
@@ -113,7 +113,7 @@ Public Partial Class Language_Editor
 
                         If langID > 1 Then
                             cmnd.Command.CommandText = "INSERT INTO app_lang_detail (xid, langid, det) VALUES (@1, @2, @3) ON DUPLICATE KEY UPDATE det = @3;"
-                            cmnd.AddParameter("@1", MySql.Data.MySqlClient.MySqlDbType.Int16, 10, records)
+                            cmnd.AddParameter("@1", MySql.Data.MySqlClient.MySqlDbType.Int16, 10, phraseId)
                             cmnd.AddParameter("@2", MySql.Data.MySqlClient.MySqlDbType.Int16, 10, langID)
                             tmpStr = ""
                             If dataGridView1.Rows(i).Cells(2).Value IsNot Nothing AndAlso dataGridView1.Rows(i).Cells(2).Value.ToString <> "" Then
@@ -129,9 +129,9 @@ Public Partial Class Language_Editor
                 Next
                 cmnd.CommitTransaction()
                 success = True
-            Catch Except As Exception
+            Catch ex As Exception
                 cmnd.RollbackTransaction()
-                MsgBox(Except.Message)
+                MsgBox(ex.Message)
             End Try
 
         End Using
