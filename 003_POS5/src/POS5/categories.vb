@@ -30,38 +30,37 @@ Partial Public Class categories
         Else
             search = LCase(search)
             search = search.Replace("\", "\\").Replace("'", "''")
-            Dim srch As String = ""
-            srch = "lcase(id) Like '%" & search & "%'"
+            Dim srch As String = "lcase(id) Like '%" & search & "%'"
             srch &= " Or lcase(category) Like '%" & search & "%'"
             tcount = DB_Module.Dcount("categories", srch, "*", False)
         End If
         pagination1.Paginate(tcount)
         If page < 1 Then page = 1
         dataGridView1.Rows.Clear()
-        Using SQL As New LNBase
+        Using cn As New LNBase
             Try
                 Dim sr As String = ""
                 If search = "" Then
-                    SQL.SQL = "SELECT * FROM categories ORDER BY lcase(category) LIMIT " & CInt((page - 1) * ItemsPerPage) & ", " & ItemsPerPage & ";"
+                    cn.SQL = "SELECT * FROM categories ORDER BY lcase(category) LIMIT " & CInt((page - 1) * ItemsPerPage) & ", " & ItemsPerPage & ";"
                 Else
                     sr = " WHERE lcase(id) Like '%" & search & "%'"
                     sr &= " Or lcase(category) Like '%" & search & "%'"
                     sr &= " ORDER BY lcase(category)"
-                    SQL.SQL = "SELECT * FROM categories" & sr & " LIMIT " & CInt((page - 1) * ItemsPerPage) & ", " & ItemsPerPage & ";"
+                    cn.SQL = "SELECT * FROM categories" & sr & " LIMIT " & CInt((page - 1) * ItemsPerPage) & ", " & ItemsPerPage & ";"
                 End If
-                SQL.InitializeCommand()
-                SQL.OpenConnection()
-                SQL.DataReader = SQL.Command.ExecuteReader
+                cn.InitializeCommand()
+                cn.OpenConnection()
+                cn.DataReader = cn.Command.ExecuteReader
                 Dim count As Integer = 0
-                If SQL.DataReader.HasRows Then
+                If cn.DataReader.HasRows Then
                     dataGridView1.ContextMenuStrip = Nothing
-                    While SQL.DataReader.Read
+                    While cn.DataReader.Read
                         dataGridView1.Rows.Add()
                         dataGridView1.Rows(count).Height = 30
-                        dataGridView1.Rows(count).Cells(0).Value = SQL.DataReader("id")
-                        dataGridView1.Rows(count).Cells(1).Value = SQL.DataReader("deptcode").ToString
-                        dataGridView1.Rows(count).Cells(2).Value = SQL.DataReader("category").ToString
-                        dataGridView1.Rows(count).Cells(3).Value = SQL.DataReader("itemprefix").ToString
+                        dataGridView1.Rows(count).Cells(0).Value = cn.DataReader("id")
+                        dataGridView1.Rows(count).Cells(1).Value = cn.DataReader("deptcode").ToString
+                        dataGridView1.Rows(count).Cells(2).Value = cn.DataReader("category").ToString
+                        dataGridView1.Rows(count).Cells(3).Value = cn.DataReader("itemprefix").ToString
                         dataGridView1.Rows(count).ContextMenuStrip = contextMenuStrip1
                         count += 1
                     End While
@@ -69,8 +68,8 @@ Partial Public Class categories
                     dataGridView1.ContextMenuStrip = contextMenuStrip2
                 End If
                 pagination1.ItemsCount(count, page)
-                SQL.DataReader.Close()
-                SQL.CloseConnection()
+                cn.DataReader.Close()
+                cn.CloseConnection()
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "Error Loading Categories")
             End Try
