@@ -47,7 +47,7 @@ Public Class customers
         _history.comboBox7.DataSource = t
         _history.comboBox7.ValueMember = "vm"
         _history.comboBox7.DisplayMember = "dm"
-        AddHandler textBox1.KeyPress, Sub(s, e) If e.KeyChar = Convert.ToChar(13) Then LoadCustomers(textBox1.Text, -1, 1) : e.Handled = True
+        AddHandler textBox1.KeyPress, Sub(s, e) If e.KeyChar = ControlChars.Cr Then LoadCustomers(textBox1.Text, -1, 1) : e.Handled = True
         NewContact()
     End Sub
 
