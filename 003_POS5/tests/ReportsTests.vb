@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Threading
 Imports POS5
 
-' Cash out, dashboard and reports (issue 9) against the test database of PosDb.
+' Cash out, dashboard and reports against the test database of PosDb.
 <Collection("db")>
 Public Class ReportsTests
     Private ReadOnly fx As PosDb
