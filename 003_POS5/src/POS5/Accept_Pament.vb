@@ -23,8 +23,8 @@ Public Class Accept_Pament
 
         Me.addTax = addTax
         Me.fullPayment = fullPayment
-        AddHandler textBox2.KeyPress, AddressOf number2
-        AddHandler textBox3.KeyPress, AddressOf number2
+        AddHandler textBox2.KeyPress, AddressOf DecimalKeyPress
+        AddHandler textBox3.KeyPress, AddressOf DecimalKeyPress
     End Sub
 
     ''' <summary>Tax rate in percent (settings row 18).</summary>

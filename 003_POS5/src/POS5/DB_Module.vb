@@ -632,14 +632,14 @@ Public Module DB_Module
     End Function
 
     ''' <summary>KeyPress filter: digits and one decimal point.</summary>
-    Public Sub number2(ByVal sender As Object, ByVal e As KeyPressEventArgs)
+    Public Sub DecimalKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
         If Char.IsControl(e.KeyChar) OrElse Char.IsDigit(e.KeyChar) Then Return
         If e.KeyChar = "."c AndAlso Not CStr(sender.Text).Contains(".") Then Return
         e.Handled = True
     End Sub
 
     ''' <summary>KeyPress filter: digits only.</summary>
-    Public Sub number3(ByVal sender As Object, ByVal e As KeyPressEventArgs)
+    Public Sub DigitKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
         If Not (Char.IsControl(e.KeyChar) OrElse Char.IsDigit(e.KeyChar)) Then e.Handled = True
     End Sub
 #End Region

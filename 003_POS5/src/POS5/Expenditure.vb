@@ -11,7 +11,7 @@ Public Class Expenditure
 
         ' This call is required by the designer.
         InitializeComponent()
-        AddHandler textBox1.KeyPress, AddressOf number2
+        AddHandler textBox1.KeyPress, AddressOf DecimalKeyPress
 
     End Sub
     Public Sub LoadExpenses()

@@ -26,7 +26,7 @@ Public Class Inventory
     Sub InventoryLoad(sender As Object, e As EventArgs) Handles MyBase.Load
         FlatBtn(button1, btnStyle.OK)
         FlatBtn(button2, btnStyle.Cancel)
-        AddHandler textBox5.KeyPress, AddressOf number2
+        AddHandler textBox5.KeyPress, AddressOf DecimalKeyPress
         LoadForm()
     End Sub
     ''' <summary>Fills the lists, then the fields, prices, history and variants of item ID when Edit is set.</summary>

@@ -118,7 +118,7 @@ Public Class reports
         gi.Text = "Start Day"
         gi.label1.Text = "Opening cash"
         gi.textBox1.Text = "0"
-        AddHandler gi.textBox1.KeyPress, AddressOf number2
+        AddHandler gi.textBox1.KeyPress, AddressOf DecimalKeyPress
         ShowPlexiglass(gi, mForm)
         If gi.OK Then StartDay(xVal(gi.Input))
         gi.Dispose()

@@ -80,7 +80,7 @@ Partial Public Class settings
         AddHandler df.saveAsToolStripMenuItem.Click, AddressOf SaveReportAs
         AddHandler df.button11.Click, AddressOf NewReport
         AddHandler df.FormClosing, AddressOf DesignerFormClosing
-        AddHandler textBox7.KeyPress, AddressOf number3
+        AddHandler textBox7.KeyPress, AddressOf DigitKeyPress
         ' Code that indexes CompIns relies on this order: name, address, city, zip, telephone,
         ' email, site.
         CompIns.Add(compName)

@@ -44,8 +44,8 @@ Public Class sitem
 		' This call is required by the designer.
 		InitializeComponent()
         salePanel = sp
-		AddHandler qty.KeyPress, AddressOf number2
-		AddHandler UP.KeyPress, AddressOf number2
+		AddHandler qty.KeyPress, AddressOf DecimalKeyPress
+		AddHandler UP.KeyPress, AddressOf DecimalKeyPress
         ' The line starts collapsed, with the read-only unit text placed where the combo sits.
         textBox1.Location = New Point(438, 9)
         textBox1.Visible = true
