@@ -129,8 +129,8 @@ Public Class PurchaseTests
     Public Sub ContactHistoryListsItsSaleAndPurchase()
         Dim c As New customers
         Dim id As Integer = AddContact(c, "Both", True)
-        LoadData2("contacts", "customers", "customer = true and active = true", "cname", "id, cname")
-        LoadData2("contacts", "supplier", "supplier = true and active = true", "cname", "id, cname")
+        LoadData("contacts", "customers", "customer = true and active = true", "cname", "id, cname")
+        LoadData("contacts", "supplier", "supplier = true and active = true", "cname", "id, cname")
         Dim s As New sale
         s.LoadContact()
         s.comboBox1.SelectedValue = id

@@ -339,11 +339,11 @@ Public Module DB_Module
 
     ''' <summary>Reloads the cache SDS.Tables(table) from the table of that name.</summary>
     Public Sub LoadData(ByVal table As String, ByVal cond As String, ByVal ord As String)
-        LoadData2(table, table, cond, ord, "*")
+        LoadData(table, table, cond, ord, "*")
     End Sub
 
     ''' <summary>Reloads the cache SDS.Tables(dsTable) with fields of table.</summary>
-    Public Sub LoadData2(ByVal table As String, ByVal dsTable As String, ByVal cond As String, ByVal ord As String, ByVal fields As String)
+    Public Sub LoadData(ByVal table As String, ByVal dsTable As String, ByVal cond As String, ByVal ord As String, ByVal fields As String)
         If Not SDS.Tables.Contains(dsTable) Then SDS.Tables.Add(dsTable)
         Dim dt As DataTable = SDS.Tables(dsTable)
         dt.Clear()

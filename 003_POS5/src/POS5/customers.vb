@@ -140,8 +140,8 @@ Public Class customers
             End Try
         End Using
         AuditLog(If(IsSupplier, "Supplier #", "Customer #") & id & If(EditID = 0, " Created", " Modified"))
-        LoadData2("contacts", "customers", "customer = true and active = true", "cname", "id, cname")
-        LoadData2("contacts", "supplier", "supplier = true and active = true", "cname", "id, cname")
+        LoadData("contacts", "customers", "customer = true and active = true", "cname", "id, cname")
+        LoadData("contacts", "supplier", "supplier = true and active = true", "cname", "id, cname")
         LoadCustomers(textBox1.Text, id, page)
         Return id
     End Function
