@@ -14,10 +14,10 @@ Public Partial Class Language_Editor
         ' Matches the starting langID of 1, so the first load shows English only.
         comboBox1.SelectedValue = 1
 
-        ReadLanguage2()
+        ReadFromDB()
     End Sub
 
-    Public Sub ReadLanguage2()
+    Public Sub ReadFromDB()
         If langID = 1 Then
             dataGridView1.Columns(2).Visible = False
         Else
@@ -226,7 +226,7 @@ Public Partial Class Language_Editor
 	
 	Sub ComboBox1SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs)
         langID = comboBox1.SelectedValue
-        ReadLanguage2()
+        ReadFromDB()
 	End Sub
 End Class
 End Namespace
