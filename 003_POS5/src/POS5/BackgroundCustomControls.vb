@@ -128,7 +128,7 @@ Public Class MetroButton
     Inherits Control
 
     Dim State As MouseState = MouseState.None
-    Dim _BGOver As Color, _BGDown As Color, _BorderColor As Color, BGC As Color
+    Dim _BGOver As Color, _BGDown As Color, _BorderColor As Color, _BGNormal As Color
 
     Property BackColorOver As Color
         Get
@@ -159,10 +159,10 @@ Public Class MetroButton
     End Property
     Property BackColorNormal As Color
         Get
-            Return BGC
+            Return _BGNormal
         End Get
         Set(ByVal value As Color)
-            BGC = value
+            _BGNormal = value
         End Set
     End Property
 
@@ -190,27 +190,27 @@ Public Class MetroButton
         If (r < 0) Then r = 0
         If (g < 0) Then g = 0
         If (b < 0) Then b = 0
-        BGC = Color.FromArgb(r, g, b)
+        _BGNormal = Color.FromArgb(r, g, b)
 
-        r = BGC.R - 10
-        g = BGC.G - 10
-        b = BGC.B - 10
+        r = _BGNormal.R - 10
+        g = _BGNormal.G - 10
+        b = _BGNormal.B - 10
         If (r < 0) Then r = 0
         If (g < 0) Then g = 0
         If (b < 0) Then b = 0
         _BGDown = Color.FromArgb(r, g, b)
 
-        r = BGC.R + 10
-        g = BGC.G + 10
-        b = BGC.B + 10
+        r = _BGNormal.R + 10
+        g = _BGNormal.G + 10
+        b = _BGNormal.B + 10
         If (r > 255) Then r = 255
         If (g > 255) Then g = 255
         If (b > 255) Then b = 255
         _BGOver = Color.FromArgb(r, g, b)
 
-        r = BGC.R - 50
-        g = BGC.G - 50
-        b = BGC.B - 50
+        r = _BGNormal.R - 50
+        g = _BGNormal.G - 50
+        b = _BGNormal.B - 50
         If (r < 0) Then r = 0
         If (g < 0) Then g = 0
         If (b < 0) Then b = 0
@@ -247,7 +247,7 @@ Public Class MetroButton
 
         Select Case State
             Case MouseState.None
-                G.Clear(BGC)
+                G.Clear(_BGNormal)
             Case MouseState.Over
                 G.Clear(BackColorOver)
             Case MouseState.Down
