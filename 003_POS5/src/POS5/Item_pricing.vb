@@ -351,29 +351,29 @@ Public Class Item_pricing
         CacheProfile()
     End Sub
     Public Sub CheckCreate()
-        Dim Update As Boolean = True
+        Dim allFilled As Boolean = True
         ' A new blank row is added only when every cell from column 1 on, in every row, is
-        ' non-empty. Column 0 is the delete marker and is skipped. With no rows at all, Update
+        ' non-empty. Column 0 is the delete marker and is skipped. With no rows at all, allFilled
         ' stays True and a row is created.
         For i As Integer = 0 To metroDatagridview1.Rows.Count - 1
             For j As Integer = 1 To metroDatagridview1.Columns.Count - 1
-                If Update Then
+                If allFilled Then
                     Try
                         If metroDatagridview1.Rows(i).Cells(j).Value IsNot DBNull.Value Then
                             If Trim(metroDatagridview1.Rows(i).Cells(j).Value.ToString).Length = 0 Then
-                                Update = False
+                                allFilled = False
                             End If
                         Else
-                            Update = False
+                            allFilled = False
                         End If
                     Catch ex As Exception
-                        Update = False
+                        allFilled = False
                     End Try
                 End If
 
             Next
         Next
-        If Update Then CreateRow()
+        If allFilled Then CreateRow()
     End Sub
     Public Sub UpdateCombos()
         LoadUnits(CInt(comboBox1.SelectedValue))
