@@ -259,9 +259,9 @@ Partial Public Class MainForm
                 Exit Sub
             End If
             Try
-                Dim killtaskstart As New ProcessStartInfo(mysqlPath)
-                killtaskstart.WindowStyle = ProcessWindowStyle.Hidden
-                Process.Start(killtaskstart)
+                Dim mysqlStart As New ProcessStartInfo(mysqlPath)
+                mysqlStart.WindowStyle = ProcessWindowStyle.Hidden
+                Process.Start(mysqlStart)
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "Error starting mysql")
             End Try
@@ -344,7 +344,7 @@ Partial Public Class MainForm
         If IO.File.Exists(bkx) Then
             If Not BackupRunning() Then
                 If MsgBox("POS Auto Backup is not running, do you want to start it?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                    Dim Cmd As Process = Process.Start(bkx)
+                    Process.Start(bkx)
                 End If
             End If
         Else
@@ -724,11 +724,11 @@ Partial Public Class MainForm
                 If MultiStore Then checkQOH()
 
                 LoadAccountCodes()
-                Dim accc As String = DMax("openbal", "id", "").ToString
-                If accc = "" Then
+                Dim lastDayID As String = DMax("openbal", "id", "").ToString
+                If lastDayID = "" Then
                     AccDateID = -1
                 Else
-                    AccDateID = Val(accc)
+                    AccDateID = Val(lastDayID)
                 End If
 
                 MultipleMoMoPaymentCheck()
@@ -859,28 +859,27 @@ Partial Public Class MainForm
             For Each c As Control In panel3.Controls
                 If sender.GetType Is GetType(Button) And c.GetType Is GetType(Button) Then
                     Dim btn As Button = panel3.Controls(c.Name)
-                    Dim oldbtn As New Button
+                    Dim chosenBtn As New Button
 
-                    Dim k As String = ""
                     Select Case LCase(sender.name)
                         Case "button9"
-                            oldbtn = button9
+                            chosenBtn = button9
                         Case "button8"
-                            oldbtn = button8
+                            chosenBtn = button8
                         Case "button7"
-                            oldbtn = button7
+                            chosenBtn = button7
                         Case "button6"
-                            oldbtn = button6
+                            chosenBtn = button6
                         Case "button5"
-                            oldbtn = button5
+                            chosenBtn = button5
                         Case "button4"
-                            oldbtn = button4
+                            chosenBtn = button4
                         Case "button3"
-                            oldbtn = button3
+                            chosenBtn = button3
                         Case "button2"
-                            oldbtn = button2
+                            chosenBtn = button2
                         Case "button1"
-                            oldbtn = button1
+                            chosenBtn = button1
                     End Select
                     Dim icons(1) As Image
                     If c.Tag Is Nothing Then
@@ -888,11 +887,11 @@ Partial Public Class MainForm
                         Exit Sub
                     End If
                     icons = CType(c.Tag, Image())
-                    If (c.Name = oldbtn.Name) Then
+                    If (c.Name = chosenBtn.Name) Then
                         If c.ForeColor <> Color.White Then
                             c.ForeColor = Color.White
                             c.BackColor = Color.Gray
-                            oldbtn.Image = icons(1)
+                            chosenBtn.Image = icons(1)
 
                             For Each nb As Control In panel1.Controls
                                 panel1.Controls.Remove(nb)

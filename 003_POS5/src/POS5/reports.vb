@@ -45,11 +45,11 @@ Public Class reports
     ''' reads it) is of today. Otherwise the page says so and offers Start Day.
     ''' </summary>
     Public Sub CheckStartDay()
-        Dim accc As String = DMax("openbal", "id", "").ToString
-        If accc = "" Then
+        Dim lastDayID As String = DMax("openbal", "id", "").ToString
+        If lastDayID = "" Then
             AccDateID = -1
         Else
-            AccDateID = Val(accc)
+            AccDateID = Val(lastDayID)
         End If
         Dim started As Object = ""
         If AccDateID <> -1 Then started = Dlookup("`date`", "openbal", "id=" & AccDateID)
