@@ -126,7 +126,7 @@ Public Partial Class MoveOut
         End If
         Using con As New LNBase
             Try
-                Dim tag_dr As New DataTable
+                Dim matches As New DataTable
                 Dim tags() As String
                 tags = MySqlHelper.EscapeString(textBox1.Text).Split(New Char() _
                     {" "c}, System.StringSplitOptions.RemoveEmptyEntries)
@@ -142,21 +142,21 @@ Public Partial Class MoveOut
                 con.SQL = "SELECT id, i_name, cp, qoh FROM items WHERE item_type < 2" & criteria & " ORDER BY id, i_name;"
 
 
-                tag_dr.Rows.Clear()
-                con.FillDataTable(tag_dr)
+                matches.Rows.Clear()
+                con.FillDataTable(matches)
                 DG.Rows.Clear()
-                If tag_dr.Rows.Count > 0 Then
+                If matches.Rows.Count > 0 Then
                     Dim itemHeight As Integer = 28
                     DG.Rows.Add()
                     DG.Rows(0).Height = itemHeight
-                    If tag_dr.Rows.count > 1 Then
-                        DG.Rows.AddCopies(0, tag_dr.Rows.count - 1)
+                    If matches.Rows.count > 1 Then
+                        DG.Rows.AddCopies(0, matches.Rows.count - 1)
                     End If
-                    If tag_dr.Rows.count > 15 Then
+                    If matches.Rows.count > 15 Then
                         DG.Height = (15 * itemHeight)
                         DG.ScrollBars = ScrollBars.Vertical
                     Else
-                        DG.Height = (tag_dr.Rows.count * itemHeight)
+                        DG.Height = (matches.Rows.count * itemHeight)
                         DG.ScrollBars = ScrollBars.None
                     End If
                     DG.Visible = True
@@ -164,11 +164,11 @@ Public Partial Class MoveOut
                     DG.Visible = False
                 End If
 
-                For i As Integer = 0 To tag_dr.Rows.Count - 1
-                    DG.Rows(i).Cells(0).Value = tag_dr.Rows(i)("id")
-                    DG.Rows(i).Cells(1).Value = tag_dr.Rows(i)("i_name")
-                    DG.Rows(i).Cells(2).Value = tag_dr.Rows(i)("cp")
-                    DG.Rows(i).Cells(3).Value = tag_dr.Rows(i)("qoh")
+                For i As Integer = 0 To matches.Rows.Count - 1
+                    DG.Rows(i).Cells(0).Value = matches.Rows(i)("id")
+                    DG.Rows(i).Cells(1).Value = matches.Rows(i)("i_name")
+                    DG.Rows(i).Cells(2).Value = matches.Rows(i)("cp")
+                    DG.Rows(i).Cells(3).Value = matches.Rows(i)("qoh")
                 Next
 
             Catch ex As Exception
@@ -253,9 +253,9 @@ Public Partial Class MoveOut
                         End If
                         If totalQty - QtyInCart(con.DataReader("id")) < 1 Then
                             Dim nf As New Limited_Item_Quantity
-                            Dim addausething = ""
-                            If con.DataReader("has_exp_date") Then addausething = " or All Expired"
-                            nf.label1.Text = con.DataReader("i_name").ToString & " is out of stock" & addausething & ". Item could not be added."
+                            Dim expiredNote = ""
+                            If con.DataReader("has_exp_date") Then expiredNote = " or All Expired"
+                            nf.label1.Text = con.DataReader("i_name").ToString & " is out of stock" & expiredNote & ". Item could not be added."
                             nf.ShowDialog()
                             nf.Dispose()
                             qtyOK = False
@@ -303,11 +303,11 @@ Public Partial Class MoveOut
                     End If
                     xitem.CheckExpDate()
 
-                    Dim unitz As String = con.DataReader("base_unit").ToString
-                    If unitz <> "" Then
-                        xitem.populateUnits(xitem.ID, unitz, con.DataReader("cp"), 0)
+                    Dim baseUnit As String = con.DataReader("base_unit").ToString
+                    If baseUnit <> "" Then
+                        xitem.populateUnits(xitem.ID, baseUnit, con.DataReader("cp"), 0)
                         If con.DataReader("dup").ToString = "" Then
-                            xitem.unit.SelectedValue = unitz
+                            xitem.unit.SelectedValue = baseUnit
                         Else
                             xitem.unit.SelectedValue = con.DataReader("dup")
                         End If
@@ -413,15 +413,11 @@ Public Partial Class MoveOut
     End Sub
     Sub moveItems(x As Integer)
         Dim payment As String = "Null"
-        Dim tipz As String = "0"
         Dim given As String = "0"
-        Dim toAcct As Integer = 0
         Dim change As String = "0"
         Dim tax As String = "0"
-        Dim k As String = ""
+        Dim toStore As String = ""
         Dim print As Boolean = False
-        Dim iprint As Boolean = False
-        Dim iRecID As Integer = 0
         Dim pRecID As Integer = 0
         Dim PrintPreview As Boolean = False
 
@@ -462,11 +458,11 @@ Public Partial Class MoveOut
                     addtax = True
                 End If
             End If
-            k = StoreID_to
+            toStore = StoreID_to
             Dim frmpm As New Accept_Pament(addtax, True)
             frmpm.Climit = 0
             frmpm.Gtotal = xVal(label2.Text)
-            frmpm.custID = xVal(k)
+            frmpm.custID = xVal(toStore)
             frmpm.ShowDialog()
 
             print = frmpm.printRec
@@ -514,9 +510,9 @@ Public Partial Class MoveOut
                     'Run sales Order saving here
                     StoreID_to = label4.Tag
                     If StoreID_to = 0 Then
-                        k = "NULL"
+                        toStore = "NULL"
                     Else
-                        k = StoreID_to
+                        toStore = StoreID_to
                     End If
                     If recID = 0 Then
                         Integer.TryParse(DMax("sales_orders", "id", "").ToString, recID)
@@ -525,7 +521,7 @@ Public Partial Class MoveOut
                         IUpd = False
                         SQL = "INSERT INTO sales_orders (cust_id, date, total, amt, amt_paid, `change`, to_acct, id, held, employee_id, trans_type"
                         If MultiStore Then SQL &= ",locid"
-                        SQL &= ") VALUES (" & k & ", Now(), " & DBVAL(label2.Text, "") & ", " & DBVAL(label2.Text, "") & ", " & given & ", " & change & ", " & tax & ", " & recID & ", " & IIf(x = 0, "TRUE", "FALSE") & ", " & EmpID & ", 'move'"
+                        SQL &= ") VALUES (" & toStore & ", Now(), " & DBVAL(label2.Text, "") & ", " & DBVAL(label2.Text, "") & ", " & given & ", " & change & ", " & tax & ", " & recID & ", " & IIf(x = 0, "TRUE", "FALSE") & ", " & EmpID & ", 'move'"
                         If MultiStore Then SQL &= "," & CInt(Label7.Tag)
 
 
@@ -574,9 +570,9 @@ Public Partial Class MoveOut
                         Integer.TryParse(DMax("purchase_orders", "id", "").ToString, recID)
                         recID += 1
                         PUpd = False
-                        If k = "" Then k = IIf(StoreID_to = 0, "NULL", StoreID_to)
+                        If toStore = "" Then toStore = IIf(StoreID_to = 0, "NULL", StoreID_to)
 
-                        SQL = "INSERT INTO purchase_orders (supp_id, date, total, amt, amt_paid, `change`, to_acct, id, held, employee_id, trans_type, taxcode) VALUES (" & k & ", Now(), " & DBVAL(label2.Text, "") & ", " & DBVAL(label2.Text, "") & ", " & given & ", " & change & ", " & tax & ", " & recID & ", " & IIf(x = 0, "TRUE", "FALSE") & ", " & EmpID & ", 'move', 0);"
+                        SQL = "INSERT INTO purchase_orders (supp_id, date, total, amt, amt_paid, `change`, to_acct, id, held, employee_id, trans_type, taxcode) VALUES (" & toStore & ", Now(), " & DBVAL(label2.Text, "") & ", " & DBVAL(label2.Text, "") & ", " & given & ", " & change & ", " & tax & ", " & recID & ", " & IIf(x = 0, "TRUE", "FALSE") & ", " & EmpID & ", 'move', 0);"
 
 
                         con.ExecuteTransaction(SQL)
@@ -637,15 +633,15 @@ Public Partial Class MoveOut
 
 
                     If itemz.ki = True Then
-                        Dim kildDT As New DataTable
+                        Dim kitParts As New DataTable
 
-                        LoadDatatable(kildDT, "kititem_items", "items_id=" & itemz.ID, "", "kititem_id, qty")
+                        LoadDatatable(kitParts, "kititem_items", "items_id=" & itemz.ID, "", "kititem_id, qty")
 
-                        For kil As Integer = 0 To kildDT.Rows.Count - 1
+                        For part As Integer = 0 To kitParts.Rows.Count - 1
                             ' As for plain items below: a move out lowers the components, a move in raises them.
-                            Dim kitQty As String = "+ " & DBVAL(itemz.Ext_qty * kildDT.Rows(kil)(1), "")
+                            Dim kitQty As String = "+ " & DBVAL(itemz.Ext_qty * kitParts.Rows(part)(1), "")
                             If IsOut Then
-                                kitQty = "- " & DBVAL(itemz.Ext_qty * kildDT.Rows(kil)(1), "")
+                                kitQty = "- " & DBVAL(itemz.Ext_qty * kitParts.Rows(part)(1), "")
                             End If
                             If itemz.returnItem Then
                                 kitQty = "-(" & kitQty & ")"
@@ -653,25 +649,25 @@ Public Partial Class MoveOut
 
                             If confirm Then
                                 ' update inventory for the related KIT Items
-                                KITSQL = "UPDATE items SET qoh=qoh" & kitQty & " WHERE id=" & kildDT.Rows(kil)(0)
+                                KITSQL = "UPDATE items SET qoh=qoh" & kitQty & " WHERE id=" & kitParts.Rows(part)(0)
                                 con.ExecuteTransaction(KITSQL)
                                 If MultiStore Then
-                                    KITSQL = "INSERT INTO items_qty (itemid, locid, lqoh) VALUES (" & kildDT.Rows(kil)(0) & ", 1, " & kitQty & ") ON DUPLICATE KEY UPDATE lqoh=lqoh+" & kitQty
+                                    KITSQL = "INSERT INTO items_qty (itemid, locid, lqoh) VALUES (" & kitParts.Rows(part)(0) & ", 1, " & kitQty & ") ON DUPLICATE KEY UPDATE lqoh=lqoh+" & kitQty
                                     con.ExecuteTransaction(KITSQL)
                                 End If
                             End If
                         Next
                     Else
                         If confirm Then
-                            Dim opp = " - " & DBVAL(itemz.Ext_qty, "")
+                            Dim qohChange = " - " & DBVAL(itemz.Ext_qty, "")
                             If itemz.returnItem = IsOut Then
-                                opp = " + " & DBVAL(itemz.Ext_qty, "")
+                                qohChange = " + " & DBVAL(itemz.Ext_qty, "")
                             End If
-                            KITSQL = "UPDATE items SET qoh = qoh" & opp & " WHERE id=" & itemz.ID
+                            KITSQL = "UPDATE items SET qoh = qoh" & qohChange & " WHERE id=" & itemz.ID
                             con.ExecuteTransaction(KITSQL)
 
                             If MultiStore Then
-                                KITSQL = "INSERT INTO items_qty (itemid, locid, lqoh) VALUES (" & itemz.ID & ", 1, " & opp & ") ON DUPLICATE KEY UPDATE lqoh=lqoh" & opp
+                                KITSQL = "INSERT INTO items_qty (itemid, locid, lqoh) VALUES (" & itemz.ID & ", 1, " & qohChange & ") ON DUPLICATE KEY UPDATE lqoh=lqoh" & qohChange
                                 con.ExecuteTransaction(KITSQL)
                             End If
                         End If
@@ -690,7 +686,7 @@ Public Partial Class MoveOut
                                 cond = " AND exp_date = '" & MySqlHelper.EscapeString(itemz.button6.Text) & "'"
                             End If
                             LoadDatatable(fefo, "item_expiry", "qty > 0 AND item_id=" & itemz.ID & cond, "exp_date ASC", "*")
-                            Dim qtyz As Decimal = DBVAL(itemz.Ext_qty, "")
+                            Dim qtyLeft As Decimal = DBVAL(itemz.Ext_qty, "")
                             If confirm Then
                                 SQL = "INSERT INTO item_expiry (item_id, exp_date, qty, purchase_id, locid) VALUES(" & itemz.ID & ", '" & Format(itemz.ExpDate.Value, "yyyy-MM-dd") & "', " & DBVAL(itemz.Ext_qty, "") & ", " & pRecID & ", " & label4.Tag & ");"
                                 con.ExecuteTransaction(SQL)
@@ -698,31 +694,31 @@ Public Partial Class MoveOut
                             End If
                             For fe As Integer = 0 To fefo.Rows.Count - 1
                                 If confirm Then
-                                    If qtyz > 0 Then
-                                        If fefo.Rows(fe)("qty") > qtyz Then
-                                            SQL = "UPDATE item_expiry SET qty = qty - " & qtyz & " WHERE trans_id=" & fefo.Rows(fe)("trans_id")
-                                            qtyz = 0
+                                    If qtyLeft > 0 Then
+                                        If fefo.Rows(fe)("qty") > qtyLeft Then
+                                            SQL = "UPDATE item_expiry SET qty = qty - " & qtyLeft & " WHERE trans_id=" & fefo.Rows(fe)("trans_id")
+                                            qtyLeft = 0
                                         Else
                                             SQL = "UPDATE item_expiry SET qty = qty - " & fefo.Rows(fe)("qty") & " WHERE trans_id=" & fefo.Rows(fe)("trans_id")
-                                            qtyz -= fefo.Rows(fe)("qty")
+                                            qtyLeft -= fefo.Rows(fe)("qty")
                                         End If
                                         con.ExecuteTransaction(SQL)
                                     Else
                                         Exit For
                                     End If
 
-                                    If fe = fefo.Rows.Count - 1 And qtyz > 0 Then
+                                    If fe = fefo.Rows.Count - 1 And qtyLeft > 0 Then
                                         'Remaining qty added to last fefo record, used when all on hand is expired.
-                                        SQL = "UPDATE item_expiry SET qty = qty - " & qtyz & " WHERE trans_id=" & fefo.Rows(fe)("trans_id")
+                                        SQL = "UPDATE item_expiry SET qty = qty - " & qtyLeft & " WHERE trans_id=" & fefo.Rows(fe)("trans_id")
                                         con.ExecuteTransaction(SQL)
-                                        qtyz = 0
+                                        qtyLeft = 0
                                     End If
 
                                 End If
 
                             Next
 
-                            If qtyz > 0 And confirm Then
+                            If qtyLeft > 0 And confirm Then
                                 MessageBox.Show("There was an error Updating sold Items for Items with Expiry Dates." & vbNewLine & "This may be caused by trying to sell items that are not in stock.", "Error Updating Sales")
                             End If
 
@@ -965,13 +961,13 @@ Public Partial Class MoveOut
                                         xitem.ki = False
                                     End If
 
-                                    Dim unitz As String = con2.DataReader("base_unit").ToString
-                                    If unitz <> "" Then
-                                        xitem.populateUnits(xitem.ID, unitz, con2.DataReader("cp"), 0)
+                                    Dim baseUnit As String = con2.DataReader("base_unit").ToString
+                                    If baseUnit <> "" Then
+                                        xitem.populateUnits(xitem.ID, baseUnit, con2.DataReader("cp"), 0)
                                         If con.DataReader("unit").ToString <> "" Then
                                             xitem.unit.SelectedValue = con.DataReader("unit").ToString
                                         Else
-                                            xitem.unit.SelectedValue = unitz
+                                            xitem.unit.SelectedValue = baseUnit
                                         End If
                                         xitem.UnitSelectionChangeCommitted(Nothing, Nothing)
                                     End If

@@ -108,20 +108,20 @@ Public Class sale
             criteria &= " AND (id LIKE @" & z & " OR code LIKE @" & z & " OR i_name LIKE @" & z & " OR description LIKE @" & z & ")"
             args.Add("%" & tags(z) & "%")
         Next
-        Dim tag_dr As DataTable = QueryTable("SELECT id, i_name, " & PriceCol & " AS p, qoh FROM items WHERE " & If(IsPurchase, "item_type <> 2", "1=1") & criteria & " ORDER BY id, i_name LIMIT 50;", args.ToArray)
-        If tag_dr Is Nothing Then Return
+        Dim matches As DataTable = QueryTable("SELECT id, i_name, " & PriceCol & " AS p, qoh FROM items WHERE " & If(IsPurchase, "item_type <> 2", "1=1") & criteria & " ORDER BY id, i_name LIMIT 50;", args.ToArray)
+        If matches Is Nothing Then Return
         DG.Rows.Clear()
-        If tag_dr.Rows.Count > 0 Then
+        If matches.Rows.Count > 0 Then
             Dim itemHeight As Integer = 28
-            For i As Integer = 0 To tag_dr.Rows.Count - 1
-                DG.Rows.Add(tag_dr.Rows(i)("id"), tag_dr.Rows(i)("i_name"), tag_dr.Rows(i)("qoh"), Money(tag_dr.Rows(i)("p")))
+            For i As Integer = 0 To matches.Rows.Count - 1
+                DG.Rows.Add(matches.Rows(i)("id"), matches.Rows(i)("i_name"), matches.Rows(i)("qoh"), Money(matches.Rows(i)("p")))
                 DG.Rows(i).Height = itemHeight
             Next
-            If tag_dr.Rows.Count > 15 Then
+            If matches.Rows.Count > 15 Then
                 DG.Height = (15 * itemHeight)
                 DG.ScrollBars = ScrollBars.Vertical
             Else
-                DG.Height = (tag_dr.Rows.Count * itemHeight) + 4
+                DG.Height = (matches.Rows.Count * itemHeight) + 4
                 DG.ScrollBars = ScrollBars.None
             End If
             DG.Visible = True
@@ -249,13 +249,13 @@ Public Class sale
                 xitem.VDT = QueryTable("SELECT DISTINCT var_id, val_id, var_name, value FROM product_variant, product_variant_detail, variant_value, variant WHERE pv_id = product_variant_pv_id AND val_id = variant_value_val_id AND var_id = variant_var_id AND item_id = @0 ORDER BY var_id, val_id;", id)
             End If
 
-            Dim unitz As String = r("base_unit").ToString
-            If unitz <> "" Then
-                xitem.populateUnits(xitem.ID, unitz, price, xitem.min_price)
+            Dim baseUnit As String = r("base_unit").ToString
+            If baseUnit <> "" Then
+                xitem.populateUnits(xitem.ID, baseUnit, price, xitem.min_price)
                 If ln IsNot Nothing AndAlso ln("unit").ToString <> "" Then
                     xitem.unit.SelectedValue = ln("unit").ToString
                 ElseIf r("dup").ToString = "" Then
-                    xitem.unit.SelectedValue = unitz
+                    xitem.unit.SelectedValue = baseUnit
                 Else
                     xitem.unit.SelectedValue = r("dup").ToString
                 End If
@@ -438,10 +438,10 @@ Public Class sale
         Dim outward As Boolean = (Not IsPurchase) Xor itemz.returnItem
         Dim d As Decimal = If(outward, -itemz.Ext_qty, itemz.Ext_qty)
         If itemz.ki Then
-            Dim kildDT As New DataTable
-            LoadDatatable(kildDT, "kititem_items", "items_id=" & itemz.ID, "", "kititem_id, qty")
-            For Each k As DataRow In kildDT.Rows
-                StockChange(con, CInt(k(0)), d * xVal(k(1)))
+            Dim kitParts As New DataTable
+            LoadDatatable(kitParts, "kititem_items", "items_id=" & itemz.ID, "", "kititem_id, qty")
+            For Each part As DataRow In kitParts.Rows
+                StockChange(con, CInt(part(0)), d * xVal(part(1)))
             Next
         Else
             StockChange(con, itemz.ID, d)
@@ -457,12 +457,12 @@ Public Class sale
             Dim ord As String = "exp_date ASC"
             If itemz.button6.Text.Contains("-") Then ord = "exp_date = '" & Format(CDate(itemz.button6.Text), "yyyy-MM-dd") & "' DESC, " & ord
             LoadDatatable(fefo, "item_expiry", "qty > 0 AND item_id=" & itemz.ID & cond, ord, "*")
-            Dim qtyz As Decimal = itemz.Ext_qty
+            Dim qtyLeft As Decimal = itemz.Ext_qty
             For fe As Integer = 0 To fefo.Rows.Count - 1
-                If qtyz <= 0 Then Exit For
-                Dim take As Decimal = Math.Min(qtyz, xVal(fefo.Rows(fe)("qty")))
+                If qtyLeft <= 0 Then Exit For
+                Dim take As Decimal = Math.Min(qtyLeft, xVal(fefo.Rows(fe)("qty")))
                 ExecParams(con, "UPDATE item_expiry SET qty = qty - @0 WHERE trans_id = @1;", take, fefo.Rows(fe)("trans_id"))
-                qtyz -= take
+                qtyLeft -= take
             Next
         Else
             ExecParams(con, "UPDATE item_expiry SET qty = qty + @0 WHERE item_id = @1 ORDER BY exp_date DESC LIMIT 1;", itemz.Ext_qty, itemz.ID)
