@@ -1,4 +1,3 @@
-Imports Core
 Imports MySql.Data.MySqlClient
 Namespace POS5
 Public Class Select_Variant
@@ -37,7 +36,6 @@ Public Class Select_Variant
                 cn.InitializeCommand
                 cn.OpenConnection
                 cn.DataReader = cn.Command.ExecuteReader
-                Dim cc as integer = 0
                 if cn.DataReader.HasRows then
                     While cn.DataReader.Read = true
                         Dim Item As New variants.VariantClass
@@ -61,20 +59,19 @@ Public Class Select_Variant
     ''' query fails.
     ''' </summary>
     Public Function LoadVals(byVal varID as integer)
-        Dim temp As New List(Of variants.VariantClass)
+        Dim values As New List(Of variants.VariantClass)
         Using cn As New LNBase
             Try
                 cn.SQL = "SELECT * FROM variant_value WHERE variant_var_id="+varID.tostring+";"
                 cn.InitializeCommand
                 cn.OpenConnection
                 cn.DataReader = cn.Command.ExecuteReader
-                Dim cc as integer = 0
                 if cn.DataReader.HasRows then
                     While cn.DataReader.Read = true
                         Dim Item As New variants.VariantClass
                         Item.ID = cn.DataReader("val_id")
                         Item.nm = cn.DataReader("value").ToString
-                        temp.Add(Item)
+                        values.Add(Item)
                     End While
                 End If
                 cn.DataReader.Close
@@ -83,7 +80,7 @@ Public Class Select_Variant
                 messagebox.Show(ex.Message,"Error Loading transaction details")
             End Try
         End Using
-        return temp
+        return values
     End Function
 
     ''' <summary>
@@ -156,9 +153,9 @@ Public Class Select_Variant
     ''' Remembers the last cell under the mouse. The context menu handlers use it to find the row
     ''' that was right-clicked.
     ''' </summary>
-    Private pp as DataGridViewCellEventArgs
+    Private hoverCell as DataGridViewCellEventArgs
     Public Sub DataGridView1CellMouseEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
-        pp = e
+        hoverCell = e
     End Sub
 	
     Public Sub Button3Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -170,8 +167,8 @@ Public Class Select_Variant
 	
     Public Sub EditVariantValuesToolStripMenuItemClick(ByVal sender As Object, ByVal e As EventArgs)
         Dim fmr as New variant_values
-        fmr.varID = dataGridView1.Rows(pp.RowIndex).Cells(0).Value
-        fmr.label1.Text = dataGridView1.Rows(pp.RowIndex).Cells(2).Value
+        fmr.varID = dataGridView1.Rows(hoverCell.RowIndex).Cells(0).Value
+        fmr.label1.Text = dataGridView1.Rows(hoverCell.RowIndex).Cells(2).Value
         fmr.ShowDialog
         if fmr.OK = true then LoadFrm
         fmr.Dispose
@@ -180,8 +177,8 @@ Public Class Select_Variant
     Public Sub EditVariantToolStripMenuItemClick(ByVal sender As Object, ByVal e As EventArgs)
         Dim ff as new Add_Variant
         ff.Edit = True
-        ff.ID = dataGridView1.Rows(pp.RowIndex).Cells(0).Value
-        ff.textBox1.Text = dataGridView1.Rows(pp.RowIndex).Cells(2).Value
+        ff.ID = dataGridView1.Rows(hoverCell.RowIndex).Cells(0).Value
+        ff.textBox1.Text = dataGridView1.Rows(hoverCell.RowIndex).Cells(2).Value
         ff.ShowDialog
         if ff.OK = true then LoadFrm
         ff.Dispose()
@@ -189,11 +186,11 @@ Public Class Select_Variant
 
     ''' <summary>Deletes the variant under the mouse with its values, once confirmed.</summary>
     Public Sub DeleteVariantToolStripMenuItemClick(ByVal sender As Object, ByVal e As EventArgs)
-        If MsgBox("Are you sure you want to delete '" & dataGridView1.Rows(pp.RowIndex).Cells(2).Value & "' and its values?", MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Exit Sub
+        If MsgBox("Are you sure you want to delete '" & dataGridView1.Rows(hoverCell.RowIndex).Cells(2).Value & "' and its values?", MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Exit Sub
         Using cn As New LNBase
             Try
                 cn.SQL = "DELETE FROM variant_value WHERE variant_var_id=@1; DELETE FROM variant WHERE var_id=@1;"
-                cn.AddParameter("@1", MySqlDbType.Int32, 11, dataGridView1.Rows(pp.RowIndex).Cells(0).Value)
+                cn.AddParameter("@1", MySqlDbType.Int32, 11, dataGridView1.Rows(hoverCell.RowIndex).Cells(0).Value)
                 cn.OpenConnection()
                 cn.Command.ExecuteNonQuery()
                 cn.CloseConnection()
