@@ -137,8 +137,8 @@ Public Class OnlineClass
     End Sub
 
     Sub resetFlagging()
-        Dim tall As List(Of String) = getList($"SELECT TABLE_NAME FROM INFORMATION_SCHEMA.TABLES WHERE TABLE_SCHEMA = '{db}'")
-        For Each t In tall
+        Dim allTables As List(Of String) = getList($"SELECT TABLE_NAME FROM INFORMATION_SCHEMA.TABLES WHERE TABLE_SCHEMA = '{db}'")
+        For Each t In allTables
             DBSQL("ALTER TABLE " & t & " DROP COLUMN IF EXISTS upd;")
 
         Next
@@ -202,10 +202,10 @@ Public Class OnlineClass
 
             Dim triggerInsertName As String = table & "_before_insert"
             Dim triggerUpdateName As String = table & "_before_update"
-            Dim triggerDeletetName As String = table & "_after_delete"
+            Dim triggerDeleteName As String = table & "_after_delete"
 
             removeTrigger(triggerInsertName)
-            removeTrigger(triggerDeletetName)
+            removeTrigger(triggerDeleteName)
 
             Dim ls As List(Of String) = getList($"SELECT trigger_name FROM information_schema.triggers WHERE trigger_schema = DATABASE() AND event_object_table='{table}'")
             Dim errs As New StringBuilder
@@ -220,10 +220,10 @@ Public Class OnlineClass
                 MarkAllUpd(table)
             End If
 
-            If Not ls.Contains(triggerDeletetName & 2) Then
+            If Not ls.Contains(triggerDeleteName & 2) Then
                 Dim keys As String() = GetPrimaryKeys(table).ToArray()
                 If keys.Length > 0 Then
-                    query = CreateAfterDeleteTrigger(table, triggerDeletetName & 2, keys)
+                    query = CreateAfterDeleteTrigger(table, triggerDeleteName & 2, keys)
                     DBSQL(query)
                     MarkAllUpd(table)
                 End If
@@ -432,19 +432,19 @@ Public Class OnlineClass
         Dim hs As New Hashtable
         hs.Add("get_updated_tables", 1)
         Dim json_data As String = (New JSON).Encode(hs, 3, False)
-        Dim be As Object = QueryOnline(json_data, "", "json")
-        If be Is Nothing Then
+        Dim response As Object = QueryOnline(json_data, "", "json")
+        If response Is Nothing Then
             AddError("Unable to connect to server", $"Error getting updated online Tables")
         Else
 
-            If be("Result") = "OK" Then
+            If response("Result") = "OK" Then
                 strs = New List(Of String)
-                Dim lst As List(Of Object) = be("Rows")
+                Dim lst As List(Of Object) = response("Rows")
                 For i As Integer = 0 To lst.Count - 1
                     strs.Add(lst.Item(i).ToString)
                 Next
             Else
-                AddError(be("Message"), $"Error getting updated online Tables")
+                AddError(response("Message"), $"Error getting updated online Tables")
             End If
         End If
         Return strs
