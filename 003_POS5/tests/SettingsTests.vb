@@ -159,7 +159,7 @@ Public Class SettingsTests
         PosDb.Run("DELETE FROM security_items; DELETE FROM security_template; INSERT INTO role VALUES (2, 'Cashier');" &
                   "INSERT INTO security_items VALUES (1, 'Sales', 0), (7, 'Customers', 0);")
         ' a root user's Add Item (SecurityForm)
-        Dim sf As New SecurityForm With {.p = 1}
+        Dim sf As New SecurityForm With {.parentID = 1}
         sf.Save("Give discounts")
         Assert.Equal("1", Dlookup("parent", "security_items", "description = 'Give discounts'").ToString)
         Dim st As New SecurityTemplate()
@@ -167,8 +167,8 @@ Public Class SettingsTests
         Dim cb As ComboBox = CType(Ctl(st, "comboBox1"), ComboBox)
         cb.SelectedValue = 2
         st.LoadItems()
-        For Each it As securityItem In CType(Ctl(st, "sd"), Control).Controls
-            If it.si Then it.checkBox1.Checked = (it.id <> 7)
+        For Each it As securityItem In CType(Ctl(st, "details"), Control).Controls
+            If it.isItem Then it.checkBox1.Checked = (it.id <> 7)
         Next
         Using ans As New DialogAnswerer()
             st.Button1Click(Nothing, Nothing)

@@ -2,12 +2,12 @@ Imports MySql.Data.MySqlClient
 
 Namespace POS5
 ''' <summary>
-''' Adds a permission item under parent p (securityItem's "Add Item"), or renames item ID when edit
+''' Adds a permission item under parentID (securityItem's "Add Item"), or renames item ID when edit
 ''' is set ("Edit"); textBox1 holds the item's label. OK is True only after a save.
 ''' </summary>
 Public Class SecurityForm
     Public ID As Integer
-    Public p As Integer = 0
+    Public parentID As Integer = 0
     Public edit As Boolean = False
     Public OK As Boolean = False
     Public Sub New()
@@ -44,7 +44,7 @@ Public Class SecurityForm
         Close()
     End Sub
 
-    ''' <summary>Renames item ID, or adds a new item under p with the next number below 1000.</summary>
+    ''' <summary>Renames item ID, or adds a new item under parentID with the next number below 1000.</summary>
     Public Sub Save(ByVal description As String)
         Using cn As New LNBase
             If edit Then
@@ -55,7 +55,7 @@ Public Class SecurityForm
             cn.InitializeCommand()
             cn.AddParameter("@d", MySqlDbType.VarChar, 255, description)
             cn.AddParameter("@id", MySqlDbType.Int32, 0, ID)
-            cn.AddParameter("@p", MySqlDbType.Int32, 0, p)
+            cn.AddParameter("@p", MySqlDbType.Int32, 0, parentID)
             cn.OpenConnection()
             cn.Command.ExecuteNonQuery()
             cn.CloseConnection()

@@ -3,13 +3,13 @@ Imports MySql.Data.MySqlClient
 Namespace POS5
 Partial Public Class SecurityTemplate
 	Public RootAccess As Boolean = True
-	Private sd As New SecurityDetail()
+	Private details As New SecurityDetail()
 	Public Sub New()
 		' The Me.InitializeComponent call is required for Windows Forms designer support.
 		Me.InitializeComponent()
 	End Sub
 	Sub Button1Click(sender As Object, e As EventArgs)
-		Dim b As Boolean = False
+		Dim saved As Boolean = False
 		Try
 			Dim RoleId As Integer = 0
 			' SelectedValue holds the role id. The delete and all inserts share one transaction,
@@ -21,21 +21,21 @@ Partial Public Class SecurityTemplate
 					' A save replaces the role's whole set, and every listed item is written again
 					' as TRUE or FALSE.
 					MyDB.ExecuteTransaction( "DELETE FROM security_template WHERE roleid=" & RoleId )
-					For Each item As securityItem in sd.Controls
+					For Each item As securityItem in details.Controls
 						' Add Item rows carry no checkbox and are skipped.
-						If item.si Then
-							Dim v As String = "FALSE"
+						If item.isItem Then
+							Dim itemVal As String = "FALSE"
 							If item.checkBox1.Checked Then
-								v = "TRUE"
+								itemVal = "TRUE"
 							End If
-							MyDB.ExecuteTransaction("INSERT INTO security_template (roleid, itemid, itemval) VALUES(" & RoleId & ", " & item.id & ", " & v & ")")
+							MyDB.ExecuteTransaction("INSERT INTO security_template (roleid, itemid, itemval) VALUES(" & RoleId & ", " & item.id & ", " & itemVal & ")")
 							
 						End If
 					Next
 					
 					MyDB.CommitTransaction
 					' Set only after commit, so the success message never follows a rollback.
-					b = True
+					saved = True
 					
 				catch ex As Exception
 					MyDB.RollbackTransaction
@@ -45,7 +45,7 @@ Partial Public Class SecurityTemplate
 		Catch ex as Exception
 			Msgbox(ex.Message)
 		End Try
-		If b Then
+		If saved Then
 			MsgBox("Saved Successfully!")
 		End If
 	End Sub
@@ -53,7 +53,7 @@ Partial Public Class SecurityTemplate
 		LoadCombo( comboBox1, "role", "description", "roleid", -1, "", "", "", "")
 		' Assumes the role table returns at least one row.
 		comboBox1.SelectedIndex = 0
-		panel1.Controls.Add(sd)
+		panel1.Controls.Add(details)
 		LoadItems()
 		
 		Dim dt As New DataTable
@@ -73,7 +73,7 @@ Partial Public Class SecurityTemplate
 	End Sub
 	Sub LoadItems()
 		panel1.Visible = False
-		sd.Controls.Clear()
+		details.Controls.Clear()
 		Dim y As Integer = 10
 		Dim dt As New DataTable
 		LoadDataTable( dt, "security_items", "parent = 0 AND itemid < 1000", "", "*")
@@ -93,7 +93,7 @@ Partial Public Class SecurityTemplate
 			Else
 				si.checkBox1.Text = dt.Rows(i)(1).ToString
 			End If
-			si.pf = Me
+			si.templateForm = Me
 			si.id = CInt(dt.Rows(i)(0))
 			si.checkBox1.Checked = CheckVal(CInt(comboBox1.SelectedValue), si.id)
 			
@@ -102,23 +102,23 @@ Partial Public Class SecurityTemplate
 				si.checkBox1.Enabled = False
 			End If
 			
-			sd.Controls.Add(si)
+			details.Controls.Add(si)
 			si.Location = New System.Drawing.Point(10, y)
 			' Rows stack 3 pixels apart: with a height of 25, tops fall at 10, 38, 66.
 			y = y + si.Height + 3
 			
-			Dim dta As New DataTable
-			LoadDataTable( dta, "security_items", "parent = " & dt.Rows(i)(0) , "", "*")
-			For ii As Integer = 0 To dta.Rows.Count-1
+			Dim children As New DataTable
+			LoadDataTable( children, "security_items", "parent = " & dt.Rows(i)(0) , "", "*")
+			For ii As Integer = 0 To children.Rows.Count-1
 				si = New securityItem( , RootAccess)
 				If RootAccess Then
-					si.checkBox1.Text = dta.Rows(ii)(1).ToString & "(" & dta.Rows(ii)(0) & ")"
+					si.checkBox1.Text = children.Rows(ii)(1).ToString & "(" & children.Rows(ii)(0) & ")"
 				Else
-					si.checkBox1.Text = dta.Rows(ii)(1).ToString
+					si.checkBox1.Text = children.Rows(ii)(1).ToString
 				End If
-				si.pf = Me
-				si.p = CInt(dt.Rows(i)(0))
-				si.id = CInt(dta.Rows(ii)(0))
+				si.templateForm = Me
+				si.parentID = CInt(dt.Rows(i)(0))
+				si.id = CInt(children.Rows(ii)(0))
 				si.checkBox1.Checked = CheckVal(CInt(comboBox1.SelectedValue), si.id)
 				
 				If root Then
@@ -126,7 +126,7 @@ Partial Public Class SecurityTemplate
 					si.checkBox1.Enabled = False
 				End If
 				
-				sd.Controls.Add(si)
+				details.Controls.Add(si)
 				si.Location = New System.Drawing.Point(10, y)
 				' Sub-items sit 40 pixels further right and are 40 narrower, which keeps their
 				' right edge in line with the parent.
@@ -139,10 +139,10 @@ Partial Public Class SecurityTemplate
 			Next
 			If RootAccess Then
 				si = New securityItem(True)
-				si.pf = me
-				si.p = CInt(dt.Rows(i)(0))
+				si.templateForm = me
+				si.parentID = CInt(dt.Rows(i)(0))
 				
-				sd.Controls.Add(si)
+				details.Controls.Add(si)
 				si.Location = New System.Drawing.Point(50, y)
 				With si
 					.Width = .Width - 40
@@ -152,16 +152,16 @@ Partial Public Class SecurityTemplate
 		Next
 		If RootAccess Then
 			si = New securityItem(True)
-			si.pf = me
+			si.templateForm = me
 			
-			sd.Controls.Add(si)
+			details.Controls.Add(si)
 			si.Location = New System.Drawing.Point(10, y)
 			y += si.Height+3
 		End If
 		
 		
-		' sd must be as tall as its rows, or panel1's AutoScroll stops short of the last one.
-		sd.Height = y
+		' details must be as tall as its rows, or panel1's AutoScroll stops short of the last one.
+		details.Height = y
 		panel1.Visible = True
 	End Sub
 	''' <summary>

@@ -1,12 +1,12 @@
 Namespace POS5
 Public Partial Class securityItem
 	Public id As Integer
-	Public p As Integer = 0
-	Public pf As SecurityTemplate
+	Public parentID As Integer = 0
+	Public templateForm As SecurityTemplate
 	''' <summary>
 	''' False only on Add Item rows; SecurityTemplate saves just the rows where this is True.
 	''' </summary>
-	Public si As Boolean = True
+	Public isItem As Boolean = True
 	''' <summary>
 	''' adding builds an Add Item row with no checkbox and no Edit link.
 	''' </summary>
@@ -14,7 +14,7 @@ Public Partial Class securityItem
 		' The Me.InitializeComponent call is required for Windows Forms designer support.
 		Me.InitializeComponent()
 		If adding Then
-			si = False
+			isItem = False
 			checkBox1.Visible = False
 			linkLabel2.Visible = False
 			linkLabel1.Location = New system.drawing.Point(10, 3)
@@ -28,12 +28,12 @@ Public Partial Class securityItem
 	End Sub
 	Sub LinkLabel1LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)
 		Dim sf As new SecurityForm()
-		sf.p = p
+		sf.parentID = parentID
 		sf.ShowDialog()
 		If sf.OK Then
-			' pf must be set before any link is clicked; an OK dialog rebuilds the whole list
+			' templateForm must be set before any link is clicked; an OK dialog rebuilds the whole list
 			' through it.
-			pf.LoadItems()
+			templateForm.LoadItems()
 		End If
 		sf.Dispose()
 	End Sub
@@ -42,10 +42,10 @@ Public Partial Class securityItem
 		sf.edit = True
 		sf.ID = id
 		sf.textBox1.Text = checkbox1.Text
-		sf.p = p
+		sf.parentID = parentID
 		sf.ShowDialog()
 		If sf.OK Then
-			pf.LoadItems
+			templateForm.LoadItems
 		End If
 		sf.Dispose()
 	End Sub
