@@ -31,7 +31,7 @@ Public Class sitem
 	Public Discount As Decimal = 0
 	Public profit As Decimal = 0
     Public CheckQty As Boolean = True
-	Dim TDT As New DataTable
+	Dim unitTable As New DataTable
     Dim ExpDT As New DataTable
 	Private unitID As Integer = -1
 	Public qoh As Decimal = 0
@@ -76,15 +76,15 @@ Public Class sitem
 		button7.Enabled = False
 	End Sub
 	Sub Button1Click(sender As Object, e As EventArgs) Handles button1.Click
-		Dim cafrim As New confirm("Are you sure you want to remove the item from the list?")
-		cafrim.button1.Text = "Yes"
-		cafrim.button2.Text = "No"
-		ShowPlexiglass(cafrim, mForm)
+		Dim cnf As New confirm("Are you sure you want to remove the item from the list?")
+		cnf.button1.Text = "Yes"
+		cnf.button2.Text = "No"
+		ShowPlexiglass(cnf, mForm)
 		' The line is removed only after the cashier confirms.
-		if cafrim.Ok Then
+		if cnf.Ok Then
 			Me.Parent.Controls.Remove(Me)
 		End If
-		cafrim.Dispose()
+		cnf.Dispose()
 	End Sub
 	Sub SitemEnter(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Enter
 		' Expanding to full height triggers SizeChanged, which swaps the unit combo back in.
@@ -174,15 +174,15 @@ Public Class sitem
     ''' </summary>
     Sub UPEnter(ByVal sender As Object, ByVal e As EventArgs) Handles UP.Enter
         Try
-            Dim up1 = xVal(UP.Text)
-            If up1 < min_price And saleItem Then
+            Dim price = xVal(UP.Text)
+            If price < min_price And saleItem Then
                 MsgBox("Unit Price for this Item is " + Money(min_price) + " " + vbNewLine + "You are not Allowed to enter a smaller price.")
-                up1 = min_price
+                price = min_price
             End If
-            If up1 = 0 Then
+            If price = 0 Then
                 UP.Text = ""
             Else
-                UP.Text = up1
+                UP.Text = price
             End If
         Catch ex As Exception
 
@@ -225,22 +225,22 @@ Public Class sitem
     Public Sub populateUnits(ByVal Iid As Integer, ByVal bu As String, ByVal up As Decimal, Optional ByVal min_up As Decimal = 0)
         ' Row 0 is always the base unit at 1 per unit, with the given price as both the sale and
         ' cost price. The rows that follow come from the prices table, sorted by qty.
-        TDT.Columns.Add("id")
-        TDT.Columns.Add("unit")
-        TDT.Columns.Add("qty")
-        TDT.Columns.Add("price")
-        TDT.Columns.Add("cprice")
-        TDT.Columns.Add("min_price")
-        TDT.Rows.Clear()
+        unitTable.Columns.Add("id")
+        unitTable.Columns.Add("unit")
+        unitTable.Columns.Add("qty")
+        unitTable.Columns.Add("price")
+        unitTable.Columns.Add("cprice")
+        unitTable.Columns.Add("min_price")
+        unitTable.Rows.Clear()
         ' When there is no base unit, the combo is bound to a table with no rows.
         If Val(bu) > 0 Then
-            TDT.Rows.Add()
-            TDT.Rows(0)(0) = bu
-            TDT.Rows(0)(1) = Dlookup("unit", "units", "id=" & Val(bu))
-            TDT.Rows(0)(2) = 1
-            TDT.Rows(0)(3) = up
-            TDT.Rows(0)(4) = up
-            TDT.Rows(0)(5) = min_up
+            unitTable.Rows.Add()
+            unitTable.Rows(0)(0) = bu
+            unitTable.Rows(0)(1) = Dlookup("unit", "units", "id=" & Val(bu))
+            unitTable.Rows(0)(2) = 1
+            unitTable.Rows(0)(3) = up
+            unitTable.Rows(0)(4) = up
+            unitTable.Rows(0)(5) = min_up
             Using db As New LNBase
             With db
                 Try
@@ -252,13 +252,13 @@ Public Class sitem
                     Dim i As Integer = 1
                     If .DataReader.HasRows Then
                         Do While .DataReader.Read
-                            TDT.Rows.Add()
-                            TDT.Rows(i)(0) = .DataReader(0)
-                            TDT.Rows(i)(1) = .DataReader(1)
-                            TDT.Rows(i)(2) = .DataReader(2)
-                            TDT.Rows(i)(3) = .DataReader(3)
-                            TDT.Rows(i)(4) = .DataReader(4)
-                            TDT.Rows(i)(5) = .DataReader(5)
+                            unitTable.Rows.Add()
+                            unitTable.Rows(i)(0) = .DataReader(0)
+                            unitTable.Rows(i)(1) = .DataReader(1)
+                            unitTable.Rows(i)(2) = .DataReader(2)
+                            unitTable.Rows(i)(3) = .DataReader(3)
+                            unitTable.Rows(i)(4) = .DataReader(4)
+                            unitTable.Rows(i)(5) = .DataReader(5)
                             i += 1
                         Loop
                     End If
@@ -270,7 +270,7 @@ Public Class sitem
             End With
             End Using
         End If
-        unit.DataSource = TDT
+        unit.DataSource = unitTable
         unit.ValueMember = "id"
         unit.DisplayMember = "unit"
 
@@ -340,16 +340,16 @@ Public Class sitem
 	''' </summary>
 	Private Sub Exp_Click(sender As Object, e As EventArgs)
         Try
-            Dim xqoh = qoh
-            Dim tsr As ToolStripItem = sender
-            Dim dqoh As Decimal = tsr.Tag
-            If xVal(qty.Text) * qty_per_unit > dqoh And saleItem And CheckQty Then
+            Dim oldQoh = qoh
+            Dim batch As ToolStripItem = sender
+            Dim batchQoh As Decimal = batch.Tag
+            If xVal(qty.Text) * qty_per_unit > batchQoh And saleItem And CheckQty Then
                 QAlert(description.Text + " With the selected Expiry dates are either out of stock or Expired.")
-                qoh = xqoh
+                qoh = oldQoh
             Else
-                qoh = dqoh
-                button6.Text = tsr.Text
-                tsr.Select()
+                qoh = batchQoh
+                button6.Text = batch.Text
+                batch.Select()
             End If
             QuatityOnHand.Text = qoh
         Catch ex As Exception
@@ -369,10 +369,10 @@ Public Class sitem
 	''' set, the stock check is skipped.
 	''' </summary>
 	Sub UnitSelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles unit.SelectionChangeCommitted
-		For i As Integer = 0 To TDT.Rows.Count - 1
-			If TDT.Rows(i)(0) = unit.SelectedValue Then
+		For i As Integer = 0 To unitTable.Rows.Count - 1
+			If unitTable.Rows(i)(0) = unit.SelectedValue Then
 				If CheckQty And Not ki And saleItem Then
-					If qoh < TDT.Rows(i)(2) Then
+					If qoh < unitTable.Rows(i)(2) Then
                         unit.SelectedIndex = selectedUnit
                         QAlert(description.Text + " is NOT enough for the selected unit.")
 						Exit For
@@ -382,15 +382,15 @@ Public Class sitem
 				Else
 					selectedUnit = unit.SelectedIndex
 				End If
-                qty_per_unit = TDT.Rows(i)(2)
-                min_price = TDT.Rows(i)(5)
+                qty_per_unit = unitTable.Rows(i)(2)
+                min_price = unitTable.Rows(i)(5)
                 ' Sale items take the selling price column and other items take the cprice column.
                 If saleItem Then
-                    StandardUnitPrice = TDT.Rows(i)(3)
-                    UP.Text = Money(TDT.Rows(i)(3))
+                    StandardUnitPrice = unitTable.Rows(i)(3)
+                    UP.Text = Money(unitTable.Rows(i)(3))
                 Else
-                    StandardUnitPrice = TDT.Rows(i)(4)
-                    UP.Text = Money(TDT.Rows(i)(4))
+                    StandardUnitPrice = unitTable.Rows(i)(4)
+                    UP.Text = Money(unitTable.Rows(i)(4))
                 End If
                 Exit For
 			End If
