@@ -341,10 +341,10 @@ Partial Public Class settings
 
     End Sub
 
-#Region "Settings jobs (issue 10)"
+#Region "Settings pages"
     ' The account link row under the mouse (set by CellMouseEnter), the employee in the editor
     ' (0 = a new one) and the period of the activity log.
-    Private pp4 As DataGridViewCellMouseEventArgs
+    Private hoverLink As DataGridViewCellMouseEventArgs
     Private empEditID As Integer = 0
     Private dt1 As Date = Date.MinValue, dt2 As Date = Date.MaxValue
 
@@ -530,7 +530,7 @@ Partial Public Class settings
     Private Sub Button3Click(sender As Object, e As EventArgs) Handles button3.Click
         If designID = 0 Then Exit Sub
         If Not Confirmed("Delete the design """ & listBox1.Text & """?") Then Exit Sub
-        If RunQuery("DELETE FROM report_designs WHERE id = " & CInt(designID) & ";", True) Then LoadDesigns()
+        If RunQuery("DELETE FROM report_designs WHERE id = " & designID & ";", True) Then LoadDesigns()
     End Sub
 
     ''' <summary>df's Save: replaces the design being edited; a new one is saved as.</summary>
@@ -849,7 +849,7 @@ Partial Public Class settings
     ''' <summary>The store locations of an employee (multistore).</summary>
     Public Shared Function EmployeeLocations(ByVal empid As Integer) As List(Of Integer)
         Dim l As New List(Of Integer)
-        For Each r As DataRow In getDatatable("SELECT locid FROM employee_locations WHERE empid = " & CInt(empid) & ";").Rows
+        For Each r As DataRow In getDatatable("SELECT locid FROM employee_locations WHERE empid = " & empid & ";").Rows
             l.Add(CInt(r(0)))
         Next
         Return l
@@ -857,9 +857,9 @@ Partial Public Class settings
 
     Public Shared Sub SaveEmployeeLocations(ByVal empid As Integer, ByVal locs As List(Of Integer))
         Dim sqls As New List(Of String)
-        sqls.Add("DELETE FROM employee_locations WHERE empid = " & CInt(empid) & ";")
+        sqls.Add("DELETE FROM employee_locations WHERE empid = " & empid & ";")
         For Each l As Integer In locs
-            sqls.Add("INSERT INTO employee_locations (empid, locid) VALUES (" & CInt(empid) & ", " & CInt(l) & ");")
+            sqls.Add("INSERT INTO employee_locations (empid, locid) VALUES (" & empid & ", " & l & ");")
         Next
         DBSQL(sqls)
     End Sub
@@ -867,7 +867,7 @@ Partial Public Class settings
     ''' <summary>Deletes an employee; False (nothing deleted) for the signed-in one and the administrator (id 1).</summary>
     Public Shared Function DeleteEmployee(ByVal id As Integer) As Boolean
         If id = EmpID OrElse id = 1 Then Return False
-        DBSQL(New List(Of String) From {"DELETE FROM employee_locations WHERE empid = " & CInt(id) & ";", "DELETE FROM employee WHERE id = " & CInt(id) & ";"})
+        DBSQL(New List(Of String) From {"DELETE FROM employee_locations WHERE empid = " & id & ";", "DELETE FROM employee WHERE id = " & id & ";"})
         AuditLog("Deleted employee " & id)
         Return True
     End Function
@@ -1138,13 +1138,13 @@ Partial Public Class settings
     End Sub
 
     Private Sub DataGridView4CellMouseEnter(sender As Object, e As DataGridViewCellEventArgs) Handles dataGridView4.CellMouseEnter
-        pp4 = New DataGridViewCellMouseEventArgs(e.ColumnIndex, e.RowIndex, 0, 0, New MouseEventArgs(MouseButtons.None, 0, 0, 0, 0))
+        hoverLink = New DataGridViewCellMouseEventArgs(e.ColumnIndex, e.RowIndex, 0, 0, New MouseEventArgs(MouseButtons.None, 0, 0, 0, 0))
         If e.RowIndex >= 0 Then dataGridView4.CurrentCell = dataGridView4.Rows(e.RowIndex).Cells(1)
     End Sub
 
     Private Sub EditAccountLinkToolStripMenuItemClick(sender As Object, e As EventArgs) Handles editAccountLinkToolStripMenuItem.Click
-        If pp4 Is Nothing OrElse pp4.RowIndex < 0 OrElse comboBox6.SelectedValue Is Nothing Then Exit Sub
-        Dim row As DataGridViewRow = dataGridView4.Rows(pp4.RowIndex)
+        If hoverLink Is Nothing OrElse hoverLink.RowIndex < 0 OrElse comboBox6.SelectedValue Is Nothing Then Exit Sub
+        Dim row As DataGridViewRow = dataGridView4.Rows(hoverLink.RowIndex)
         Dim code As String = Ask("Account Code", row.Cells(1).Value.ToString, row.Cells(3).Value.ToString)
         If code Is Nothing Then Exit Sub
         Try
