@@ -77,7 +77,7 @@ Public Module SaveSettings
 
     End Function
     ''' <summary>
-    ''' Changes only the in-memory row; nothing is written until h or SaveSettingz saves. The
+    ''' Changes only the in-memory row; nothing is written until WriteSettings or SaveSettingz saves. The
     ''' "settings" table must already exist.
     ''' </summary>
     Public Sub SetSetting(ByVal key As String, ByVal Val As String)
@@ -97,7 +97,7 @@ Public Module SaveSettings
     ''' Writes the in-memory settings to the main file and, when createcopy is True, overwrites the
     ''' backup with it.
     ''' </summary>
-    Public Sub h(Optional ByVal createcopy As Boolean = False)
+    Public Sub WriteSettings(Optional ByVal createcopy As Boolean = False)
         Try
             SetDir()
             saveData(Filename)
@@ -137,15 +137,15 @@ Public Module SaveSettings
     ''' Writes nothing without a settings row, so an empty file never replaces the current one.
     ''' </summary>
     Private Sub saveData(ByVal fn As String)
-        Dim val As Boolean = True
+        Dim hasRow As Boolean = True
         If _ds.Tables.Count = 0 Then
-            val = False
+            hasRow = False
         Else
             If _ds.Tables("settings").Rows.Count = 0 Then
-                val = False
+                hasRow = False
             End If
         End If
-        If Not val Then Return
+        If Not hasRow Then Return
         _ds.WriteXml(fn)
         _ds.AcceptChanges()
 
@@ -180,7 +180,7 @@ Public Module SaveSettings
         SaveSettings.SetSetting("pwd", DB_Module.pwd)
         SaveSettings.SetSetting("db", DB_Module.db)
         SaveSettings.SetSetting("lang", DB_Module.AppLanguage)
-        SaveSettings.h(True)
+        SaveSettings.WriteSettings(True)
     End Sub
     Public Sub ReadDBParameters()
         DB_Module.server = SaveSettings.GetSetting("server")

@@ -10,14 +10,14 @@ Public Partial Class pagination
     Public page As Integer = 1
     Public pages As Integer = 1
     Public myParent As Object
-    Private tx As Integer = 0
+    Private totalCount As Integer = 0
     ''' <summary>
     ''' Shows "cnt of total" using the total stored by Paginate, and selects page cpage; an index
     ''' outside the picker's items is swallowed.
     ''' </summary>
     Public Sub ItemsCount(ByVal cnt As Integer, ByVal cpage As Integer)
         Try
-            label1.Text = cnt & " of " & tx
+            label1.Text = cnt & " of " & totalCount
             comboBox1.SelectedIndex = cpage - 1
         Catch ex As Exception
 
@@ -38,7 +38,7 @@ Public Partial Class pagination
 
         Try
             label1.Text = "of " & total
-            tx = total
+            totalCount = total
             If total > ItemsPerPage Then
                 Me.Visible = True
             Else
