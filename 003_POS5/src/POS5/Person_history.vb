@@ -25,48 +25,48 @@ Public Class Person_history
             dateTimePicker1.Enabled = True
             dateTimePicker2.Enabled = True
         Else
-            Dim temp As Date
+            Dim periodStart As Date
 
-            temp = Date.Now
+            periodStart = Date.Now
             ' Presets keep the current time of day, but the query reads only the date part of each
             ' picker.
             Select Case CInt(comboBox7.SelectedValue)
                 Case 2
-                    dateTimePicker1.Value = temp
-                    dateTimePicker2.Value = temp
+                    dateTimePicker1.Value = periodStart
+                    dateTimePicker2.Value = periodStart
                 Case 3 'yesterday
-                    temp = temp.AddDays(-1)
-                    dateTimePicker1.Value = temp
-                    dateTimePicker2.Value = temp
+                    periodStart = periodStart.AddDays(-1)
+                    dateTimePicker1.Value = periodStart
+                    dateTimePicker2.Value = periodStart
                 Case 4 'this week
                     ' DayOfWeek counts Sunday as 0, so Sunday becomes 7 to make Monday the first
                     ' day of the week. On a Wednesday, doW is 3 and AddDays(-2) gives Monday.
-                    Dim doW As Integer = temp.DayOfWeek
+                    Dim doW As Integer = periodStart.DayOfWeek
                     If doW = DayOfWeek.Sunday Then doW = 7 'shift the start of the week to monday
-                    temp = temp.AddDays((-(doW) + 1))
-                    dateTimePicker1.Value = temp
-                    dateTimePicker2.Value = temp.AddDays(6)
+                    periodStart = periodStart.AddDays((-(doW) + 1))
+                    dateTimePicker1.Value = periodStart
+                    dateTimePicker2.Value = periodStart.AddDays(6)
                 Case 5 'last week
-                    Dim doW As Integer = temp.DayOfWeek
+                    Dim doW As Integer = periodStart.DayOfWeek
                     If doW = DayOfWeek.Sunday Then doW = 7 'shift the start of the week to monday
-                    temp = temp.AddDays((-(doW) + 1) - 7)
-                    dateTimePicker1.Value = temp
-                    dateTimePicker2.Value = temp.AddDays(6)
+                    periodStart = periodStart.AddDays((-(doW) + 1) - 7)
+                    dateTimePicker1.Value = periodStart
+                    dateTimePicker2.Value = periodStart.AddDays(6)
                 Case 6 'this month
-                    temp = temp.AddDays(-(temp.Day - 1))
-                    dateTimePicker1.Value = temp
-                    dateTimePicker2.Value = temp.AddDays(Date.DaysInMonth(temp.Year, temp.Month) - 1)
+                    periodStart = periodStart.AddDays(-(periodStart.Day - 1))
+                    dateTimePicker1.Value = periodStart
+                    dateTimePicker2.Value = periodStart.AddDays(Date.DaysInMonth(periodStart.Year, periodStart.Month) - 1)
                 Case 7 'last month
                     ' Stepping back by Day lands on the last day of the previous month, and the
                     ' next line moves to its first day. For example, 15 March becomes 28 or 29
                     ' February, then 1 February.
-                    temp = temp.AddDays(-temp.Day)
-                    temp = temp.AddDays(-(temp.Day - 1))
-                    dateTimePicker1.Value = temp
-                    dateTimePicker2.Value = temp.AddDays(Date.DaysInMonth(temp.Year, temp.Month) - 1)
+                    periodStart = periodStart.AddDays(-periodStart.Day)
+                    periodStart = periodStart.AddDays(-(periodStart.Day - 1))
+                    dateTimePicker1.Value = periodStart
+                    dateTimePicker2.Value = periodStart.AddDays(Date.DaysInMonth(periodStart.Year, periodStart.Month) - 1)
                 Case 8 'this year
-                    dateTimePicker1.Value = New Date(temp.Year, 1, 1)
-                    dateTimePicker2.Value = New Date(temp.Year, 12, 31)
+                    dateTimePicker1.Value = New Date(periodStart.Year, 1, 1)
+                    dateTimePicker2.Value = New Date(periodStart.Year, 12, 31)
             End Select
             dateTimePicker1.Enabled = False
             dateTimePicker2.Enabled = False
@@ -83,17 +83,17 @@ Public Class Person_history
             Try
                 ' One ID is matched both as supplier in purchase_orders and as customer in
                 ' sales_orders. Held orders are left out.
-                Dim p As String = "SELECT id, trans_type, `date`, total, amt_paid, to_acct FROM purchase_orders " & _
+                Dim purchasesSql As String = "SELECT id, trans_type, `date`, total, amt_paid, to_acct FROM purchase_orders " & _
                         "WHERE supp_id=" & ID & " AND held = false " & _
                         "AND `date`>='" & Format(dateTimePicker1.Value, "yyyy-MM-dd 00:00:00") & "' " & _
                         "AND `date`<='" & Format(dateTimePicker2.Value, "yyyy-MM-dd 23:59:59") & "'"
-                Dim s As String = "SELECT id, trans_type, `date`, total, amt_paid, to_acct FROM sales_orders " & _
+                Dim salesSql As String = "SELECT id, trans_type, `date`, total, amt_paid, to_acct FROM sales_orders " & _
                         "WHERE cust_id=" & ID & " AND held = false " & _
                         "AND `date`>='" & Format(dateTimePicker1.Value, "yyyy-MM-dd 00:00:00") & "' " & _
                         "AND `date`<='" & Format(dateTimePicker2.Value, "yyyy-MM-dd 23:59:59") & "'"
 
                 ' The ORDER BY sorts the combined result, newest first.
-                DB.SQL = p & " UNION ALL " & s _
+                DB.SQL = purchasesSql & " UNION ALL " & salesSql _
                     & " ORDER BY `date` DESC;"
                 DB.InitializeCommand()
                 DB.OpenConnection()
@@ -140,17 +140,17 @@ Public Class Person_history
     ''' This is the last cell the mouse entered, so View Detail opens that row, not the selected
     ''' one.
     ''' </summary>
-    Dim pp As DataGridViewCellEventArgs
+    Dim hoverCell As DataGridViewCellEventArgs
     Sub ViewDetailToolStripMenuItemClick(ByVal sender As Object, ByVal e As EventArgs)
         Dim f As New SaleHistory
-        f.ID = dataGridView1.Rows(pp.RowIndex).Cells(0).Value
-        f.transType = dataGridView1.Rows(pp.RowIndex).Cells(1).Value
+        f.ID = dataGridView1.Rows(hoverCell.RowIndex).Cells(0).Value
+        f.transType = dataGridView1.Rows(hoverCell.RowIndex).Cells(1).Value
         f.ShowDialog()
         f.Dispose()
     End Sub
 
     Sub DataGridView1CellMouseEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
-        pp = e
+        hoverCell = e
     End Sub
 
     Sub DateTimePicker1ValueChanged(ByVal sender As Object, ByVal e As EventArgs)

@@ -7,7 +7,7 @@ Public Class Savevarients
     Public ProdVar As Integer = 0
     Public itemID As Integer = 0
 
-    Dim lbs As New List(Of Label)
+    Dim typeLabels As New List(Of Label)
     Dim combList As New List(Of ComboBox)
     Sub New(D As DataTable, itemName As String)
 
@@ -20,48 +20,48 @@ Public Class Savevarients
         label1.Visible = False
         comboBox1.Visible = False
 
-        Dim tabl As New List(Of DataTable)
+        Dim valueTables As New List(Of DataTable)
         Dim i As Integer = -1
         Dim row As Integer = 0
-        Dim pv As Integer = 0
+        Dim typeID As Integer = 0
         ' Rows must arrive grouped by column 0 (variant type id), which must be non-zero; each
         ' change of that value starts a new label, drop-down and table. Column 1 is the value id,
         ' 2 the type name, 3 the value text.
         For r = 0 To D.Rows.Count - 1 Step 1
-            If D.Rows(r)(0) <> pv Then
+            If D.Rows(r)(0) <> typeID Then
 
                 i += 1
                 row = 0
-                pv = D.Rows(r)(0)
+                typeID = D.Rows(r)(0)
                 Dim nTab As New DataTable
                 nTab.Columns.Add("id")
                 nTab.Columns.Add("value")
-                tabl.Add(nTab)
-                lbs.Add(New Label)
+                valueTables.Add(nTab)
+                typeLabels.Add(New Label)
                 combList.Add(New ComboBox)
-                lbs(i).Text = D.Rows(r)(2).ToString
+                typeLabels(i).Text = D.Rows(r)(2).ToString
 
             End If
-            tabl(i).Rows.Add()
-            tabl(i).Rows(row)(0) = D.Rows(r)(1)
-            tabl(i).Rows(row)(1) = D.Rows(r)(3)
+            valueTables(i).Rows.Add()
+            valueTables(i).Rows(row)(0) = D.Rows(r)(1)
+            valueTables(i).Rows(row)(1) = D.Rows(r)(3)
             row += 1
         Next
 
         Dim left As Integer = 19
-        For i = 0 To tabl.Count - 1 Step 1
+        For i = 0 To valueTables.Count - 1 Step 1
             'add label for variant
-            lbs(i).Location = New Point(left, 14)
-            lbs(i).Size = New Size(100, 24)
-            lbs(i).AutoEllipsis = True
-            panel1.Controls.Add(lbs(i))
+            typeLabels(i).Location = New Point(left, 14)
+            typeLabels(i).Size = New Size(100, 24)
+            typeLabels(i).AutoEllipsis = True
+            panel1.Controls.Add(typeLabels(i))
 
             'add combobox for variant
             combList(i).Location = New Point(left, 41)
             combList(i).Font = New Font("Microsoft Sans Serif", 14)
             combList(i).DropDownStyle = ComboBoxStyle.DropDownList
             combList(i).Width = 100
-            Dim dwview As New DataView(tabl(i))
+            Dim dwview As New DataView(valueTables(i))
             Dim dwColumns() As String = {"id", "value"}
             ' Distinct rows only, so a repeated id/value pair shows once.
             combList(i).DataSource = dwview.ToTable(True, dwColumns)
@@ -106,7 +106,7 @@ Public Class Savevarients
         For i = 0 To combList.Count - 1 Step 1
             If combList(i).SelectedIndex < 0 Then
                 isOk = False
-                MsgBox("Please Select " + lbs(i).Text)
+                MsgBox("Please Select " + typeLabels(i).Text)
                 Exit For
             Else
                 If i > 0 Then

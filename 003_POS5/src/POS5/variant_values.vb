@@ -20,7 +20,7 @@ Public Partial Class variant_values
     ''' <summary>
     ''' Last data cell the mouse entered; Edit and Delete act on its RowIndex.
     ''' </summary>
-    Private pp As DataGridViewCellEventArgs = Nothing
+    Private hoverCell As DataGridViewCellEventArgs = Nothing
     ''' <summary>
     ''' Saved values removed with Delete Value; Save deletes them.
     ''' </summary>
@@ -104,7 +104,7 @@ Public Partial Class variant_values
     End Sub
 
     Private Sub DeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DeToolStripMenuItem.Click
-        Dim ln As Integer = pp.RowIndex
+        Dim ln As Integer = hoverCell.RowIndex
         If MsgBox("Are you sure you want to remove '" & dataGridView1.Rows(ln).Cells(1).Value & "' from the list?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
             If dataGridView1.Rows(ln).Cells(0).Value > 0 Then deleted.Add(dataGridView1.Rows(ln).Cells(0).Value)
             dataGridView1.Rows.RemoveAt(ln)
@@ -112,8 +112,8 @@ Public Partial Class variant_values
     End Sub
 
     Private Sub dataGridView1_CellMouseEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dataGridView1.CellMouseEnter
-        ' The header row has index -1, so pp only ever holds a data row.
-        If e.RowIndex >= 0 Then pp = e
+        ' The header row has index -1, so hoverCell only ever holds a data row.
+        If e.RowIndex >= 0 Then hoverCell = e
     End Sub
 
     Private Sub NewValueToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NewValueToolStripMenuItem.Click, NewValueToolStripMenuItem1.Click
@@ -133,7 +133,7 @@ Public Partial Class variant_values
     Private Sub EditValueToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EditValueToolStripMenuItem.Click
         ' Mono's right click leaves the current cell in edit, whose end would write its old text back.
         dataGridView1.EndEdit()
-        Dim ln As Integer = pp.RowIndex
+        Dim ln As Integer = hoverCell.RowIndex
         Dim ed As New AddVariantValue
         ed.value = dataGridView1.Rows(ln).Cells(1).Value
         ed.ShowDialog()
