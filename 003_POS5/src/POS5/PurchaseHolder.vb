@@ -8,7 +8,7 @@ Public Class PurchaseHolder
     Public _purchase As New purchase
     Public _held As New HeldSales
     Public _MoveOut As New MoveOut(False)
-    Private pg As Integer = 1 'current page
+    Private currentPage As Integer = 1
 
     Public Sub New()
 
@@ -40,14 +40,14 @@ Public Class PurchaseHolder
 
     ''' <summary>Hides the page buttons while the purchase has lines.</summary>
     Public Sub ShowMenu(Optional ByVal hidebtn As Boolean = False)
-        button1.Visible = Not hidebtn And pg <> 3
-        button3.Visible = Not hidebtn And pg <> 4
-        button4.Visible = Not hidebtn And pg <> 1
-        button5.Visible = Not hidebtn And pg <> 5 And SecurityVal(28)
+        button1.Visible = Not hidebtn And currentPage <> 3
+        button3.Visible = Not hidebtn And currentPage <> 4
+        button4.Visible = Not hidebtn And currentPage <> 1
+        button5.Visible = Not hidebtn And currentPage <> 5 And SecurityVal(28)
     End Sub
 
     Public Sub Switch(ByVal page As Integer, Optional ByVal id As Integer = -1, Optional ByVal move As Boolean = False)
-        pg = page
+        currentPage = page
         _MoveOut.Visible = (page = 5)
         Select Case page
             Case 1

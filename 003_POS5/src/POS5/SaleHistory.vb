@@ -18,13 +18,13 @@ Public Class SaleHistory
 
     Public Sub LoadDetail()
         Dim purchase As Boolean = LCase(transType) = "purchase"
-        Dim o As DataTable = QueryTable("SELECT `date`, total, amt_paid, to_acct FROM " & If(purchase, "purchase_orders", "sales_orders") & " WHERE id = @0;", ID)
-        If o IsNot Nothing AndAlso o.Rows.Count > 0 Then
-            label1.Text = transType & " #" & ID & "   " & Format(o.Rows(0)("date"), "yyyy-MM-dd HH:mm") & "   Total " & Money(o.Rows(0)("total")) & "   Paid " & Money(o.Rows(0)("amt_paid")) & "   Tax " & Money(o.Rows(0)("to_acct"))
+        Dim header As DataTable = QueryTable("SELECT `date`, total, amt_paid, to_acct FROM " & If(purchase, "purchase_orders", "sales_orders") & " WHERE id = @0;", ID)
+        If header IsNot Nothing AndAlso header.Rows.Count > 0 Then
+            label1.Text = transType & " #" & ID & "   " & Format(header.Rows(0)("date"), "yyyy-MM-dd HH:mm") & "   Total " & Money(header.Rows(0)("total")) & "   Paid " & Money(header.Rows(0)("amt_paid")) & "   Tax " & Money(header.Rows(0)("to_acct"))
         End If
-        Dim t As DataTable = QueryTable("SELECT l.description, l.qty, u.unit, l." & If(purchase, "cp", "up") & " AS price, l.amount FROM " & If(purchase, "purchases", "sales") & " l LEFT JOIN units u ON u.id = l.unit WHERE l.rec_id = @0 ORDER BY l.id;", ID)
-        If t Is Nothing Then t = New DataTable
-        Rows = t
+        Dim lines As DataTable = QueryTable("SELECT l.description, l.qty, u.unit, l." & If(purchase, "cp", "up") & " AS price, l.amount FROM " & If(purchase, "purchases", "sales") & " l LEFT JOIN units u ON u.id = l.unit WHERE l.rec_id = @0 ORDER BY l.id;", ID)
+        If lines Is Nothing Then lines = New DataTable
+        Rows = lines
         dataGridView1.DataSource = Rows
     End Sub
 

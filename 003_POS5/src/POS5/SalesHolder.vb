@@ -8,8 +8,8 @@ Public Partial Class SalesHolder
     ''' <summary>
     ''' Starts at 1 to match _sale, the only view not hidden in the constructor.
     ''' </summary>
-    Private pg As Integer = 1 'current page
-    Private mv As Boolean = False
+    Private currentPage As Integer = 1
+    Private isMove As Boolean = False
 
 	Public Sub New()
 		
@@ -63,7 +63,7 @@ Public Partial Class SalesHolder
             button4.Visible = SecurityVal(28)
             ' Hides the button for the page already shown: page 2 hides Sale Lines, page 3 hides
             ' Sales Receipts, page 5 hides Move Outs.
-            Select Case pg
+            Select Case currentPage
                 Case 2
                     button3.Visible = False
                 Case 3
@@ -109,10 +109,10 @@ Public Partial Class SalesHolder
 	 End Sub
 
      Public Sub Switch(ByVal page As Integer, Optional ByVal id As Integer = -1, Optional ByVal move As Boolean = False)
-         ' Set before the views change because ShowMenu and the parent-change handler read pg.
-         ' Page 6 or an unknown page keeps the current view but still updates pg.
-         pg = page
-         mv = move
+         ' Set before the views change because ShowMenu and the parent-change handler read currentPage.
+         ' Page 6 or an unknown page keeps the current view but still updates currentPage.
+         currentPage = page
+         isMove = move
          Select Case page
              Case 1 'single sale
                  _allsale.Visible = False
@@ -202,12 +202,12 @@ Public Partial Class SalesHolder
     Sub SalesHolderParentChanged(sender As Object, e As EventArgs)
         If Parent Is Nothing Then
             ' Only the single-sale page reacts to being detached or reattached.
-            If pg = 1 Then
+            If currentPage = 1 Then
                 _sale.HideCtrl()
             End If
         Else
 
-            If pg = 1 Then
+            If currentPage = 1 Then
                 _sale.timerx.Enabled = True
             End If
         End If
