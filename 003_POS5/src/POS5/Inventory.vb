@@ -128,12 +128,12 @@ Public Class Inventory
         For Each r As DataRow In dt.Rows
             Dim v As New variants.VariantClass
             v.ID = CInt(r("var_id"))
-            v.nm = r("var_name").ToString
+            v.Name = r("var_name").ToString
             v.Values = New List(Of variants.VariantClass)
             For Each vr As DataRow In getDatatable("SELECT val_id, value FROM variant_value WHERE variant_var_id=" & v.ID & " ORDER BY val_id").Rows
                 Dim x As New variants.VariantClass
                 x.ID = CInt(vr("val_id"))
-                x.nm = vr("value").ToString
+                x.Name = vr("value").ToString
                 v.Values.Add(x)
             Next
             sel.Add(v)
@@ -148,9 +148,9 @@ Public Class Inventory
             chip.Tag = v
             Dim vals As New List(Of String)
             For Each x As variants.VariantClass In v.Values
-                vals.Add(x.nm)
+                vals.Add(x.Name)
             Next
-            chip.NameLabel.Text = v.nm & ": " & String.Join(", ", vals)
+            chip.NameLabel.Text = v.Name & ": " & String.Join(", ", vals)
             chip.CloseBtn.Visible = True
             flowLayoutPanel1.Controls.Add(chip)
         Next
@@ -201,7 +201,7 @@ Public Class Inventory
             Dim names As New List(Of String)
             For Each x As variants.VariantClass In c
                 ids.Add(x.ID)
-                names.Add(x.nm)
+                names.Add(x.Name)
             Next
             ids.Sort()
             Dim key As String = String.Join(",", ids)

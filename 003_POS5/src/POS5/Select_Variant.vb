@@ -40,7 +40,7 @@ Public Class Select_Variant
                     While cn.DataReader.Read = true
                         Dim Item As New variants.VariantClass
                         Item.ID = cn.DataReader("var_id")
-                        Item.nm = cn.DataReader("var_name").ToString
+                        Item.Name = cn.DataReader("var_name").ToString
                         Item.Values = LoadVals(Item.ID)
                         Items.Add(Item)
                     End While
@@ -70,7 +70,7 @@ Public Class Select_Variant
                     While cn.DataReader.Read = true
                         Dim Item As New variants.VariantClass
                         Item.ID = cn.DataReader("val_id")
-                        Item.nm = cn.DataReader("value").ToString
+                        Item.Name = cn.DataReader("value").ToString
                         values.Add(Item)
                     End While
                 End If
@@ -102,14 +102,14 @@ Public Class Select_Variant
                         End If
                     Next
                 End If
-                dataGridView1.Rows(i).Cells(2).Value = Items(i).nm
+                dataGridView1.Rows(i).Cells(2).Value = Items(i).Name
                 ' Joins the value names, for example S, M and L become "S, M, L".
                 dim vals as String = ""
                 for r = 0 to Items(i).Values.Count - 1
                     If r =0 Then
-                       vals = Items(i).Values(r).nm
+                       vals = Items(i).Values(r).Name
                     else
-	                   vals = vals+", "+Items(i).Values(r).nm
+	                   vals = vals+", "+Items(i).Values(r).Name
                     end if
                 Next
                 dataGridView1.Rows(i).Cells(3).Value = vals

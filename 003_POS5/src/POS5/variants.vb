@@ -6,7 +6,7 @@ Public Class variants
     ''' </summary>
     Public Class VariantClass
         Public ID As Integer
-        Public nm As String
+        Public Name As String
         Public Values As List(Of VariantClass)
     End Class
 End Class
