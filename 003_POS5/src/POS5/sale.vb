@@ -343,23 +343,23 @@ Public Class sale
     ''' </summary>
     Public Sub LoadRec(ByVal id As Integer)
         NewSale()
-        Dim o As DataTable = QueryTable("SELECT * FROM " & OrderTable & " WHERE id = @0;", id)
-        If o Is Nothing OrElse o.Rows.Count = 0 Then Return
-        Dim held As Boolean = CBool(o.Rows(0)("held"))
+        Dim header As DataTable = QueryTable("SELECT * FROM " & OrderTable & " WHERE id = @0;", id)
+        If header Is Nothing OrElse header.Rows.Count = 0 Then Return
+        Dim held As Boolean = CBool(header.Rows(0)("held"))
         ViewOnly = Not held
         Try
-            If o.Rows(0)(ContactCol) Is DBNull.Value Then
+            If header.Rows(0)(ContactCol) Is DBNull.Value Then
                 If comboBox1.Items.Count > 0 Then comboBox1.SelectedIndex = 0
             Else
-                comboBox1.SelectedValue = CInt(o.Rows(0)(ContactCol))
+                comboBox1.SelectedValue = CInt(header.Rows(0)(ContactCol))
             End If
         Catch ex As Exception
         End Try
         Dim lines As DataTable = QueryTable("SELECT *, " & PriceCol & " AS p FROM " & LineTable & " WHERE rec_id = @0 ORDER BY id;", id)
         If lines Is Nothing Then Return
         For Each ln As DataRow In lines.Rows
-            Dim it As DataTable = QueryTable("SELECT * FROM items WHERE id = @0;", ln("items_id"))
-            If it IsNot Nothing AndAlso it.Rows.Count > 0 Then AddLine(it.Rows(0), ln)
+            Dim item As DataTable = QueryTable("SELECT * FROM items WHERE id = @0;", ln("items_id"))
+            If item IsNot Nothing AndAlso item.Rows.Count > 0 Then AddLine(item.Rows(0), ln)
         Next
         recID = id
         textBox1.Enabled = held
@@ -518,12 +518,12 @@ Public Class sale
 
     Sub Button4Click(ByVal sender As Object, ByVal e As EventArgs) Handles button4.Click
         If panel1.Controls.Count > 0 And Not ViewOnly Then
-            Dim con As New confirm("Are you sure you want to discard the List?")
-            con.button1.Text = "Yes"
-            con.button2.Text = "No"
-            ShowPlexiglass(con, mForm)
-            Dim ok As Boolean = con.Ok
-            con.Dispose()
+            Dim cnf As New confirm("Are you sure you want to discard the List?")
+            cnf.button1.Text = "Yes"
+            cnf.button2.Text = "No"
+            ShowPlexiglass(cnf, mForm)
+            Dim ok As Boolean = cnf.Ok
+            cnf.Dispose()
             If Not ok Then Return
         End If
         NewSale()
