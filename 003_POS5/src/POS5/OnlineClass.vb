@@ -293,8 +293,8 @@ Public Class OnlineClass
             If pieceAdded > 0 Then
                 comma = ", "
             End If
-            Dim ppT As String = " ,'{1}""{0}"":""', OLD.{0}, '""'"
-            keyJsonPieces.Append(String.Format(ppT, keyCol, comma))
+            Dim pieceFormat As String = " ,'{1}""{0}"":""', OLD.{0}, '""'"
+            keyJsonPieces.Append(String.Format(pieceFormat, keyCol, comma))
             pieceAdded += 1
 
         Next
@@ -409,12 +409,12 @@ Public Class OnlineClass
                 AddError("Unable to connect to server", $"Error synchronizing deletes by uploads")
             Else
                 If ob("Result") = "OK" Then
-                    Dim l As New List(Of String)
+                    Dim clears As New List(Of String)
                     For i As Integer = 0 To del.Rows.Count - 1
-                        l.Add($"UPDATE deleted SET upd = 0, skip_trigger = 1 WHERE id={del.Rows(i).Item("id")};")
+                        clears.Add($"UPDATE deleted SET upd = 0, skip_trigger = 1 WHERE id={del.Rows(i).Item("id")};")
 
                     Next
-                    DBSQL(l)
+                    DBSQL(clears)
                 Else
                     AddError(ob("Message"), $"Error synchronizing deletes by uploads")
 
@@ -523,7 +523,7 @@ Public Class OnlineClass
                         Dim kvs As New List(Of String)
                         Dim s_kvs As New List(Of String)
                         Dim s_values As New List(Of String)
-                        Dim tb2 As New Hashtable
+                        Dim rowKeys As New Hashtable
                         For Each k As String In row.Keys
 
                             If k <> "tcode" Then
@@ -548,11 +548,11 @@ Public Class OnlineClass
                             End If
 
                             If keys.Contains(k) Then
-                                tb2.Add(k, row(k))
+                                rowKeys.Add(k, row(k))
 
                             End If
                         Next
-                        kvss.Add(tb2)
+                        kvss.Add(rowKeys)
                         For j As Integer = 0 To s_kvs.Count - 1
                             If keys.Contains(s_kvs(j)) Then Continue For
 
