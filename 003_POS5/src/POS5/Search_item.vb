@@ -106,27 +106,27 @@ Public Partial Class Search_item
 					If search = "" Then
 						LN.SQL = "SELECT * FROM items LIMIT " & (page - 1) * DB_Module.ItemsPerPage & ", " & DB_Module.ItemsPerPage & ";"
 					Else
-						Dim WHERE As String = ""
-						WHERE = " WHERE lcase(id) Like '%" & search & "%'"
-						WHERE &= " Or lcase(i_name) Like '%" & search & "%'"
-						WHERE &= " Or lcase(description) Like '%" & search & "%'"
-						WHERE &= " Or lcase(code) Like '%" & search & "%'"
-						WHERE &= " LIMIT " & (page - 1) * DB_Module.ItemsPerPage & ", " & DB_Module.ItemsPerPage
-						LN.SQL = "SELECT * FROM items" & WHERE
+						Dim whereClause As String = ""
+						whereClause = " WHERE lcase(id) Like '%" & search & "%'"
+						whereClause &= " Or lcase(i_name) Like '%" & search & "%'"
+						whereClause &= " Or lcase(description) Like '%" & search & "%'"
+						whereClause &= " Or lcase(code) Like '%" & search & "%'"
+						whereClause &= " LIMIT " & (page - 1) * DB_Module.ItemsPerPage & ", " & DB_Module.ItemsPerPage
+						LN.SQL = "SELECT * FROM items" & whereClause
 					End If
 				Else
 					If search = "" Then
 						LN.SQL = "SELECT * FROM items WHERE item_type < 2 LIMIT " & (page - 1) * DB_Module.ItemsPerPage & ", " & DB_Module.ItemsPerPage & ";"
 					Else
-						Dim WHERE As String = ""
+						Dim whereClause As String = ""
 						' The parentheses keep the item_type filter applied to every LIKE
 						' alternative, not just the first one.
-						WHERE = " WHERE item_type < 2 AND (lcase(id) Like '%" & search & "%'"
-						WHERE &= " Or lcase(i_name) Like '%" & search & "%'"
-						WHERE &= " Or lcase(description) Like '%" & search & "%'"
-						WHERE &= " Or lcase(code) Like '%" & search & "%')"
-						WHERE &= " LIMIT " & (page - 1) * DB_Module.ItemsPerPage & ", " & DB_Module.ItemsPerPage
-						LN.SQL = "SELECT * FROM items" & WHERE
+						whereClause = " WHERE item_type < 2 AND (lcase(id) Like '%" & search & "%'"
+						whereClause &= " Or lcase(i_name) Like '%" & search & "%'"
+						whereClause &= " Or lcase(description) Like '%" & search & "%'"
+						whereClause &= " Or lcase(code) Like '%" & search & "%')"
+						whereClause &= " LIMIT " & (page - 1) * DB_Module.ItemsPerPage & ", " & DB_Module.ItemsPerPage
+						LN.SQL = "SELECT * FROM items" & whereClause
 					End If
 				End If
 				
