@@ -61,7 +61,7 @@ Partial Public Class settings
     Dim edit As Boolean = False
     Private designID As Integer = 0
 
-    Dim _ldx As Boolean = True
+    Dim _loading As Boolean = True
 
     Dim complete As Boolean = False
     Dim file As String = ""
@@ -369,7 +369,7 @@ Partial Public Class settings
             MessageBox.Show(ex.Message, "Error Loading Settings")
         End Try
         ' the receipt texts are written as typed from now on
-        _ldx = False
+        _loading = False
     End Sub
 
     Private Sub DotNetBarTabcontrol1Selected(sender As Object, e As TabControlEventArgs) Handles dotNetBarTabcontrol1.Selected
@@ -690,7 +690,7 @@ Partial Public Class settings
 
     ' The receipt's header and footer are kept as they are typed.
     Private Sub ReceiptTextChanged(sender As Object, e As EventArgs) Handles textBox1.TextChanged, textBox2.TextChanged
-        If _ldx Then Exit Sub
+        If _loading Then Exit Sub
         Try
             PutSetting(If(sender Is textBox1, 10, 11), CType(sender, TextBox).Text)
         Catch ex As Exception
