@@ -83,29 +83,29 @@ Public Class PrintReport
         End If
 
     End Sub
-    Private Sub Grouping(ByVal i As Integer, ByVal DT As DataTable)
-        Dim d, maxx, r As Integer
-        maxx = rpt.sections.Count - 1
-        If rpt.sections(i).SectionType = Section.SectionTypeEnum.detail_Section Then
+    Private Sub Grouping(ByVal secIdx As Integer, ByVal DT As DataTable)
+        Dim rowIdx, lastSec, colIdx As Integer
+        lastSec = rpt.sections.Count - 1
+        If rpt.sections(secIdx).SectionType = Section.SectionTypeEnum.detail_Section Then
 
             Try
                 Dim DT1 As DataTable
-                If Trim(rpt.sections(i).SortOn) <> "" Then
+                If Trim(rpt.sections(secIdx).SortOn) <> "" Then
                     Dim DV As New DataView(DT)
-                    DV.Sort = rpt.sections(i).SortOn & " " & rpt.sections(i).SortBy.ToString()
+                    DV.Sort = rpt.sections(secIdx).SortOn & " " & rpt.sections(secIdx).SortBy.ToString()
                     DT1 = DV.ToTable
                 Else
                     DT1 = DT
                 End If
 
-                For d = 0 To DT1.Rows.Count - 1
-                    Dim l As New LineData(i)
+                For rowIdx = 0 To DT1.Rows.Count - 1
+                    Dim detailLine As New LineData(secIdx)
                     ' Each detail row gets its own one-row table; Clone copies only the schema,
                     ' and ImportRow adds the single row.
-                    Dim dtt As DataTable = DT1.Clone
-                    dtt.ImportRow(DT1.Rows(d))
-                    l.DT = dtt
-                    LineList.Add(l)
+                    Dim rowTable As DataTable = DT1.Clone
+                    rowTable.ImportRow(DT1.Rows(rowIdx))
+                    detailLine.DT = rowTable
+                    LineList.Add(detailLine)
                 Next
 
             Catch ex As Exception
@@ -116,68 +116,68 @@ Public Class PrintReport
 
 
             Try
-                If Trim(rpt.sections(i).GrpOn) = "" Then
+                If Trim(rpt.sections(secIdx).GrpOn) = "" Then
                     MessageBox.Show("Group variable is empty", "Group Error")
                     Return
                 End If
-                Dim dvo As New DataView(DT.Copy)
-                If rpt.sections(i).SortOn <> "" Then
-                    dvo.Sort = rpt.sections(i).SortOn & " " & rpt.sections(i).SortBy.ToString()
+                Dim sortedView As New DataView(DT.Copy)
+                If rpt.sections(secIdx).SortOn <> "" Then
+                    sortedView.Sort = rpt.sections(secIdx).SortOn & " " & rpt.sections(secIdx).SortBy.ToString()
                 End If
-                Dim sp() As String = Trim(rpt.sections(i).GrpOn).Split(",")
+                Dim groupCols() As String = Trim(rpt.sections(secIdx).GrpOn).Split(",")
                 ' ToTable(True, ...) yields one row per distinct combination of the group columns,
                 ' in the view's sort order; each row becomes one group.
-                Dim GrpDT As DataTable = dvo.ToTable(True, sp)
-                For d = 0 To GrpDT.Rows.Count - 1
-                    Dim DVa As New DataView(DT)
-                    Dim ff As String = ""
-                    For r = 0 To sp.Length - 1
-                        Dim n As String = sp(r).ToString()
+                Dim GrpDT As DataTable = sortedView.ToTable(True, groupCols)
+                For rowIdx = 0 To GrpDT.Rows.Count - 1
+                    Dim groupView As New DataView(DT)
+                    Dim rowFilter As String = ""
+                    For colIdx = 0 To groupCols.Length - 1
+                        Dim colName As String = groupCols(colIdx).ToString()
                         Dim typeName As String
 
-                        typeName = DT.Columns(n).DataType.ToString
+                        typeName = DT.Columns(colName).DataType.ToString
                         ' DataType.ToString gives a name such as "System.String"; removing its
                         ' first 7 characters ("System.") leaves "String", whose first two letters
                         ' pick the filter syntax below.
                         typeName = Replace(typeName, typeName.Substring(0, 7), "")
 
-                        If ff.Length > 2 Then
-                            ff = ff & " AND "
+                        If rowFilter.Length > 2 Then
+                            rowFilter = rowFilter & " AND "
                         End If
 
                         ' A null group value matches only with IS NULL.
-                        Select Case If(IsDBNull(GrpDT.Rows(d)(n)), "null", LCase(typeName.Substring(0, 2)))
+                        Select Case If(IsDBNull(GrpDT.Rows(rowIdx)(colName)), "null", LCase(typeName.Substring(0, 2)))
                             Case "null"
-                                ff = ff & n & " IS NULL"
+                                rowFilter = rowFilter & colName & " IS NULL"
                             Case "st"
                                 ' Single quotes are doubled so that a value containing a quote
                                 ' stays a valid RowFilter string literal.
-                                ff = ff & n & "='" & GrpDT.Rows(d)(n).ToString().Replace("'", "''") & "'"
+                                rowFilter = rowFilter & colName & "='" & GrpDT.Rows(rowIdx)(colName).ToString().Replace("'", "''") & "'"
                             Case "da"
                                 ' RowFilter reads dates and numbers in the invariant culture.
-                                ff = ff & n & "=#" & Convert.ToString(GrpDT.Rows(d)(n), Globalization.CultureInfo.InvariantCulture) & "#"
+                                rowFilter = rowFilter & colName & "=#" & Convert.ToString(GrpDT.Rows(rowIdx)(colName), Globalization.CultureInfo.InvariantCulture) & "#"
                             Case Else
-                                ff = ff & n & "=" & Convert.ToString(GrpDT.Rows(d)(n), Globalization.CultureInfo.InvariantCulture) & ""
+                                rowFilter = rowFilter & colName & "=" & Convert.ToString(GrpDT.Rows(rowIdx)(colName), Globalization.CultureInfo.InvariantCulture) & ""
                         End Select
                     Next
 
-                    DVa.RowFilter = ff
+                    groupView.RowFilter = rowFilter
 
-                    Dim DT1 As DataTable = DVa.ToTable
-                    Dim lg As New LineData(i)
-                    lg.DT = DT1
-                    LineList.Add(lg)
+                    Dim DT1 As DataTable = groupView.ToTable
+                    Dim groupLine As New LineData(secIdx)
+                    groupLine.DT = DT1
+                    LineList.Add(groupLine)
 
                     ' Recurse into the next inner section with only this group's rows, so nested
                     ' groups and detail lines land between this header and its footer.
-                    Grouping(i + 1, DT1)
+                    Grouping(secIdx + 1, DT1)
 
-                    ' Sections are laid out symmetrically, so the footer matching group header i
-                    ' sits at index maxx - i. For example, with 7 sections (0..6), group 2 closes
+                    ' Sections are laid out symmetrically, so the footer matching group header secIdx
+                    ' sits at index lastSec - secIdx. For example, with 7 sections (0..6), group 2 closes
                     ' with section 4.
-                    lg = New LineData(maxx - i)
-                    lg.DT = DT1
-                    LineList.Add(lg)
+                    groupLine = New LineData(lastSec - secIdx)
+                    groupLine.DT = DT1
+                    LineList.Add(groupLine)
                 Next
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "Error Rendering Group Section")
@@ -197,87 +197,87 @@ Public Class PrintReport
             DT = GetData(rpt)
         End If
 
-        Dim maxx As Integer = rpt.sections.Count - 1
+        Dim lastSec As Integer = rpt.sections.Count - 1
         LineList.Clear()
-        Dim l As New LineData(0)
-        l.DT = DT
-        LineList.Add(l)
-        ' Grouping starts at index 2. Sections 0 and maxx are added directly as the first and last
+        Dim ld As New LineData(0)
+        ld.DT = DT
+        LineList.Add(ld)
+        ' Grouping starts at index 2. Sections 0 and lastSec are added directly as the first and last
         ' lines.
-        If maxx > 2 Then
+        If lastSec > 2 Then
             Grouping(2, DT)
         End If
-        l = New LineData(maxx)
-        l.DT = DT
-        LineList.Add(l)
+        ld = New LineData(lastSec)
+        ld.DT = DT
+        LineList.Add(ld)
 
         page = 0
         Dim StartID As Integer = 0
         ' Dry run of the PrintPage layout to count pages, so Pages is known before the first page
-        ' is drawn. Each pass of this loop is one page, and jmp starts the next one.
+        ' is drawn. Each pass of this loop is one page, and nextPage starts the next one.
         While True
             page += 1
             Dim coor, coorX, top, bottom As Integer
-            Dim ss As Integer
-            Dim j As Integer = rpt.Margin.Top
+            Dim secIdx As Integer
+            Dim y As Integer = rpt.Margin.Top
             coorX = rpt.Margin.Left
 
             top = 0
             bottom = rpt.h
             bottom -= rpt.Margin.Bottom
 
-            ss = 0
-            For ss = 0 To maxx
-                If rpt.sections(ss).SectionType = Section.SectionTypeEnum.Footer And rpt.sections(ss).IsVisible Then
+            secIdx = 0
+            For secIdx = 0 To lastSec
+                If rpt.sections(secIdx).SectionType = Section.SectionTypeEnum.Footer And rpt.sections(secIdx).IsVisible Then
                     ' Footer-type sections after the middle are drawn at the bottom of every page;
                     ' those before it take space at the top.
-                    If ss > maxx / 2 Then
-                        bottom -= rpt.sections(ss).h
+                    If secIdx > lastSec / 2 Then
+                        bottom -= rpt.sections(secIdx).h
                     Else
-                        j += rpt.sections(ss).h
+                        y += rpt.sections(secIdx).h
                     End If
                 End If
             Next
 
-            ' The detail section sits in the middle of the section list. For example, maxx = 4
+            ' The detail section sits in the middle of the section list. For example, lastSec = 4
             ' gives section 2.
-            ss = maxx / 2
+            secIdx = lastSec / 2
 
-            If rpt.sections(ss).SectionType = Section.SectionTypeEnum.detail_Section Then
+            If rpt.sections(secIdx).SectionType = Section.SectionTypeEnum.detail_Section Then
                 Dim rows As Integer = 0
 
-                Dim n As Integer = StartID
-                While n < LineList.Count
-                    Dim ltd As LineData = LineList(n)
+                Dim lineIdx As Integer = StartID
+                While lineIdx < LineList.Count
+                    Dim ltd As LineData = LineList(lineIdx)
                     If rpt.sections(ltd.SecID).IsVisible Then
                         ' A line that does not fit in the remaining body height starts the next
                         ' page at this line.
-                        If j + rpt.sections(ltd.SecID).h > bottom Then
-                            StartID = n
-                            GoTo jmp
+                        If y + rpt.sections(ltd.SecID).h > bottom Then
+                            StartID = lineIdx
+                            GoTo nextPage
                         End If
                         ' _rows > 0 caps the number of detail lines per page; 0 means no cap. As
                         ' in PrintPage, the detail line past the cap starts the next page.
                         If rpt.sections(ltd.SecID).SectionType = Section.SectionTypeEnum.detail_Section Then rows += 1
                         If rows > 0 Then
-                            If rpt.sections(ss)._rows > 0 Then
-                                If rpt.sections(ss)._rows < rows Then
-                                    StartID = n
-                                    GoTo jmp
+                            If rpt.sections(secIdx)._rows > 0 Then
+                                If rpt.sections(secIdx)._rows < rows Then
+                                    StartID = lineIdx
+                                    GoTo nextPage
                                 End If
                             End If
                         End If
 
 
-                        j += rpt.sections(ltd.SecID).h
-                        StartID = n + 1
+                        y += rpt.sections(ltd.SecID).h
+                        StartID = lineIdx + 1
                     End If
-                    n += 1
+                    lineIdx += 1
                 End While
 
             End If
             Exit While
-jmp:
+nextPage:
         End While
         Pages = page
         page = 0
@@ -293,15 +293,15 @@ jmp:
     Dim copy As Integer = 0
     Private Sub PrintDocument_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
 
-EndOfInit:
+nextCopy:
         Dim g As Graphics = e.Graphics
         g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
         g.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
 
-        Dim i, coor, coorX, top, bottom, maxx As Integer
+        Dim i, coor, coorX, top, bottom, lastSec As Integer
         page += 1
         RaiseEvent StartPrint(g, e, page)
-        Dim ss As Integer
+        Dim secIdx As Integer
 
         Try
             RawDT = DT
@@ -315,158 +315,158 @@ EndOfInit:
             End If
             top += rpt.Margin.Top
             coorX = rpt.Margin.Left
-            maxx = rpt.sections.Count - 1
+            lastSec = rpt.sections.Count - 1
             bottom = h
             bottom += py
             bottom -= rpt.Margin.Bottom
 
-            ss = 0
-            For ss = 0 To maxx
-                If rpt.sections(ss).SectionType = Section.SectionTypeEnum.Footer And rpt.sections(ss).IsVisible Then
-                    If ss > maxx / 2 Then
-                        bottom -= rpt.sections(ss).h
-                        PrintSection(g, ss, coorX, bottom, rpt, GetBrush(rpt.sections(ss).BC_color, New Rectangle(coorX, bottom, rpt.w, rpt.sections(ss).h)), DT, 0, page, Pages, False, 0, False)
+            secIdx = 0
+            For secIdx = 0 To lastSec
+                If rpt.sections(secIdx).SectionType = Section.SectionTypeEnum.Footer And rpt.sections(secIdx).IsVisible Then
+                    If secIdx > lastSec / 2 Then
+                        bottom -= rpt.sections(secIdx).h
+                        PrintSection(g, secIdx, coorX, bottom, rpt, GetBrush(rpt.sections(secIdx).BC_color, New Rectangle(coorX, bottom, rpt.w, rpt.sections(secIdx).h)), DT, 0, page, Pages, False, 0, False)
                     Else
-                        PrintSection(g, ss, coorX, top, rpt, GetBrush(rpt.sections(ss).BC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(ss).h)), DT, 0, page, Pages, False, 0, False)
-                        top += rpt.sections(ss).h
+                        PrintSection(g, secIdx, coorX, top, rpt, GetBrush(rpt.sections(secIdx).BC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(secIdx).h)), DT, 0, page, Pages, False, 0, False)
+                        top += rpt.sections(secIdx).h
                     End If
                 End If
             Next
-            ss = maxx / 2
-            If rpt.sections(ss).SectionType = Section.SectionTypeEnum.detail_Section Then
+            secIdx = lastSec / 2
+            If rpt.sections(secIdx).SectionType = Section.SectionTypeEnum.detail_Section Then
 
-                Dim i1 As Integer
-                For i1 = CurID To LineList.Count - 1
+                Dim lineNo As Integer
+                For lineNo = CurID To LineList.Count - 1
 
                     ' With auto height, each remaining line is measured against its own data.
                     ' Otherwise the section's fixed height is used.
-                    If rpt.sections(ss)._autoheight Then
-                        LineList(i1).h = PrintSectionH(g, LineList(i1).SecID, 0, 0, rpt, LineList(i1).DT, 0, page, Pages, LineList(i1).NullSection)
+                    If rpt.sections(secIdx)._autoheight Then
+                        LineList(lineNo).h = PrintSectionH(g, LineList(lineNo).SecID, 0, 0, rpt, LineList(lineNo).DT, 0, page, Pages, LineList(lineNo).NullSection)
                     Else
-                        LineList(i1).h = rpt.sections(LineList(i1).SecID).h
+                        LineList(lineNo).h = rpt.sections(LineList(lineNo).SecID).h
                     End If
 
                 Next
 
                 Dim t As Integer = top
-                Dim t1 As Integer
-                Dim t0, h1, h1s As Integer
-                Dim ha, ha1 As Boolean
-                Dim r, s As Integer
+                Dim shadeLine As Integer
+                Dim lineTop, shadeH, shadeTop As Integer
+                Dim noDetailYet, outsideRun As Boolean
+                Dim row, s As Integer
                 ' Before drawing rows, this measures the span of the first run of detail lines on
                 ' this page, padded to _rows rows when Fill_detail is set, so PrintVshade can draw
                 ' behind them.
-                If rpt.sections(ss).vshade Then
-                    ha = True
-                    ha1 = True
-                    t0 = top
-                    h1s = top
+                If rpt.sections(secIdx).vshade Then
+                    noDetailYet = True
+                    outsideRun = True
+                    lineTop = top
+                    shadeTop = top
                     s = top
-                    h1 = 0
-                    r = 0
-                    For t1 = CurID To LineList.Count - 1
+                    shadeH = 0
+                    row = 0
+                    For shadeLine = CurID To LineList.Count - 1
 
-                        Dim ltd As LineData = LineList(t1)
+                        Dim ltd As LineData = LineList(shadeLine)
                         If rpt.sections(ltd.SecID).SectionType = Section.SectionTypeEnum.detail_Section Then
 
-                            h1 += ltd.h
-                            r += 1
+                            shadeH += ltd.h
+                            row += 1
 
                         End If
-                        If rpt.sections(ltd.SecID).SectionType = Section.SectionTypeEnum.detail_Section And ha Then
+                        If rpt.sections(ltd.SecID).SectionType = Section.SectionTypeEnum.detail_Section And noDetailYet Then
 
-                            h1s = t0
-                            ha = False
-                            ha1 = False
+                            shadeTop = lineTop
+                            noDetailYet = False
+                            outsideRun = False
 
                         End If
 
-                        If Not rpt.sections(ltd.SecID).SectionType = Section.SectionTypeEnum.detail_Section And Not ha1 Then
+                        If Not rpt.sections(ltd.SecID).SectionType = Section.SectionTypeEnum.detail_Section And Not outsideRun Then
 
-                            If rpt.sections(ss).Fill_detail Then
-                                If rpt.sections(ss)._rows > 0 Then
-                                    If r < rpt.sections(ss)._rows Then
-                                        h1 += (rpt.sections(ss)._rows - r) * rpt.sections(ss).h
-                                        r = rpt.sections(ss)._rows
+                            If rpt.sections(secIdx).Fill_detail Then
+                                If rpt.sections(secIdx)._rows > 0 Then
+                                    If row < rpt.sections(secIdx)._rows Then
+                                        shadeH += (rpt.sections(secIdx)._rows - row) * rpt.sections(secIdx).h
+                                        row = rpt.sections(secIdx)._rows
                                     End If
                                 End If
                             End If
-                            s = t0
-                            ha1 = True
+                            s = lineTop
+                            outsideRun = True
                             Exit For
                         Else
-                            If r > 0 And rpt.sections(ss)._rows > 0 Then
-                                If r >= rpt.sections(ss)._rows Then
+                            If row > 0 And rpt.sections(secIdx)._rows > 0 Then
+                                If row >= rpt.sections(secIdx)._rows Then
                                     Exit For
                                 End If
                             End If
 
                         End If
-                        t0 += ltd.h
+                        lineTop += ltd.h
 
 
                     Next
 
                     ' If the page has no detail line, the shaded area defaults to _rows rows of
                     ' the detail height.
-                    If h1 = 0 Then
-                        h1 = rpt.sections(ss)._rows * rpt.sections(ss).h
-                        h1s = t0
+                    If shadeH = 0 Then
+                        shadeH = rpt.sections(secIdx)._rows * rpt.sections(secIdx).h
+                        shadeTop = lineTop
                     End If
-                    PrintVshade(g, ss, coorX, h1s, h1, rpt, 0, LineList, CurID)
+                    PrintVshade(g, secIdx, coorX, shadeTop, shadeH, rpt, 0, LineList, CurID)
                 End If
 
                 Dim bottombreak As Boolean = True
-                Dim sr As Integer = -1
-                Dim j As Integer = 1
-                Dim k As Integer
+                Dim stripe As Integer = -1
+                Dim column As Integer = 1
+                Dim leftX As Integer
                 Dim l As Integer
-                k = coorX
-                Dim r2 As Integer = 0
+                leftX = coorX
+                Dim detailRows As Integer = 0
                 Dim LastLd As LineData = Nothing
-                Dim ll As Integer = CurID
-                While ll < LineList.Count
-                    Dim ltd As LineData = LineList(ll)
+                Dim lineIdx As Integer = CurID
+                While lineIdx < LineList.Count
+                    Dim ltd As LineData = LineList(lineIdx)
                     If rpt.sections(ltd.SecID).IsVisible Then
-                        Dim h2 As Integer = ltd.h
+                        Dim lineH As Integer = ltd.h
                         If rpt.sections(ltd.SecID).SectionType = Section.SectionTypeEnum.detail_Section Then
-                            r2 += 1
+                            detailRows += 1
                         Else
                             ' When a group line follows fewer detail rows than _rows, blank filler
                             ' rows (NullSection True, drawn with the previous line's data) pad the
                             ' block up to _rows.
-                            If r2 > 0 And rpt.sections(ss)._rows > 0 Then
-                                If rpt.sections(ss)._rows > r2 Then
-                                    For r = r2 + 1 To rpt.sections(ss)._rows
-                                        sr += 1
+                            If detailRows > 0 And rpt.sections(secIdx)._rows > 0 Then
+                                If rpt.sections(secIdx)._rows > detailRows Then
+                                    For row = detailRows + 1 To rpt.sections(secIdx)._rows
+                                        stripe += 1
                                         Dim rowBrush As Brush
-                                        If sr = -1 Then
-                                            rowBrush = GetBrush(rpt.sections(ss).BC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(ss).h))
+                                        If stripe = -1 Then
+                                            rowBrush = GetBrush(rpt.sections(secIdx).BC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(secIdx).h))
                                         Else
                                             ' A fully transparent one-color alternate fill means
                                             ' no alternation, so every row uses the normal
                                             ' background.
-                                            If rpt.sections(ss).ABC_color.FillMode = OneColorFill.Fill_Mode.One_Color And rpt.sections(ss).ABC_color.clor1.A = 0 Then
-                                                rowBrush = GetBrush(rpt.sections(ss).BC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(ss).h))
+                                            If rpt.sections(secIdx).ABC_color.FillMode = OneColorFill.Fill_Mode.One_Color And rpt.sections(secIdx).ABC_color.clor1.A = 0 Then
+                                                rowBrush = GetBrush(rpt.sections(secIdx).BC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(secIdx).h))
                                             Else
-                                                If sr Mod 2 = 0 Then
-                                                    rowBrush = GetBrush(rpt.sections(ss).BC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(ss).h))
+                                                If stripe Mod 2 = 0 Then
+                                                    rowBrush = GetBrush(rpt.sections(secIdx).BC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(secIdx).h))
                                                 Else
-                                                    rowBrush = GetBrush(rpt.sections(ss).ABC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(ss).h))
+                                                    rowBrush = GetBrush(rpt.sections(secIdx).ABC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(secIdx).h))
                                                 End If
                                             End If
 
                                         End If
-                                        If rpt.sections(ss).h > 0 Then
+                                        If rpt.sections(secIdx).h > 0 Then
 
-                                            PrintSection(g, ss, coorX, top, rpt, rowBrush, LastLd.DT, 0, page, Pages, rpt.sections(ss).vshade, rpt.sections(ss).h, True)
-                                            If j < rpt.Cols Then
+                                            PrintSection(g, secIdx, coorX, top, rpt, rowBrush, LastLd.DT, 0, page, Pages, rpt.sections(secIdx).vshade, rpt.sections(secIdx).h, True)
+                                            If column < rpt.Cols Then
                                                 coorX += rpt.w
-                                                j += 1
+                                                column += 1
                                             Else
-                                                top += rpt.sections(ss).h
-                                                j = 1
-                                                coorX = k
+                                                top += rpt.sections(secIdx).h
+                                                column = 1
+                                                coorX = leftX
                                             End If
                                         End If
                                     Next
@@ -478,54 +478,54 @@ EndOfInit:
 
                         ' The line that does not fit, or exceeds the row cap, is left unprinted.
                         ' CurID still points at it, so the next page resumes there.
-                        If top + h2 > bottom OrElse (r2 > 0 AndAlso rpt.sections(ss)._rows > 0 AndAlso rpt.sections(ss)._rows < r2) Then
+                        If top + lineH > bottom OrElse (detailRows > 0 AndAlso rpt.sections(secIdx)._rows > 0 AndAlso rpt.sections(secIdx)._rows < detailRows) Then
                             e.HasMorePages = True
                             py = 0
                             Return
                         End If
 
-                        ' sr restarts at -1 on every non-detail line. The first detail row after a
+                        ' stripe restarts at -1 on every non-detail line. The first detail row after a
                         ' header is therefore even and uses BC_color; the next uses ABC_color.
                         If rpt.sections(ltd.SecID).SectionType = Section.SectionTypeEnum.detail_Section Then
-                            sr += 1
+                            stripe += 1
                         Else
-                            sr = -1
+                            stripe = -1
                         End If
-                        Dim bcolor As Brush
+                        Dim lineBrush As Brush
 
-                        If sr = -1 Then
-                            bcolor = GetBrush(rpt.sections(ltd.SecID).BC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(ltd.SecID).h))
+                        If stripe = -1 Then
+                            lineBrush = GetBrush(rpt.sections(ltd.SecID).BC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(ltd.SecID).h))
                         Else
                             If rpt.sections(ltd.SecID).ABC_color.FillMode = OneColorFill.Fill_Mode.One_Color And rpt.sections(ltd.SecID).ABC_color.clor1.A = 0 Then
-                                bcolor = GetBrush(rpt.sections(ltd.SecID).BC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(ltd.SecID).h))
+                                lineBrush = GetBrush(rpt.sections(ltd.SecID).BC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(ltd.SecID).h))
                             Else
-                                If sr Mod 2 = 0 Then
-                                    bcolor = GetBrush(rpt.sections(ltd.SecID).BC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(ltd.SecID).h))
+                                If stripe Mod 2 = 0 Then
+                                    lineBrush = GetBrush(rpt.sections(ltd.SecID).BC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(ltd.SecID).h))
                                 Else
-                                    bcolor = GetBrush(rpt.sections(ltd.SecID).ABC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(ltd.SecID).h))
+                                    lineBrush = GetBrush(rpt.sections(ltd.SecID).ABC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(ltd.SecID).h))
                                 End If
                             End If
 
                         End If
                         If rpt.sections(ltd.SecID).h > 0 Then
-                            PrintSection(g, ltd.SecID, coorX, top, rpt, bcolor, ltd.DT, 0, page, Pages, rpt.sections(ltd.SecID).vshade, h2, ltd.NullSection)
+                            PrintSection(g, ltd.SecID, coorX, top, rpt, lineBrush, ltd.DT, 0, page, Pages, rpt.sections(ltd.SecID).vshade, lineH, ltd.NullSection)
                             ' With rpt.Cols > 1, detail rows are placed side by side, each rpt.w
                             ' wide. top advances only after the last column or after a non-detail
                             ' line.
-                            If j < rpt.Cols And rpt.sections(ltd.SecID).SectionType = Section.SectionTypeEnum.detail_Section Then
+                            If column < rpt.Cols And rpt.sections(ltd.SecID).SectionType = Section.SectionTypeEnum.detail_Section Then
                                 coorX += rpt.w
-                                j += 1
+                                column += 1
                             Else
-                                top += h2
-                                j = 1
-                                coorX = k
+                                top += lineH
+                                column = 1
+                                coorX = leftX
                             End If
                         End If
 
 
-                        CurID = ll + 1
+                        CurID = lineIdx + 1
                     End If
-                    ll += 1
+                    lineIdx += 1
                     LastLd = ltd
                 End While
 
@@ -553,7 +553,7 @@ EndOfInit:
                 py = rpt.h
                 CurID = 0
                 page = 0
-                GoTo EndOfInit
+                GoTo nextCopy
             End If
         End If
     End Sub
