@@ -58,11 +58,11 @@ Partial Public Class Report
     '-- This function created templates for 
     '-- new shape names to be incremented from
     '-----------------------------------------------------------------------
-    Public Function NewShapeName(ByVal st As String) As String
-        ' Numbering starts at 1 and the first unused suffix wins. With st = "Box" and codes Box1
+    Public Function NewShapeName(ByVal prefix As String) As String
+        ' Numbering starts at 1 and the first unused suffix wins. With prefix = "Box" and codes Box1
         ' and Box2 in use, the result is Box3. With no drawings at all it is Box1.
-        Dim ct As Integer = 1
-        Dim template As String = st & ct.ToString
+        Dim number As Integer = 1
+        Dim template As String = prefix & number.ToString
         Dim found As Boolean = True
         While (found = True)
             found = False
@@ -78,8 +78,8 @@ Partial Public Class Report
                 Next
             Next
             If (found = False) Then Exit While
-            ct += 1
-            template = st & ct.ToString
+            number += 1
+            template = prefix & number.ToString
         End While
         Return template
     End Function
@@ -367,9 +367,9 @@ Partial Public Class Report
     '*********************************************************************
 
     Public Function Save() As String
-        Dim x As RectangleConverter = New RectangleConverter()
-        Dim M As MemoryStream = New MemoryStream()
-        Dim xml As XmlTextWriter = New XmlTextWriter(M, System.Text.Encoding.UTF8)
+        Dim rectConv As RectangleConverter = New RectangleConverter()
+        Dim stream As MemoryStream = New MemoryStream()
+        Dim xml As XmlTextWriter = New XmlTextWriter(stream, System.Text.Encoding.UTF8)
         xml.Formatting = Formatting.Indented
         xml.Indentation = 4
         ' True adds standalone="yes" to the XML declaration.
@@ -385,9 +385,9 @@ Partial Public Class Report
         xml.WriteAttributeString("Height", h)
 
         '-- We will save margins as a comma delimited value format
-        Dim m1 As Printing.MarginsConverter
-        m1 = New Printing.MarginsConverter
-        xml.WriteAttributeString("Margins", m1.ConvertToString(Margin))
+        Dim marginsConv As Printing.MarginsConverter
+        marginsConv = New Printing.MarginsConverter
+        xml.WriteAttributeString("Margins", marginsConv.ConvertToString(Margin))
 
         ' Enums are stored by integer value. On load only the integer Provider is read;
         ' ProviderName is ignored.
@@ -404,9 +404,9 @@ Partial Public Class Report
         xml.WriteAttributeString("Columns", Cols)
 
         '-- Store the Paper Dimensions
-        Dim t As SizeConverter
-        t = New SizeConverter
-        xml.WriteAttributeString("PaperSize", t.ConvertToString(_PaperSize))
+        Dim sizeConv As SizeConverter
+        sizeConv = New SizeConverter
+        xml.WriteAttributeString("PaperSize", sizeConv.ConvertToString(_PaperSize))
         xml.WriteAttributeString("PaperName", PaperName)
 
         '-- Now for the Sections and Drawing Objects
@@ -448,7 +448,7 @@ Partial Public Class Report
                 xml.WriteStartElement("Item")
                 xml.WriteAttributeString("Name", Me.sections(i).Drawings(j).ShapeName)
                 xml.WriteAttributeString("Id", Me.sections(i).Drawings(j).ShapeType.ToString)
-                xml.WriteAttributeString("Rectangle", x.ConvertToString(Me.sections(i).Drawings(j).Rec))
+                xml.WriteAttributeString("Rectangle", rectConv.ConvertToString(Me.sections(i).Drawings(j).Rec))
                 xml.WriteAttributeString("BorderWidth", Me.sections(i).Drawings(j).Border_Width)
                 xml.WriteAttributeString("BorderColor", Me.sections(i).Drawings(j).Border_color.ToArgb)
                 ' The attributes written for each shape type must match the branches in
@@ -482,9 +482,9 @@ Partial Public Class Report
                         xml.WriteAttributeString("DataField", Me.sections(i).Drawings(j).Dfield)
                     End If
                     If Me.sections(i).Drawings(j).ShapeType = 4 Or Me.sections(i).Drawings(j).ShapeType = 6 Then
-                        Dim ft As FontConverter
-                        ft = New FontConverter()
-                        xml.WriteAttributeString("Font", ft.ConvertToString(Me.sections(i).Drawings(j).TxtFont))
+                        Dim fontConv As FontConverter
+                        fontConv = New FontConverter()
+                        xml.WriteAttributeString("Font", fontConv.ConvertToString(Me.sections(i).Drawings(j).TxtFont))
                         xml.WriteAttributeString("FontColor", Me.sections(i).Drawings(j).TxtColor.ToArgb)
                         xml.WriteAttributeString("Align", Me.sections(i).Drawings(j).TxtAlign)
                         xml.WriteAttributeString("Text", Me.sections(i).Drawings(j).Txt)
@@ -505,17 +505,17 @@ Partial Public Class Report
 
         '-- We will use this to return the result
         xml.Flush()
-        Dim R As System.IO.StreamReader
-        R = New StreamReader(M)
+        Dim reader As System.IO.StreamReader
+        reader = New StreamReader(stream)
         ' Flush above pushed the buffered output into the stream. Without rewinding to 0 the
         ' reader would start at the end and return an empty string. StreamReader detects the UTF-8
         ' byte order mark and leaves it out of the returned text.
-        M.Seek(0, 0) 'Take the pointer back to the beginning
+        stream.Seek(0, 0) 'Take the pointer back to the beginning
 
         '--------------------------------------------------
         '-- Return the xml string describing this report
         '--------------------------------------------------
-        Dim result As String = R.ReadToEnd
+        Dim result As String = reader.ReadToEnd
         ' Closing the writer also closes the MemoryStream under it, so the text must be read out
         ' before this call.
         xml.Close()
@@ -525,33 +525,33 @@ Partial Public Class Report
     End Function
 
     Sub PrintPreview(Optional ByVal printername As String = "", Optional pSettings As System.Drawing.Printing.PrinterSettings = Nothing)
-        Dim pr2 As New PrintReport(Nothing, Me)
-        ' Each call builds a new PrintReport and forwards its EndPrint through Printgragh to this
+        Dim pr As New PrintReport(Nothing, Me)
+        ' Each call builds a new PrintReport and forwards its EndPrint through ForwardEndPrint to this
         ' report's EndPrint subscribers.
-        AddHandler pr2.EndPrint, AddressOf Me.Printgragh
+        AddHandler pr.EndPrint, AddressOf Me.ForwardEndPrint
         ' The previews pass 1 as the first argument and Print passes 0. Only this second overload
         ' passes an owner window on.
-        pr2.Print(1, printername, pSettings)
+        pr.Print(1, printername, pSettings)
     End Sub
     Sub PrintPreview(owner As System.Windows.Forms.IWin32Window, Optional ByVal printername As String = "", Optional pSettings As System.Drawing.Printing.PrinterSettings = Nothing)
-        Dim pr2 As New PrintReport(owner, Me)
-        AddHandler pr2.EndPrint, AddressOf Me.Printgragh
-        pr2.Print(1, printername, pSettings)
+        Dim pr As New PrintReport(owner, Me)
+        AddHandler pr.EndPrint, AddressOf Me.ForwardEndPrint
+        pr.Print(1, printername, pSettings)
     End Sub
 
     '------------------------------
     '-- This is the class intern to print the report
     '--------------------------------------------------
     Sub Print(Optional ByVal printername As String = "", Optional pSettings As System.Drawing.Printing.PrinterSettings = Nothing)
-        Dim pr1 As New PrintReport(Nothing, Me)
-        AddHandler pr1.EndPrint, AddressOf Me.Printgragh
-        pr1.Print(0, printername, pSettings)
+        Dim pr As New PrintReport(Nothing, Me)
+        AddHandler pr.EndPrint, AddressOf Me.ForwardEndPrint
+        pr.Print(0, printername, pSettings)
     End Sub
     ''' <summary>
     ''' Only the Graphics reaches EndPrint subscribers; the page event arguments and the page number
     ''' are dropped.
     ''' </summary>
-    Private Sub Printgragh(ByRef g As Graphics, ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal page As Integer)
+    Private Sub ForwardEndPrint(ByRef g As Graphics, ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal page As Integer)
         '-----------------------------------------------------------------------------------------------
         '-- This event is fired when printing is complete 
         '-- and is called as Printing Ends.
@@ -596,15 +596,15 @@ Partial Public Class Report
         ' MemberwiseClone copies fields by reference, so Margin, DataSource and the EndPrint and
         ' SectionPrint handler lists are shared with the original. Only the section list is
         ' rebuilt below.
-        Dim Cln As Report = Me.MemberwiseClone
+        Dim copy As Report = Me.MemberwiseClone
         '-- What is to be Deep cloned? Collections and other Class Objects 
-        Dim sects As New System.Collections.Generic.List(Of Section)
+        Dim sectionCopies As New System.Collections.Generic.List(Of Section)
         For i As Integer = 0 To Me.sections.Count - 1
-            sects.Add(Me.sections(i).Clone)
+            sectionCopies.Add(Me.sections(i).Clone)
         Next
         ' The clone gets its own list; how deep each section copy goes depends on Section.Clone.
-        Cln.sections = sects
-        Return Cln
+        copy.sections = sectionCopies
+        Return copy
     End Function
 
     '------------------------------------------------------------------------------------------------
@@ -613,47 +613,46 @@ Partial Public Class Report
     '------------------------------------------------------------------------------------------------
     Public Sub GetReportFromString(ByVal str As String)
         Try
-            Dim x As Xml.XmlDocument
-            Dim Dndls, node As XmlNode
-            Dim x1 As RectangleConverter = New RectangleConverter()
-            Dim ret As Integer
+            Dim doc As Xml.XmlDocument
+            Dim root, node As XmlNode
+            Dim rectConv As RectangleConverter = New RectangleConverter()
+            Dim intValue As Integer
 
             '----------------------------------------------
             '-- Load the report general properties
             '----------------------------------------------
-            x = New Xml.XmlDocument
+            doc = New Xml.XmlDocument
             ' Text that is not well-formed XML throws here, before any field is assigned, so the
             ' report keeps its earlier values and sections.
-            x.LoadXml(str)
+            doc.LoadXml(str)
             ' Report settings come only from the root Report element. Its child nodes are read as
             ' sections, and their children as drawing items.
-            Dndls = x.DocumentElement.SelectSingleNode("/Report")
-            Nm = Getdata(Dndls, "Name")
-            Integer.TryParse(Getdata(Dndls, "Width"), w)
+            root = doc.DocumentElement.SelectSingleNode("/Report")
+            Nm = Getdata(root, "Name")
+            Integer.TryParse(Getdata(root, "Width"), w)
 
 
             '-- This is treatment for older versions where 
             '-- only one property was used for margins
             Try
                 Me.Margin = New System.Drawing.Printing.Margins(40, 40, 40, 40)
-                Dim m As System.Drawing.Printing.MarginsConverter = New System.Drawing.Printing.MarginsConverter
-                Me.Margin = Me.MarginsFromString(Me.Getdata(Dndls, "Margins"))
+                Me.Margin = Me.MarginsFromString(Me.Getdata(root, "Margins"))
             Catch ex As Exception
 
             End Try
             '-- The following if for Backward compatibility also 
             '(Landscape used a Boolean before version 4
-            If Integer.TryParse(Getdata(Dndls, "Landscape"), ret) Then Orn = CBool(ret)
+            If Integer.TryParse(Getdata(root, "Landscape"), intValue) Then Orn = CBool(intValue)
 
             '-- We will read the appropriate Header Section at the end of this function 
             '   because the number of sections we are supposed to have is not called yet
             HeaderSecn = 1
-            Integer.TryParse(Getdata(Dndls, "HeaderSection"), HeaderSecn)
+            Integer.TryParse(Getdata(root, "HeaderSection"), HeaderSecn)
             ' Provider and CopyMode are assigned only when their text parses as an integer;
             ' otherwise they keep what this instance held before the load.
-            If Integer.TryParse(Getdata(Dndls, "Provider"), ret) Then Provider = ret
-            ConnectionStr = Getdata(Dndls, "ConnectionString")
-            ReportSQL = Getdata(Dndls, "SQL")
+            If Integer.TryParse(Getdata(root, "Provider"), intValue) Then Provider = intValue
+            ConnectionStr = Getdata(root, "ConnectionString")
+            ReportSQL = Getdata(root, "SQL")
 
             '--------------------------------------------------
             '-- The following for Backward compatibility 
@@ -664,50 +663,50 @@ Partial Public Class Report
             _unitofMeasure = UoM.Pixels
             ' Units was set to Pixels just above, so a file without a Units attribute loads in
             ' pixels.
-            If Integer.TryParse(Getdata(Dndls, "Units"), ret) Then _unitofMeasure = ret
+            If Integer.TryParse(Getdata(root, "Units"), intValue) Then _unitofMeasure = intValue
             ' Integer.TryParse sets h to 0 when the attribute is missing or unreadable. The check
             ' below relies on that to supply a height for files saved without one.
-            Integer.TryParse(Getdata(Dndls, "Height"), h)
+            Integer.TryParse(Getdata(root, "Height"), h)
 
             '-- The following treatment is in case a previous version did not store the height
             If h = 0 Then h = 1089
 
             ' A missing or invalid value parses to 0 and is raised to 1 below, the same rule the
             ' Copies property applies.
-            Integer.TryParse(Getdata(Dndls, "Copies"), _Copies)
+            Integer.TryParse(Getdata(root, "Copies"), _Copies)
             If _Copies < 1 Then _Copies = 1
-            If Integer.TryParse(Getdata(Dndls, "CopyMode"), ret) Then _CopyStyle = ret
-            Integer.TryParse(Getdata(Dndls, "Seperation"), Sep)
-            Dim pS As String = Getdata(Dndls, "PaperSize")
-            If pS.Length > 0 Then
-                Dim zs As SizeConverter
-                zs = New SizeConverter
+            If Integer.TryParse(Getdata(root, "CopyMode"), intValue) Then _CopyStyle = intValue
+            Integer.TryParse(Getdata(root, "Seperation"), Sep)
+            Dim paperText As String = Getdata(root, "PaperSize")
+            If paperText.Length > 0 Then
+                Dim sizeConv As SizeConverter
+                sizeConv = New SizeConverter
                 ' The paper size is replaced only when the attribute is present; otherwise the
                 ' size from before the load stays.
-                _PaperSize = zs.ConvertFromString(pS)
+                _PaperSize = sizeConv.ConvertFromString(paperText)
             End If
             ' Passing the Columns property ByRef makes VB copy the parsed value back through its
             ' setter. That setter raises anything below 1, including the 0 left by a failed parse,
             ' to 1.
-            Integer.TryParse(Getdata(Dndls, "Columns"), Columns)
+            Integer.TryParse(Getdata(root, "Columns"), Columns)
             If Columns < 1 Then Columns = 1
-            _PaperName = Getdata(Dndls, "PaperName")
+            _PaperName = Getdata(root, "PaperName")
 
             '-- Start pouring sections from the data that was passed
             sections.Clear()
             ' sections was cleared just above, so the loaded sections replace the existing ones
             ' instead of adding to them.
-            Dim sects As Section
-            Dim col, id As Integer
-            Dim Dline As Shape
-            Dim wline As Single
+            Dim sec As Section
+            Dim argb, id As Integer
+            Dim shp As Shape
+            Dim singleValue As Single
             Dim intable As Integer
-            Dim tempvalue As Boolean = True
+            Dim beforeTable As Boolean = True
 
             '-----------------------------------------
             '-- Load the report sections
             '------------------------------------------
-            For Each node In Dndls.ChildNodes
+            For Each node In root.ChildNodes
                 Try
                     '--------------------------------------------------------------
                     '-- Start with the keys that identify a section
@@ -716,36 +715,36 @@ Partial Public Class Report
                     ' The section Id is the SectionType written by Save. Types above 2 carry sort
                     ' settings, 3 adds alternate colors and row options, and types above 3 also
                     ' carry a group field.
-                    If Integer.TryParse(Getdata(node, "Id"), ret) Then id = ret
+                    If Integer.TryParse(Getdata(node, "Id"), intValue) Then id = intValue
 
-                    sects = NewSection(id)
+                    sec = NewSection(id)
 
-                    sects.Describe = Getdata(node, "Name")
-                    Single.TryParse(Getdata(node, "Height"), sects.h)
+                    sec.Describe = Getdata(node, "Name")
+                    Single.TryParse(Getdata(node, "Height"), sec.h)
                     ' The section joins the list before its remaining attributes are read. If one
                     ' of them throws, the section stays in the report with the values read so far.
-                    sections.Add(sects)
-                    sects.BC_color = String2Backcolor(Getdata(node, "BackColor"))
-                    If Integer.TryParse(Getdata(node, "BorderColor"), col) Then
-                        sects.Border_color = System.Drawing.Color.FromArgb(col)
+                    sections.Add(sec)
+                    sec.BC_color = String2Backcolor(Getdata(node, "BackColor"))
+                    If Integer.TryParse(Getdata(node, "BorderColor"), argb) Then
+                        sec.Border_color = System.Drawing.Color.FromArgb(argb)
                     End If
 
-                    Single.TryParse(Getdata(node, "BorderWidth"), sects.Border_Width)
-                    Integer.TryParse(Getdata(node, "BorderRadius"), sects.Border_radius)
-                    sects.Borders = String2Borders(Getdata(node, "Borders"))
+                    Single.TryParse(Getdata(node, "BorderWidth"), sec.Border_Width)
+                    Integer.TryParse(Getdata(node, "BorderRadius"), sec.Border_radius)
+                    sec.Borders = String2Borders(Getdata(node, "Borders"))
 
                     '-- Start the following node for sections adopted from version 4 or higher on
                     If id > 2 Then  'New sections that do not have alternate backcolours etc
-                        ' tempvalue starts True and is cleared by the first table section (Id 3).
+                        ' beforeTable starts True and is cleared by the first table section (Id 3).
                         ' Sort and group settings are therefore read for every sorted section up
                         ' to and including that table section, and ignored for every section after
                         ' it.
-                        If tempvalue Then
+                        If beforeTable Then
                             '-- For Backward Compatibility:
-                            sects.SortOn = Me.Getdata(node, "SortOn")
-                            If Integer.TryParse(Getdata(node, "SortOrder"), ret) Then sects.SortBy = ret
+                            sec.SortOn = Me.Getdata(node, "SortOn")
+                            If Integer.TryParse(Getdata(node, "SortOrder"), intValue) Then sec.SortBy = intValue
                             If id > 3 Then
-                                sects.GrpOn = Me.Getdata(node, "GroupOn")
+                                sec.GrpOn = Me.Getdata(node, "GroupOn")
                             End If
                         End If
 
@@ -753,44 +752,44 @@ Partial Public Class Report
                             '-- For backward Compatibility: turn off 
                             '   the procedure to store column by 
                             '   column as we will already have a formatted table
-                            tempvalue = False
-                            sects.ABC_color = String2Backcolor(Getdata(node, "AltBackColor"))
-                            If Integer.TryParse(Getdata(node, "FillEmptyRows"), ret) Then sects.Fill_detail = ret
-                            If Integer.TryParse(Getdata(node, "VerticalShade"), ret) Then sects.vshade = ret
-                            If Integer.TryParse(Getdata(node, "AutoHeight"), ret) Then sects._autoheight = ret
-                            If Integer.TryParse(Getdata(node, "Rows"), ret) Then sects._rows = ret
+                            beforeTable = False
+                            sec.ABC_color = String2Backcolor(Getdata(node, "AltBackColor"))
+                            If Integer.TryParse(Getdata(node, "FillEmptyRows"), intValue) Then sec.Fill_detail = intValue
+                            If Integer.TryParse(Getdata(node, "VerticalShade"), intValue) Then sec.vshade = intValue
+                            If Integer.TryParse(Getdata(node, "AutoHeight"), intValue) Then sec._autoheight = intValue
+                            If Integer.TryParse(Getdata(node, "Rows"), intValue) Then sec._rows = intValue
                         Else
-                            sects.ABC_color = New OneColorFill(Nothing)
+                            sec.ABC_color = New OneColorFill(Nothing)
                         End If
                     Else
-                        sects.ABC_color = New OneColorFill(Nothing)
+                        sec.ABC_color = New OneColorFill(Nothing)
                     End If
-                    sects.img = Base64ToImage(Getdata(node, "BackgroundImage"))
+                    sec.img = Base64ToImage(Getdata(node, "BackgroundImage"))
 
                     '---------------------------------------------
                     '-- Start adding drawing objects to the sections
                     '--------------------------------------------
-                    For Each Dndl As XmlNode In node.ChildNodes
+                    For Each itemNode As XmlNode In node.ChildNodes
                         Try
                             id = 4
-                            Integer.TryParse(Getdata(Dndl, "Id"), id) '-- Id is the info by which a drawing object is identified
+                            Integer.TryParse(Getdata(itemNode, "Id"), id) '-- Id is the info by which a drawing object is identified
 
                             '-- The following bunch of statements will initialise a drawing object
-                            Dline = NewShape(id, New Point(0, 0))
+                            shp = NewShape(id, New Point(0, 0))
                             '-- A Drawing Object has similar parameters
-                            Dline.Rec = CType(x1.ConvertFromString(Getdata(Dndl, "Rectangle")), Rectangle)
+                            shp.Rec = CType(rectConv.ConvertFromString(Getdata(itemNode, "Rectangle")), Rectangle)
                             ' ShapeCode and PartnerCode are read for every type, though Save
                             ' writes them only for types 4 to 7. An empty code is replaced with a
                             ' generated one after all sections load.
-                            Dline.ShapeCode = Getdata(Dndl, "ShapeCode")
-                            Dline.PartnerCode = Getdata(Dndl, "PartnerCode")
+                            shp.ShapeCode = Getdata(itemNode, "ShapeCode")
+                            shp.PartnerCode = Getdata(itemNode, "PartnerCode")
                             ' The shape is added before its border, color and text settings are
                             ' read. A failure below leaves it in the section with defaults for the
                             ' rest.
-                            sects.Drawings.Add(Dline)
-                            If Single.TryParse(Getdata(Dndl, "BorderWidth"), wline) Then Dline.Border_Width = wline
-                            If Integer.TryParse(Getdata(Dndl, "BorderColor"), ret) Then
-                                Dline.Border_color = System.Drawing.Color.FromArgb(ret)
+                            sec.Drawings.Add(shp)
+                            If Single.TryParse(Getdata(itemNode, "BorderWidth"), singleValue) Then shp.Border_Width = singleValue
+                            If Integer.TryParse(Getdata(itemNode, "BorderColor"), intValue) Then
+                                shp.Border_color = System.Drawing.Color.FromArgb(intValue)
                             End If
 
                             ' These branches mirror the shape-type blocks in Save. A setting
@@ -798,59 +797,59 @@ Partial Public Class Report
                             ' is lost on a save and reload.
                             Select Case id
                                 Case 1, 4, 5, 6, 7
-                                    If Single.TryParse(Getdata(Dndl, "BorderRadius"), wline) Then
-                                        Dline.Border_radius = wline
+                                    If Single.TryParse(Getdata(itemNode, "BorderRadius"), singleValue) Then
+                                        shp.Border_radius = singleValue
                                     Else
-                                        Dline.Border_radius = 0 'This is similar to a shape of type rectangle
+                                        shp.Border_radius = 0 'This is similar to a shape of type rectangle
                                     End If
-                                    Dline.ShBorder = String2Borders(Getdata(Dndl, "Borders"))
+                                    shp.ShBorder = String2Borders(Getdata(itemNode, "Borders"))
                                     If id > 1 Then
-                                        Dim p1 As PointConverter
-                                        p1 = New PointConverter
-                                        str = Getdata(Dndl, "Partner")
+                                        Dim pointConv As PointConverter
+                                        pointConv = New PointConverter
+                                        str = Getdata(itemNode, "Partner")
                                         ' An absent Partner attribute becomes Point.Empty without
                                         ' going through PointConverter.
                                         If str = "" Then
-                                            Dline.Partner = Point.Empty
+                                            shp.Partner = Point.Empty
                                         Else
-                                            Dline.Partner = CType(p1.ConvertFromString(str), Point)
+                                            shp.Partner = CType(pointConv.ConvertFromString(str), Point)
                                         End If
-                                        str = Getdata(Dndl, "Intable")
+                                        str = Getdata(itemNode, "Intable")
                                         ' Save writes Intable as 0 or 1. Any nonzero integer loads
                                         ' as True, and a missing or non-numeric value as False.
-                                        If Integer.TryParse(str, intable) Then Dline.inTable = CBool(intable) Else Dline.inTable = False
+                                        If Integer.TryParse(str, intable) Then shp.inTable = CBool(intable) Else shp.inTable = False
                                     End If
                             End Select
                             If id > 0 Then
                                 '-- All shapes use a background
-                                Dline.Background_color = String2Backcolor(Getdata(Dndl, "BackColor"))
+                                shp.Background_color = String2Backcolor(Getdata(itemNode, "BackColor"))
                                 If id = 2 Then
-                                    If Single.TryParse(Getdata(Dndl, "ApexPosition"), wline) Then Dline.ApexPosition = wline
+                                    If Single.TryParse(Getdata(itemNode, "ApexPosition"), singleValue) Then shp.ApexPosition = singleValue
                                 End If
 
                                 If id > 5 Then
-                                    Dline.Dfield = Getdata(Dndl, "DataField")
+                                    shp.Dfield = Getdata(itemNode, "DataField")
                                     If id = 7 Then
-                                        If Integer.TryParse(Getdata(Dndl, "ImageMode"), ret) Then Dline.RenderAs = ret
-                                        If Integer.TryParse(Getdata(Dndl, "BarcodeType"), ret) Then Dline.BarType = ret
+                                        If Integer.TryParse(Getdata(itemNode, "ImageMode"), intValue) Then shp.RenderAs = intValue
+                                        If Integer.TryParse(Getdata(itemNode, "BarcodeType"), intValue) Then shp.BarType = intValue
                                     End If
                                 End If
                                 If id = 5 Then
-                                    Dline.img = Base64ToImage(Getdata(Dndl, "BackgroundImage"))
+                                    shp.img = Base64ToImage(Getdata(itemNode, "BackgroundImage"))
                                 End If
                                 If id = 4 Or id = 6 Then
-                                    Dim Fnt As FontConverter
+                                    Dim fontConv As FontConverter
                                     '--------------------------------------------------------
                                     '-- Read in the fonts and aligns for text containing shapes
                                     '---------------------------------------------------------
-                                    Fnt = New FontConverter
-                                    Dline.TxtFont = CType(Fnt.ConvertFromString(Getdata(Dndl, "Font")), System.Drawing.Font)
-                                    If (Integer.TryParse(Getdata(Dndl, "FontColor"), ret)) Then
-                                        Dline.TxtColor = System.Drawing.Color.FromArgb(ret)
+                                    fontConv = New FontConverter
+                                    shp.TxtFont = CType(fontConv.ConvertFromString(Getdata(itemNode, "Font")), System.Drawing.Font)
+                                    If (Integer.TryParse(Getdata(itemNode, "FontColor"), intValue)) Then
+                                        shp.TxtColor = System.Drawing.Color.FromArgb(intValue)
                                     End If
-                                    If Integer.TryParse(Getdata(Dndl, "Align"), ret) Then Dline.TxtAlign = ret
-                                    Dline.Txt = Getdata(Dndl, "Text")
-                                    If Integer.TryParse(Getdata(Dndl, "TextDirection"), ret) Then Dline.TxtDirection = ret
+                                    If Integer.TryParse(Getdata(itemNode, "Align"), intValue) Then shp.TxtAlign = intValue
+                                    shp.Txt = Getdata(itemNode, "Text")
+                                    If Integer.TryParse(Getdata(itemNode, "TextDirection"), intValue) Then shp.TxtDirection = intValue
                                 End If
                             End If
 
@@ -858,7 +857,7 @@ Partial Public Class Report
                             ' After an item error, loading moves on to the next item of the same
                             ' section. A section error below likewise skips only that section.
                             ' Only an error outside these loops stops the rest of the load.
-                            MessageBox.Show(exc.Message, "Error Loading " & sects.Describe & " Item.")
+                            MessageBox.Show(exc.Message, "Error Loading " & sec.Describe & " Item.")
                         End Try
                     Next
                 Catch exc1 As Exception
