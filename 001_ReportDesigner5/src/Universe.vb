@@ -53,15 +53,15 @@ Public Class Section
             ' m_unit 2, entering 30 gives 60, but if a shape's bottom is at 80 the height
             ' becomes 80.
             Dim newheight As Single = value * m_unit
-            Dim mymax As Single = 0
+            Dim lowest As Single = 0
             For i As Integer = 0 To Drawings.Count - 1
                 ' A line drawn upward has a negative height, so its start point is its lowest.
-                mymax = Math.Max(mymax, Math.Max(Drawings(i).Rec.Top, Drawings(i).Rec.Bottom))
+                lowest = Math.Max(lowest, Math.Max(Drawings(i).Rec.Top, Drawings(i).Rec.Bottom))
             Next
             ' Store runs before h changes, so what it records is the height as it was before
             ' this edit.
             Store()
-            If newheight < mymax Then h = mymax Else h = newheight
+            If newheight < lowest Then h = lowest Else h = newheight
             ' Rulers follow the section heights, so they are repositioned after every height
             ' change.
             _DF.RePositionRulers()
@@ -129,13 +129,13 @@ Public Class Section
         ' cloned shapes. Without that, moving a shape in the copy would also move it in the
         ' original. The fills, border structures and background image still refer to the same
         ' objects.
-        Dim NewSection As Section = MemberwiseClone()
+        Dim copy As Section = MemberwiseClone()
         Dim drawingsList As New List(Of Shape)
         For i As Integer = 0 To Drawings.Count - 1
             drawingsList.Add(Drawings(i).Clone)
         Next
-        NewSection.Drawings = drawingsList
-        Return NewSection
+        copy.Drawings = drawingsList
+        Return copy
     End Function
 
 
@@ -247,20 +247,20 @@ Public Class GroupSection
             ' A blank name keeps the current names (Describe already ends in Header or Footer).
             If Trim(value) = "" Then Return
             ' The section list is laid out symmetrically: the header at index i is paired with
-            ' its footer at index Count-1-i. With 7 sections GroupsCount is 6, so index 1
+            ' its footer at index Count-1-i. With 7 sections lastIdx is 6, so index 1
             ' pairs with index 5.
-            Dim GroupsCount As Integer = _DF.Rpt.sections.Count - 1
-            For i As Integer = 0 To GroupsCount
+            Dim lastIdx As Integer = _DF.Rpt.sections.Count - 1
+            For i As Integer = 0 To lastIdx
                 If _DF.Rpt.sections(i) Is Me Then
                     ' Uses floating division. Index 1 is less than 3, so it is the header.
                     ' Index 5 is not, so it is the footer, and index 1 is renamed as its
                     ' header.
-                    If i < GroupsCount / 2 Then
+                    If i < lastIdx / 2 Then
                         _DF.Rpt.sections(i).Describe = value + " Header"
-                        _DF.Rpt.sections(GroupsCount - i).Describe = value + " Footer"
+                        _DF.Rpt.sections(lastIdx - i).Describe = value + " Footer"
                     Else
                         _DF.Rpt.sections(i).Describe = value + " Footer"
-                        _DF.Rpt.sections(GroupsCount - i).Describe = value + " Header"
+                        _DF.Rpt.sections(lastIdx - i).Describe = value + " Header"
                     End If
                     Exit For
                 End If
@@ -320,12 +320,12 @@ Public Class SectionList
     Public Overloads Overrides Function GetStandardValues(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.ComponentModel.TypeConverter.StandardValuesCollection
         ' "/" yields a Double, and assigning it to Integer rounds it. With 7 sections this is
         ' 6/2-1 = 2, so indices 0 to 2 are listed. With 8 sections 2.5 rounds to 2.
-        Dim SectionsCount As Integer = (_DF.Rpt.sections.Count - 1) / 2 - 1
-        Dim SectionList As New List(Of String)
-        For i As Integer = 0 To SectionsCount
-            SectionList.Add(_DF.Rpt.sections(i).Describe)
+        Dim lastListed As Integer = (_DF.Rpt.sections.Count - 1) / 2 - 1
+        Dim names As New List(Of String)
+        For i As Integer = 0 To lastListed
+            names.Add(_DF.Rpt.sections(i).Describe)
         Next
-        Return New StandardValuesCollection(SectionList.ToArray)
+        Return New StandardValuesCollection(names.ToArray)
     End Function
 
     ''' <summary>
