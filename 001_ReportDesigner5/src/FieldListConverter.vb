@@ -16,19 +16,19 @@ Public Class FieldListConverter
     End Function
 
     Public Overloads Overrides Function GetStandardValues(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.ComponentModel.TypeConverter.StandardValuesCollection
-        Dim tp As Object
+        Dim source As Object
         Dim FieldList As New List(Of String)
-        tp = _DF.Rpt.DataSource
-        If tp IsNot Nothing Then
+        source = _DF.Rpt.DataSource
+        If source IsNot Nothing Then
             ' Matches the exact runtime type, so a class derived from DataTable or DataSet
             ' falls to Case Else. Any other source, or none at all, gives an empty list.
-            Select Case tp.GetType
+            Select Case source.GetType
                 Case GetType(Data.DataTable)
                     For i As Integer = 0 To _DF.Rpt.DataSource.Columns.Count - 1
                         FieldList.Add(_DF.Rpt.DataSource.Columns(i).ColumnName)
                     Next
                 Case GetType(Data.DataSet)
-                    Dim myDataset As DataSet = tp
+                    Dim myDataset As DataSet = source
                     For k As Integer = 0 To myDataset.Tables.Count - 1
                         For i As Integer = 0 To myDataset.Tables(k).Columns.Count - 1
                             ' With a DataSet, each field is qualified by its table, for

@@ -25,12 +25,12 @@ Public Class MSConn
             Conn.Open()
             ' Four Nothing restrictions mean no filter on catalog, schema, name or type.
             DT = Conn.GetOleDbSchemaTable(OleDb.OleDbSchemaGuid.Tables, New Object() {Nothing, Nothing, Nothing, Nothing})
-            Dim Items As Integer = DT.Rows.Count - 1
-            For i As Integer = 0 To Items Step 1
+            Dim lastRow As Integer = DT.Rows.Count - 1
+            For i As Integer = 0 To lastRow Step 1
                 ' Walks from the last row to the first, so removing a row never shifts a row not
                 ' yet checked. Column 3 is TABLE_TYPE; the case-insensitive test keeps only plain
                 ' tables.
-                If LCase(DT.Rows(Items - i).Item(3)) <> LCase("TABLE") Then DT.Rows.RemoveAt(Items - i)
+                If LCase(DT.Rows(lastRow - i).Item(3)) <> LCase("TABLE") Then DT.Rows.RemoveAt(lastRow - i)
             Next
             Conn.Close()
             'Check if view or table
