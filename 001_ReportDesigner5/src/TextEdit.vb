@@ -56,8 +56,8 @@ Public Class TextEdit
         ' Both inner controls are inset by the border on every side. The RichTextBox is one
         ' pixel taller than the panel. With a size of 100x50 and border 2: panel 96x46, text
         ' box 96x47.
-        cPanel.Size = New Size(Width + 0 - 2 * border, Height + 0 - 2 * border)
-        rt.Size = New Size(Width + 0 - 2 * border, Height + 1 - 2 * border)
+        cPanel.Size = New Size(Width - 2 * border, Height - 2 * border)
+        rt.Size = New Size(Width - 2 * border, Height + 1 - 2 * border)
     End Sub
 
 
