@@ -425,7 +425,7 @@ Partial Public Class Report
             ' image size.
             xml.WriteAttributeString("BackgroundImage", ImageToBase64(Me.sections(i).img, Drawing.Imaging.ImageFormat.Png))
             If Me.sections(i).SectionType > 2 Then
-                If Me.sections(i).SectionType = 3 Then
+                If Me.sections(i).SectionType = Section.SectionTypeEnum.detail_Section Then
                     xml.WriteAttributeString("AltBackColor", BackColor2String(Me.sections(i).ABC_color))
                     xml.WriteAttributeString("FillEmptyRows", CInt(Me.sections(i).Fill_detail))
                     xml.WriteAttributeString("VerticalShade", CInt(Me.sections(i).vshade))
@@ -748,7 +748,7 @@ Partial Public Class Report
                             End If
                         End If
 
-                        If id = 3 Then 'Table Section
+                        If id = Section.SectionTypeEnum.detail_Section Then 'Table Section
                             '-- For backward Compatibility: turn off 
                             '   the procedure to store column by 
                             '   column as we will already have a formatted table

@@ -152,7 +152,7 @@ End Class
 Public Class ReportSection
     Inherits Section
     Sub New()
-        SectionType = 1
+        SectionType = SectionTypeEnum.Report_Section
         ' New sections start 50 internal units high, whatever m_unit is.
         h = 50
     End Sub
@@ -167,7 +167,7 @@ End Class
 Public Class PageSection
     Inherits Section
     Sub New()
-        SectionType = 2
+        SectionType = SectionTypeEnum.Footer
         h = 50
     End Sub
     Public ReadOnly Property SectionName() As String
@@ -182,7 +182,7 @@ Public Class DetailSection
     Inherits Section
 
     Sub New()
-        SectionType = 3
+        SectionType = SectionTypeEnum.detail_Section
         h = 50
     End Sub
     Public ReadOnly Property SectionName() As String
@@ -235,7 +235,7 @@ End Class
 Public Class GroupSection
     Inherits Section
     Sub New()
-        SectionType = 4
+        SectionType = SectionTypeEnum.Group_Section
         h = 50
         SortBy = _SortOrder.ASC
     End Sub
