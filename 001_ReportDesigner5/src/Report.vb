@@ -349,8 +349,7 @@ Partial Public Class Report
         Get
             ' _PaperSize is in pixels and shown here in current units, rounded to three decimals.
             ' This property has no setter.
-            Dim sz As SizeF = New SizeF(Convert.ToSingle(Math.Round(_PaperSize.Width / m_unit, 3)), Convert.ToSingle(Math.Round(_PaperSize.Height / m_unit, 3)))
-            Return sz
+            Return New SizeF(Convert.ToSingle(Math.Round(_PaperSize.Width / m_unit, 3)), Convert.ToSingle(Math.Round(_PaperSize.Height / m_unit, 3)))
         End Get
     End Property
     <Category("Paper Size")> _
@@ -529,14 +528,14 @@ Partial Public Class Report
         ' Each call builds a new PrintReport and forwards its EndPrint through ForwardEndPrint to this
         ' report's EndPrint subscribers.
         AddHandler pr.EndPrint, AddressOf Me.ForwardEndPrint
-        ' The previews pass 1 as the first argument and Print passes 0. Only this second overload
+        ' The previews pass Preview True and Print passes False. Only this second overload
         ' passes an owner window on.
-        pr.Print(1, printername, pSettings)
+        pr.Print(True, printername, pSettings)
     End Sub
     Sub PrintPreview(owner As System.Windows.Forms.IWin32Window, Optional ByVal printername As String = "", Optional pSettings As System.Drawing.Printing.PrinterSettings = Nothing)
         Dim pr As New PrintReport(owner, Me)
         AddHandler pr.EndPrint, AddressOf Me.ForwardEndPrint
-        pr.Print(1, printername, pSettings)
+        pr.Print(True, printername, pSettings)
     End Sub
 
     '------------------------------
@@ -545,7 +544,7 @@ Partial Public Class Report
     Sub Print(Optional ByVal printername As String = "", Optional pSettings As System.Drawing.Printing.PrinterSettings = Nothing)
         Dim pr As New PrintReport(Nothing, Me)
         AddHandler pr.EndPrint, AddressOf Me.ForwardEndPrint
-        pr.Print(0, printername, pSettings)
+        pr.Print(False, printername, pSettings)
     End Sub
     ''' <summary>
     ''' Only the Graphics reaches EndPrint subscribers; the page event arguments and the page number
