@@ -8,8 +8,8 @@ Partial Public Class FillForm
 
 	Public Sub New(ByVal current As OneColorFill)
 		Me.InitializeComponent()
-		Fill = Copy(current, If(current Is Nothing, OneColorFill.Fill_Mode.One_Color, current.ihm))
-		modeBox.SelectedIndex = CInt(Fill.ihm)
+		Fill = Copy(current, If(current Is Nothing, OneColorFill.Fill_Mode.One_Color, current._fillMode))
+		modeBox.SelectedIndex = CInt(Fill._fillMode)
 	End Sub
 
 	Private Function Copy(ByVal f As OneColorFill, ByVal mode As OneColorFill.Fill_Mode) As OneColorFill
@@ -23,13 +23,13 @@ Partial Public Class FillForm
 				n = New OneColorFill(Me)
 		End Select
 		If f IsNot Nothing Then
-			n.clor1 = f.clor1 : n.clor2 = f.clor2 : n.gmMode = f.gmMode : n.hs = f.hs
+			n._color1 = f._color1 : n._color2 = f._color2 : n._gradientMode = f._gradientMode : n._hatchStyle = f._hatchStyle
 		End If
 		Return n
 	End Function
 
 	Private Sub ModeChanged(sender As Object, e As EventArgs)
-		If CInt(Fill.ihm) <> modeBox.SelectedIndex Then Fill = Copy(Fill, modeBox.SelectedIndex)
+		If CInt(Fill._fillMode) <> modeBox.SelectedIndex Then Fill = Copy(Fill, modeBox.SelectedIndex)
 		grid.SelectedObject = Fill
 		preview.Invalidate()
 	End Sub

@@ -2,14 +2,14 @@ Public Class HatchFill
 	Inherits OneColorFill
 	Public Sub New(parent As Form)
 		MyBase.New(parent)
-		ihm = Fill_Mode.HatchColor
+		_fillMode = Fill_Mode.HatchColor
 	End Sub
 	Public Property Color2() As Color
 		Get
-			return clor2
+			return _color2
 		End Get
 		Set(value As Color)
-			clor2 = value
+			_color2 = value
 			Refresh()
 		End Set
 	End Property
@@ -17,10 +17,10 @@ Public Class HatchFill
 		Get
 			' Converts by numeric value, so Hatch_Style members must match Drawing2D.HatchStyle
 			' values.
-			return CType(hs, Hatch_Style)
+			return CType(_hatchStyle, Hatch_Style)
 		End Get
 		Set(value As Hatch_Style)
-			hs = CType(value, Drawing2D.HatchStyle)
+			_hatchStyle = CType(value, Drawing2D.HatchStyle)
 			Refresh()
 		End Set
 	End Property

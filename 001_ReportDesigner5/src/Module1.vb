@@ -27,7 +27,7 @@ Public Module Module1
     ''' <summary>"mode;argb1;argb2;gradientmode;hatchstyle", or "" for no fill.</summary>
     Public Function BackColor2String(ByVal f As OneColorFill) As String
         If f Is Nothing Then Return ""
-        Return CInt(f.ihm) & ";" & f.clor1.ToArgb & ";" & f.clor2.ToArgb & ";" & CInt(f.gmMode) & ";" & CInt(f.hs)
+        Return CInt(f._fillMode) & ";" & f._color1.ToArgb & ";" & f._color2.ToArgb & ";" & CInt(f._gradientMode) & ";" & CInt(f._hatchStyle)
     End Function
 
     Public Function String2Backcolor(ByVal s As String) As OneColorFill
@@ -38,17 +38,17 @@ Public Module Module1
         For i As Integer = 0 To Math.Min(p.Length, 5) - 1
             Integer.TryParse(p(i), n(i))
         Next
-        If p.Length = 1 Then Return New OneColorFill(_DF) With {.clor1 = Color.FromArgb(n(0))}
+        If p.Length = 1 Then Return New OneColorFill(_DF) With {._color1 = Color.FromArgb(n(0))}
         Select Case n(0)
             Case OneColorFill.Fill_Mode.Gradient
                 f = New GradientFill(_DF)
             Case OneColorFill.Fill_Mode.HatchColor
                 f = New HatchFill(_DF)
         End Select
-        f.clor1 = Color.FromArgb(n(1))
-        f.clor2 = Color.FromArgb(n(2))
-        f.gmMode = n(3)
-        f.hs = n(4)
+        f._color1 = Color.FromArgb(n(1))
+        f._color2 = Color.FromArgb(n(2))
+        f._gradientMode = n(3)
+        f._hatchStyle = n(4)
         Return f
     End Function
 
@@ -147,13 +147,13 @@ Public Module Module1
 
     Public Function GetBrush(ByVal f As OneColorFill, ByVal R As Rectangle) As Brush
         If f Is Nothing Then Return New SolidBrush(Color.Transparent)
-        Select Case f.ihm
+        Select Case f._fillMode
             Case OneColorFill.Fill_Mode.Gradient
-                If R.Width > 0 And R.Height > 0 Then Return New LinearGradientBrush(R, f.clor1, f.clor2, f.gmMode)
+                If R.Width > 0 And R.Height > 0 Then Return New LinearGradientBrush(R, f._color1, f._color2, f._gradientMode)
             Case OneColorFill.Fill_Mode.HatchColor
-                Return New HatchBrush(f.hs, f.clor2, f.clor1)
+                Return New HatchBrush(f._hatchStyle, f._color2, f._color1)
         End Select
-        Return New SolidBrush(f.clor1)
+        Return New SolidBrush(f._color1)
     End Function
 
     ''' <summary>The rows of the report's SQL through its DataProvider (MySQL, or Access through MSConn).</summary>

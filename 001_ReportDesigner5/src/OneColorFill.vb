@@ -11,11 +11,11 @@ Public Class OneColorFill
         Gradient = 1
         HatchColor = 2
     End Enum
-    Public ihm As Fill_Mode = Fill_Mode.One_Color
-    Public clor1 As Color = Color.Transparent
-    Public clor2 As Color = Color.Transparent
-    Public gmMode As Drawing2D.LinearGradientMode = Drawing2D.LinearGradientMode.Horizontal
-    Public hs As Drawing2D.HatchStyle = Drawing2D.HatchStyle.Horizontal
+    Public _fillMode As Fill_Mode = Fill_Mode.One_Color
+    Public _color1 As Color = Color.Transparent
+    Public _color2 As Color = Color.Transparent
+    Public _gradientMode As Drawing2D.LinearGradientMode = Drawing2D.LinearGradientMode.Horizontal
+    Public _hatchStyle As Drawing2D.HatchStyle = Drawing2D.HatchStyle.Horizontal
     Private _parent As Form
 
     Public Sub New(parent As Form)
@@ -24,10 +24,10 @@ Public Class OneColorFill
 
     Public Property Color1() As Color
         Get
-            Return clor1
+            Return _color1
         End Get
         Set(value As Color)
-            clor1 = value
+            _color1 = value
             Refresh()
         End Set
     End Property
@@ -35,7 +35,7 @@ Public Class OneColorFill
     <Browsable(False)> _
     Public ReadOnly Property FillMode() As Fill_Mode
         Get
-            Return ihm
+            Return _fillMode
         End Get
     End Property
 
@@ -45,7 +45,7 @@ Public Class OneColorFill
     End Sub
 
     Public Overrides Function ToString() As String
-        Return ihm.ToString
+        Return _fillMode.ToString
     End Function
 End Class
 

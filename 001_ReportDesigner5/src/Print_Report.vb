@@ -446,7 +446,7 @@ nextCopy:
                                             ' A fully transparent one-color alternate fill means
                                             ' no alternation, so every row uses the normal
                                             ' background.
-                                            If rpt.sections(secIdx).ABC_color.FillMode = OneColorFill.Fill_Mode.One_Color And rpt.sections(secIdx).ABC_color.clor1.A = 0 Then
+                                            If rpt.sections(secIdx).ABC_color.FillMode = OneColorFill.Fill_Mode.One_Color And rpt.sections(secIdx).ABC_color._color1.A = 0 Then
                                                 rowBrush = GetBrush(rpt.sections(secIdx).BC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(secIdx).h))
                                             Else
                                                 If stripe Mod 2 = 0 Then
@@ -496,7 +496,7 @@ nextCopy:
                         If stripe = -1 Then
                             lineBrush = GetBrush(rpt.sections(ltd.SecID).BC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(ltd.SecID).h))
                         Else
-                            If rpt.sections(ltd.SecID).ABC_color.FillMode = OneColorFill.Fill_Mode.One_Color And rpt.sections(ltd.SecID).ABC_color.clor1.A = 0 Then
+                            If rpt.sections(ltd.SecID).ABC_color.FillMode = OneColorFill.Fill_Mode.One_Color And rpt.sections(ltd.SecID).ABC_color._color1.A = 0 Then
                                 lineBrush = GetBrush(rpt.sections(ltd.SecID).BC_color, New Rectangle(coorX, top, rpt.w, rpt.sections(ltd.SecID).h))
                             Else
                                 If stripe Mod 2 = 0 Then

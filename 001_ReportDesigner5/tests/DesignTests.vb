@@ -11,7 +11,7 @@ Public Class DesignTests
         Dim r As Report = df.Rpt
         r.Columns = 2
         r.sections(2).SortOn = "item"
-        r.sections(2).ABC_color = New HatchFill(Nothing) With {.clor1 = Color.Red, .clor2 = Color.Blue, .hs = Drawing2D.HatchStyle.Cross}
+        r.sections(2).ABC_color = New HatchFill(Nothing) With {._color1 = Color.Red, ._color2 = Color.Blue, ._hatchStyle = Drawing2D.HatchStyle.Cross}
         r.sections(2).Borders = New Border With {.Top = True, .DiagonalUp = True}
         For id As Integer = 0 To 7
             Dim s As Shape = NewShape(id, New Point(10 * id, 5))
@@ -20,7 +20,7 @@ Public Class DesignTests
         Next
         Dim tb As Shape = r.sections(4).Drawings(0)
         tb.Txt = "Total" : tb.TxtColor = Color.Green : tb.TxtAlign = ContentAlignment.BottomRight
-        tb.Background_color = New GradientFill(Nothing) With {.clor1 = Color.White, .clor2 = Color.Gray}
+        tb.Background_color = New GradientFill(Nothing) With {._color1 = Color.White, ._color2 = Color.Gray}
         Dim bi As Shape = r.sections(2).Drawings(1)
         bi.Dfield = "code" : bi.RenderAs = Shape.ImageMode.Barcode : bi.BarType = ZXing.BarcodeFormat.CODE_128
         bi.ShBorder = New Border With {.Left = True, .Bottom = True}
@@ -37,7 +37,7 @@ Public Class DesignTests
         Assert.Equal(2, r2.Columns)
         Assert.Equal("item", r2.sections(2).SortOn)
         Assert.IsType(Of HatchFill)(r2.sections(2).ABC_color)
-        Assert.Equal(Color.Blue.ToArgb, r2.sections(2).ABC_color.clor2.ToArgb)
+        Assert.Equal(Color.Blue.ToArgb, r2.sections(2).ABC_color._color2.ToArgb)
         Assert.True(r2.sections(2).Borders.DiagonalUp)
         Dim tb2 As Shape = r2.sections(4).Drawings(0)
         Assert.IsType(Of TextBoxShape)(tb2)
