@@ -33,22 +33,22 @@ Public Module Module1
     Public Function String2Backcolor(ByVal s As String) As OneColorFill
         Dim f As OneColorFill = New OneColorFill(_DF)
         If s Is Nothing OrElse s.Trim = "" Then Return f
-        Dim p() As String = s.Split(";"c)
-        Dim n(4) As Integer
-        For i As Integer = 0 To Math.Min(p.Length, 5) - 1
-            Integer.TryParse(p(i), n(i))
+        Dim parts() As String = s.Split(";"c)
+        Dim values(4) As Integer
+        For i As Integer = 0 To Math.Min(parts.Length, 5) - 1
+            Integer.TryParse(parts(i), values(i))
         Next
-        If p.Length = 1 Then Return New OneColorFill(_DF) With {._color1 = Color.FromArgb(n(0))}
-        Select Case n(0)
+        If parts.Length = 1 Then Return New OneColorFill(_DF) With {._color1 = Color.FromArgb(values(0))}
+        Select Case values(0)
             Case OneColorFill.Fill_Mode.Gradient
                 f = New GradientFill(_DF)
             Case OneColorFill.Fill_Mode.HatchColor
                 f = New HatchFill(_DF)
         End Select
-        f._color1 = Color.FromArgb(n(1))
-        f._color2 = Color.FromArgb(n(2))
-        f._gradientMode = n(3)
-        f._hatchStyle = n(4)
+        f._color1 = Color.FromArgb(values(1))
+        f._color2 = Color.FromArgb(values(2))
+        f._gradientMode = values(3)
+        f._hatchStyle = values(4)
         Return f
     End Function
 
@@ -60,12 +60,12 @@ Public Module Module1
     Public Function String2Borders(ByVal s As String) As Border
         Dim b As New Border
         If s Is Nothing OrElse s = "" Then Return b
-        Dim p() As String = s.Split(","c)
-        Dim v(5) As Boolean
-        For i As Integer = 0 To Math.Min(p.Length, 6) - 1
-            v(i) = (p(i).Trim = "1")
+        Dim parts() As String = s.Split(","c)
+        Dim flags(5) As Boolean
+        For i As Integer = 0 To Math.Min(parts.Length, 6) - 1
+            flags(i) = (parts(i).Trim = "1")
         Next
-        b.Left = v(0) : b.Top = v(1) : b.Right = v(2) : b.Bottom = v(3) : b.DiagonalDown = v(4) : b.DiagonalUp = v(5)
+        b.Left = flags(0) : b.Top = flags(1) : b.Right = flags(2) : b.Bottom = flags(3) : b.DiagonalDown = flags(4) : b.DiagonalUp = flags(5)
         Return b
     End Function
 
