@@ -217,7 +217,7 @@ Public Class PrintReport
         ' is drawn. Each pass of this loop is one page, and nextPage starts the next one.
         While True
             page += 1
-            Dim coor, coorX, top, bottom As Integer
+            Dim coorX, top, bottom As Integer
             Dim secIdx As Integer
             Dim y As Integer = rpt.Margin.Top
             coorX = rpt.Margin.Left
@@ -298,7 +298,7 @@ nextCopy:
         g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
         g.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
 
-        Dim i, coor, coorX, top, bottom, lastSec As Integer
+        Dim coorX, top, bottom, lastSec As Integer
         page += 1
         RaiseEvent StartPrint(g, e, page)
         Dim secIdx As Integer
@@ -348,7 +348,6 @@ nextCopy:
 
                 Next
 
-                Dim t As Integer = top
                 Dim shadeLine As Integer
                 Dim lineTop, shadeH, shadeTop As Integer
                 Dim noDetailYet, outsideRun As Boolean
@@ -420,7 +419,6 @@ nextCopy:
                 Dim stripe As Integer = -1
                 Dim column As Integer = 1
                 Dim leftX As Integer
-                Dim l As Integer
                 leftX = coorX
                 Dim detailRows As Integer = 0
                 Dim LastLd As LineData = Nothing
