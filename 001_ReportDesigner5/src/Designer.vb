@@ -538,6 +538,7 @@ Public Class Designer
     End Sub
 
     Private Sub Save_Click(sender As Object, e As EventArgs) Handles button13.Click, saveToolStripMenuItem.Click
+        CommitText()
         If SaveToDB Then Return
         If FileName = "" Then
             SaveAs_Click(sender, e)
@@ -547,6 +548,7 @@ Public Class Designer
     End Sub
 
     Private Sub SaveAs_Click(sender As Object, e As EventArgs) Handles saveAsToolStripMenuItem.Click
+        CommitText()
         If SaveToDB Then Return
         Using d As New SaveFileDialog
             d.Filter = FileFilter

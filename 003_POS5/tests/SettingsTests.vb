@@ -113,6 +113,32 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub TextStillBeingTypedIsSavedWithTheDesign()
+        Dim rpt As New ReportDesigner5.Report
+        rpt.sections.Add(ReportDesigner5.NewSection(3))
+        rpt.sections(0).Drawings.Add(ReportDesigner5.NewShape(4, New Drawing.Point(10, 5)))
+        Dim id As Integer = settings.SaveDesign(0, "Reports", "Shelf Label", rpt.Save())
+        Dim s As settings = ShownPage()
+        s.LoadDesigns()
+        Fire(s, "Button2Click")
+        ' the text box is clicked, double-clicked and typed in, then Save at once
+        Dim board As Control = s.df.DrawBoard
+        Dim at As New MouseEventArgs(MouseButtons.Left, 1, 15, s.df.Rpt.sections(0).y + 8, 0)
+        For Each ev As String In {"OnMouseDown", "OnMouseUp", "OnDoubleClick"}
+            GetType(Control).GetMethod(ev, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(board, {If(ev = "OnDoubleClick", EventArgs.Empty, at)})
+        Next
+        CType(board.Controls(0), ReportDesigner5.TextEdit).rt.Text = "R8E TWO"
+        Using ans As New DialogAnswerer()
+            s.df.button13.PerformClick()
+        End Using
+        Dim back As New ReportDesigner5.Report
+        back.GetReportFromString(Dlookup("design", "report_designs", "id = " & id).ToString)
+        Assert.Equal("R8E TWO", back.sections(0).Drawings(0).Txt)
+        s.df.Close()
+        s.df.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub CompanySavedEncryptedAndReadBack()
         Dim s As New settings()
         s.CompIns(0).Text = "Acme Stores"
