@@ -361,8 +361,9 @@ Public Class ItemsTests
     End Sub
 
     <Fact>
-    Public Sub ClosedCountSetsStockAndExpiryBatchesAndListsClosed()
-        PosDb.Run("INSERT INTO items (id, code, i_name, qoh, has_exp_date) VALUES (7001, 'S1', 'Soap', 12, 0), (7002, 'M1', 'Milk', 9, 1);" &
+    Public Sub ClosedCountSetsStockAndExpiryBatchesAndListsClosedUnderItsEmployee()
+        PosDb.Run("DELETE FROM employee; DELETE FROM contacts; INSERT INTO employee (id, empname) VALUES (1, 'Ann Clerk'); INSERT INTO contacts (id, cname, supplier) VALUES (1, 'Acme Wholesale', 1);" &
+                  "INSERT INTO items (id, code, i_name, qoh, has_exp_date) VALUES (7001, 'S1', 'Soap', 12, 0), (7002, 'M1', 'Milk', 9, 1);" &
                   "INSERT INTO item_expiry (item_id, exp_date, qty) VALUES (7002, '2030-01-01', 5), (7002, '2031-01-01', 4);")
         Dim a As New AddCountList
         a.Show()
@@ -403,7 +404,8 @@ Public Class ItemsTests
         Assert.Equal(12D, Num("SELECT qoh FROM itemcounting WHERE cid=" & id & " AND itemid=7001"))
 
         Dim l As New CountList
-        l.Reload(1, "year")
+        l.Reload(1, "ann")
+        Assert.Equal("Ann Clerk", Grid(l).Rows(0).Cells(3).Value)
         Assert.Equal("Closed", Grid(l).Rows(0).Cells(5).Value)
         Assert.Equal(17D, xVal(Grid(l).Rows(0).Cells(2).Value))
     End Sub

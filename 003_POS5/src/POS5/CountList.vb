@@ -13,10 +13,10 @@ Public Partial Class CountList
         ' literals built below.
         search = search.Replace("\", "\\").Replace("'", "''")
         If search.Length > 0 Then
-            cond = "lcase(countdate) Like " & "'%" & search & "%' OR lcase(cname) Like " & "'%" & search & "%' OR lcase(comment) Like '%" & search & "%'"
+            cond = "lcase(countdate) Like " & "'%" & search & "%' OR lcase(empname) Like " & "'%" & search & "%' OR lcase(comment) Like '%" & search & "%'"
         End If
 
-        Dim count As Integer = Dcount("itemcount LEFT JOIN contacts ON contacts.id=itemcount.employee", cond, "*", False)
+        Dim count As Integer = Dcount("itemcount LEFT JOIN employee ON employee.id=itemcount.employee", cond, "*", False)
         pagination1.myParent = Me
         pagination1.Paginate(count)
         ' The default page 0, or any negative page, is treated as the first page.
@@ -28,7 +28,7 @@ Public Partial Class CountList
                 If search.Length > 0 Then
                     ' The condition is rebuilt with a leading AND because the query starts with
                     ' WHERE 1=1.
-                    cond = " AND lcase(countdate) Like " & "'%" & search & "%' OR lcase(cname) Like " & "'%" & search & "%' OR lcase(comment) Like '%" & search & "%'"
+                    cond = " AND lcase(countdate) Like " & "'%" & search & "%' OR lcase(empname) Like " & "'%" & search & "%' OR lcase(comment) Like '%" & search & "%'"
                 End If
                 ' Sums counted quantity per session. With the LEFT JOIN, a session with no counted
                 ' lines still appears, and its NULL total shows as an empty cell; lines of 3 and 5
@@ -36,7 +36,7 @@ Public Partial Class CountList
                 Dim sums As String = "(SELECT SUM(qty) as cqoh, cid FROM itemcounting GROUP BY cid) C"
                 ' Newest sessions come first; at the same date, a truthy status (closed) sorts
                 ' before open.
-                db.SQL = "SELECT * FROM (itemcount LEFT JOIN " & sums & " ON C.cid=itemcount.id) LEFT JOIN contacts ON contacts.id=itemcount.employee WHERE 1=1 " & cond & " GROUP BY itemcount.id ORDER BY countdate DESC, status DESC LIMIT " & CInt((page - 1) * ItemsPerPage) & ", " & ItemsPerPage & ";"
+                db.SQL = "SELECT * FROM (itemcount LEFT JOIN " & sums & " ON C.cid=itemcount.id) LEFT JOIN employee ON employee.id=itemcount.employee WHERE 1=1 " & cond & " GROUP BY itemcount.id ORDER BY countdate DESC, status DESC LIMIT " & CInt((page - 1) * ItemsPerPage) & ", " & ItemsPerPage & ";"
                 db.InitializeCommand()
                 db.OpenConnection()
                 db.DataReader = db.Command.ExecuteReader
@@ -55,7 +55,7 @@ Public Partial Class CountList
                         dataGridView1.Rows(i).Cells(0).Value = db.DataReader("id")
                         dataGridView1.Rows(i).Cells(1).Value = Format(db.DataReader("countdate"), "yyyy-MM-dd HH:mm")
                         dataGridView1.Rows(i).Cells(2).Value = db.DataReader("cqoh").ToString
-                        dataGridView1.Rows(i).Cells(3).Value = db.DataReader("cname").ToString
+                        dataGridView1.Rows(i).Cells(3).Value = db.DataReader("empname").ToString
                         dataGridView1.Rows(i).Cells(4).Value = db.DataReader("comment")
 
                         If db.DataReader("status") Then

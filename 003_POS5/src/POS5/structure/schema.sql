@@ -189,11 +189,9 @@ CREATE TABLE `itemcount` (
   `id`        int(11) NOT NULL AUTO_INCREMENT,        -- AddCountList inserts without it
   `countdate` datetime DEFAULT NULL,
   `status`    tinyint(1) NOT NULL DEFAULT 0,          -- TRUE = closed
-  `employee`  int(11) DEFAULT NULL,                   -- joined to contacts.id (CountList.vb:37)
+  `employee`  int(11) DEFAULT NULL,                   -- -> employee.id (EmpID of who made the count)
   `comment`   varchar(255) DEFAULT NULL,
   `locid`     int(11) NOT NULL DEFAULT 1,             -- added by Activate_Multistore.vb:38 if absent
-  -- `cname` ???  Dcount("itemcount", "...lcase(cname)...") at CountList.vb:17 implies it, but the
-  --              JOIN at CountList.vb:37 reads cname from contacts; having it in both is ambiguous.
   PRIMARY KEY (`id`)                                  -- inferred
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8;
 
