@@ -256,13 +256,13 @@ Public Module Module1
                     If drawBorder Then g.DrawLine(pn, R.Left, R.Top, R.Right, R.Bottom)
                 Case 2
                     Dim pts() As Point = {New Point(R.X + CInt(s.ApexPosition * R.Width), R.Y), New Point(R.Right, R.Bottom), New Point(R.X, R.Bottom)}
-                    g.FillPolygon(GetBrush(s.Background_color, R), pts)
+                    g.FillPolygon(PageBrush(g, GetBrush(s.Background_color, R)), pts)
                     If drawBorder Then g.DrawPolygon(pn, pts)
                 Case 3
-                    g.FillEllipse(GetBrush(s.Background_color, R), R)
+                    g.FillEllipse(PageBrush(g, GetBrush(s.Background_color, R)), R)
                     If drawBorder Then g.DrawEllipse(pn, R)
                 Case Else
-                    g.FillPath(GetBrush(s.Background_color, R), RoundRect(R, s.Border_radius))
+                    g.FillPath(PageBrush(g, GetBrush(s.Background_color, R)), RoundRect(R, s.Border_radius))
                     If s.ShapeType = 5 Or s.ShapeType = 7 Then
                         Dim img As Image = ShapeImage(s, DT, row, nullSection)
                         If img IsNot Nothing Then g.DrawImage(img, R)
@@ -301,6 +301,13 @@ Public Module Module1
         Return 100 / 72
     End Function
 
+    ''' <summary>br for g: Mono's printer Graphics places a gradient in points (as text, see TextUnit), so there it is scaled to the page unit.</summary>
+    Private Function PageBrush(ByVal g As Graphics, ByVal br As Brush) As Brush
+        Dim u As Single = TextUnit(g)
+        If u <> 1 AndAlso TypeOf br Is LinearGradientBrush Then CType(br, LinearGradientBrush).ScaleTransform(1 / u, 1 / u, MatrixOrder.Append)
+        Return br
+    End Function
+
     Private Sub DrawText(ByVal g As Graphics, ByVal s As Shape, ByVal R As Rectangle, ByVal txt As String)
         If txt = "" OrElse s.TxtFont Is Nothing Then Return
         Dim u As Single = TextUnit(g)
@@ -331,7 +338,7 @@ Public Module Module1
         Dim sec As Section = rpt.sections(secIdx)
         If height <= 0 Then height = sec.h
         Dim R As New Rectangle(x, y, rpt.w, CInt(height))
-        If Not vshade AndAlso br IsNot Nothing Then g.FillPath(br, RoundRect(R, sec.Border_radius))
+        If Not vshade AndAlso br IsNot Nothing Then g.FillPath(PageBrush(g, br), RoundRect(R, sec.Border_radius))
         If sec.img IsNot Nothing Then g.DrawImage(sec.img, R)
         Dim extra As Integer = CInt(height - sec.h)
         For Each s As Shape In sec.Drawings
@@ -372,7 +379,7 @@ Public Module Module1
         cols.Sort(Function(a, b) a.Rec.X.CompareTo(b.Rec.X))
         For i As Integer = 0 To cols.Count - 1
             Dim R As New Rectangle(x + cols(i).Rec.X, y, cols(i).Rec.Width, height)
-            g.FillRectangle(GetBrush(If(i Mod 2 = 0, sec.BC_color, sec.ABC_color), R), R)
+            g.FillRectangle(PageBrush(g, GetBrush(If(i Mod 2 = 0, sec.BC_color, sec.ABC_color), R)), R)
         Next
     End Sub
 #End Region

@@ -18,8 +18,8 @@ Public Class PrintTests
         Return s
     End Function
 
-    ''' <summary>Prints r to the PDF queue and returns pdftotext's text (opts) of the new PDF that holds marker.</summary>
-    Private Shared Function PrintedText(ByVal r As Report, ByVal opts As String, ByVal marker As String) As String
+    ''' <summary>Prints r to the PDF queue and returns pdftotext's text (opts) of the new PDF that holds marker (its path in pdfPath).</summary>
+    Private Shared Function PrintedText(ByVal r As Report, ByVal opts As String, ByVal marker As String, Optional ByRef pdfPath As String = Nothing) As String
         Dim outDir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Dim before As New List(Of String)(If(Directory.Exists(outDir), Directory.GetFiles(outDir), New String() {}))
         r.Print("PDF")
@@ -30,6 +30,7 @@ Public Class PrintTests
                 Dim p As Process = Process.Start(New ProcessStartInfo("pdftotext", opts & " """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
                 Dim text As String = p.StandardOutput.ReadToEnd
                 p.WaitForExit()
+                pdfPath = pdf
                 If text.Contains(marker) Then Return text
             Next
         Next
@@ -78,11 +79,12 @@ Public Class PrintTests
     End Sub
 
     <Fact>
-    Public Sub TextPrintsInsideItsRectangle()
+    Public Sub TextAndGradientPrintInsideTheirRectangle()
         Dim df As New Designer
         Dim r As Report = df.Rpt
         Dim box As Shape = NewShape(1, New Point(300, 10))
         box.Rec.Size = New Size(300, 40)
+        box.Background_color = New GradientFill(Nothing) With {._color1 = Color.Yellow, ._color2 = Color.Blue}
         Dim t As Shape = NewShape(4, box.Rec.Location)
         t.Rec = box.Rec : t.Txt = "Boxed" : t.TxtAlign = ContentAlignment.BottomRight
         r.sections(3).Drawings.AddRange({box, t})           ' page footer, at the foot of the page
@@ -90,7 +92,8 @@ Public Class PrintTests
         Dim at As Rectangle
         AddHandler r.SectionPrint, Sub(ByRef g As Graphics, id As Integer, rc As Rectangle) If id = 3 Then at = rc
 
-        Dim w As Match = Regex.Match(PrintedText(r, "-bbox", "Boxed"), "xMin=""([\d.]+)"" yMin=""([\d.]+)"" xMax=""([\d.]+)"" yMax=""([\d.]+)"">Boxed<")
+        Dim pdf As String = ""
+        Dim w As Match = Regex.Match(PrintedText(r, "-bbox", "Boxed", pdf), "xMin=""([\d.]+)"" yMin=""([\d.]+)"" xMax=""([\d.]+)"" yMax=""([\d.]+)"">Boxed<")
 
         ' PDF points are 1/72 inch, the report's units 1/100; a word's box may pass its last letter by a point.
         Dim onPage As New RectangleF((at.X + 300) * 0.72F, (at.Y + 10) * 0.72F, 300 * 0.72F, 40 * 0.72F)
@@ -99,6 +102,15 @@ Public Class PrintTests
         Assert.True(onPage.Contains(New RectangleF(x1, y1, Val(w.Groups(3).Value) - x1, Val(w.Groups(4).Value) - y1)), onPage.ToString & " " & w.Value)
         ' In Arial 10 "Boxed" is about 27 pt wide as the preview shows it, 38 at 100/72 of its size.
         Assert.InRange(Val(w.Groups(3).Value) - x1, 24, 30)
+
+        ' At 100 dpi a pixel is a report unit: yellow at the box's left end, blue at its right, as on the board.
+        Dim png As String = Path.Combine(Path.GetTempPath(), "rd_gradient")
+        Process.Start(New ProcessStartInfo("pdftoppm", "-r 100 -png -singlefile """ & pdf & """ " & png) With {.UseShellExecute = False}).WaitForExit()
+        Using page As New Bitmap(png & ".png")
+            Dim left As Color = page.GetPixel(at.X + 305, at.Y + 18), right As Color = page.GetPixel(at.X + 595, at.Y + 18)
+            Assert.True(left.R > 200 And left.G > 200 And left.B < 80, "left " & left.ToString)
+            Assert.True(right.R < 80 And right.G < 80 And right.B > 200, "right " & right.ToString)
+        End Using
     End Sub
 
     <Fact>
