@@ -30,8 +30,7 @@ Public Class PrintTests
                 Dim p As Process = Process.Start(New ProcessStartInfo("pdftotext", opts & " """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
                 Dim text As String = p.StandardOutput.ReadToEnd
                 p.WaitForExit()
-                pdfPath = pdf
-                If text.Contains(marker) Then Return text
+                If text.Contains(marker) Then pdfPath = pdf : Return text
             Next
         Next
         Return ""
